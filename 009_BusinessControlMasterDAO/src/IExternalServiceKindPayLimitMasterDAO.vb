@@ -1,0 +1,16 @@
+Imports System.Data
+
+''' <summary>
+''' Returns every currently valid row of the per-service-kind payment limit master as an untyped
+''' IList.
+''' </summary>
+Public Interface IExternalServiceKindPayLimitMasterDAO
+
+    ''' <summary>
+    ''' 現在有効な app_service_kind_payment_limit_master レコードをすべて抽出する。
+    ''' </summary>
+    ''' <param name="con">コネクション</param>
+    ''' <returns>該当する他サービス種類毎支給限度額マスタのリスト</returns>
+    Function FindAllExternalServiceKindPayLimit(ByRef con As IDbConnection) As IList
+
+End Interface
