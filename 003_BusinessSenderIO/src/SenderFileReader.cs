@@ -2,6 +2,7 @@ using System;
 using System.IO;
 using System.Text;
 using Business.Sender.TO;
+using Microsoft.VisualBasic.FileIO;
 using Util;
 using Util.Logger;
 
@@ -48,13 +49,13 @@ namespace Business.Sender.IO
                 while (sr.Peek() >= 0)
                 {
                     string data = sr.ReadLine();
-                    // All double quotes are stripped before splitting, so a quoted field
-                    // containing a comma is split into separate fields.
-                    data = data.Replace("\"", "");
                     if(data != null)
                     {
-                        //CSVにて分割
-                        var splitData = data.Split(new char[] { ',' });
+                        //CSVにて分割（二重引用符で囲んだ項目は、カンマや重ねた二重引用符を含んでも一つの項目）
+                        TextFieldParser parser = new TextFieldParser(new StringReader(data));
+                        parser.SetDelimiters(",");
+                        parser.TrimWhiteSpace = false;
+                        var splitData = parser.ReadFields() ?? new string[] { data };
 
                         // Only header records "1" and data records "2" are kept; end records and
                         // any other lines are skipped.

@@ -161,7 +161,7 @@ namespace Business.Ledger.MInsurance {
                 // insurer stops the call before the other reads are used.
                 Insurance insurance = dao.FindInsurance(ref connection, insuranceNo, yyyymm);
                 IList insuranceServices = dao.FindInsuranceServices(ref connection, insuranceNo, yyyymm);
-                IList insuranceAreaPrices = dao.FindInsuranceAreaPricesByStartYM(ref connection, insuranceNo, yyyymm);
+                IList insuranceAreaPrices = dao.FindInsuranceAreaPricesByStartYM(ref connection, insuranceNo, insurance.GetStartMonth());
 
                 foreach (InsuranceService insuranceService in insuranceServices)
                 {

@@ -34,6 +34,30 @@ Namespace Info
             Return GetDirectory("Resources")
         End Function
 
+        ''' <summary>
+        ''' 画面マニュアル（HTML）のフォルダを取得する
+        ''' </summary>
+        ''' <returns>区切り文字で終わるフォルダ</returns>
+        Public Function GetHtmlDirectory() As String
+            Return GetDirectory("html")
+        End Function
+
+        ''' <summary>
+        ''' 作業フォルダを取得する
+        ''' </summary>
+        ''' <returns>区切り文字で終わるフォルダ</returns>
+        Public Function GetWorkDirectory() As String
+            Return GetDirectory("Work")
+        End Function
+
+        ''' <summary>
+        ''' データ送信フォルダを取得する
+        ''' </summary>
+        ''' <returns>区切り文字で終わるフォルダ</returns>
+        Public Function GetDataSendDirectory() As String
+            Return GetDirectory("DataSend")
+        End Function
+
     End Class
 
 End Namespace
