@@ -100,6 +100,17 @@ Public NotInheritable Class DateUtil
     End Function
 
     ''' <summary>
+    ''' 元号名を新しい順に返す
+    ''' </summary>
+    Public Shared Function GetEraNames() As String()
+        Dim names(eras.GetLength(0) - 1) As String
+        For i As Integer = 0 To names.Length - 1
+            names(i) = eras(i, 0)
+        Next
+        Return names
+    End Function
+
+    ''' <summary>
     ''' 前月を返す
     ''' </summary>
     ''' <param name="dominicalMonth">yyyyMM</param>
