@@ -95,7 +95,11 @@ Namespace Master
         ''' 介護サービスを登録します（新規と複写）。
         ''' </summary>
         Public Sub RegistCareService(ByVal careService As CareService)
-            Write(Sub(tx) ServiceMasterDAO.GetInstance().InsertCareService(tx, careService), RegistError)
+            ' 新しい適用開始を期間に含む前のサービスは、その前日で打ち切る（画面は IK0007 で知らせる）
+            Write(Sub(tx)
+                      ServiceMasterDAO.GetInstance().CutOffCareServices(tx, careService)
+                      ServiceMasterDAO.GetInstance().InsertCareService(tx, careService)
+                  End Sub, RegistError)
         End Sub
 
         ''' <summary>
@@ -172,7 +176,10 @@ Namespace Master
         ''' 総合事業のサービスを登録します（新規と複写）。
         ''' </summary>
         Public Sub RegistEnterpriseService(ByVal enterpriseService As EnterpriseService)
-            Write(Sub(tx) ServiceMasterDAO.GetInstance().InsertEnterpriseService(tx, enterpriseService), RegistError)
+            Write(Sub(tx)
+                      ServiceMasterDAO.GetInstance().CutOffEnterpriseServices(tx, enterpriseService)
+                      ServiceMasterDAO.GetInstance().InsertEnterpriseService(tx, enterpriseService)
+                  End Sub, RegistError)
         End Sub
 
         ''' <summary>

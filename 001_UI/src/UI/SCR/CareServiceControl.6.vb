@@ -2,7 +2,6 @@ Imports CustomControl
 Imports Business.Master.TO
 Imports Controller.Master
 Imports UIBase
-Imports Business = Business
 Imports Common.MasterDB
 
 Namespace UI.SCR

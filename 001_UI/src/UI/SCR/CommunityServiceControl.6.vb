@@ -1,7 +1,6 @@
 Imports UI
 Imports UI.Setting
 Imports Util
-Imports Dao = Business.ServiceKindDetail.dao
 Imports ControlMaster
 Imports Business
 Imports Business.Ledger.Insurance

@@ -668,7 +668,7 @@ Partial Public Class PreservationServiceControl
         ' At least one of the two support checkboxes must be ticked. No control is passed with
         ' this exception, so nothing is focused.
         If UIDataValidator.isChecked(New CheckBox() {chk_Shien1, chk_Shien2}) = False Then
-            Throw New Util.InvalidDataException("WKN103")
+            Throw New InvalidDataException("WKN103")
         End If
 
         CheckRequire(icmb_Tani)

@@ -95,7 +95,7 @@ Partial Public Class PreservationServiceControl
     Friend Sub SetServiceKindData() Implements IServiceRegister.SetServiceKindData
 
         Dim pController As New ServiceMasterDataController()
-        Dim pServiceKinds As IList = pController.GetServiceKinds(ServiceType.CARE) '介護
+        Dim pServiceKinds As IList = pController.GetServiceKinds(ServiceType.PRESERVATION) '介護予防
 
         Me.icmb_Code.Clear()
         Me.icmb_Code.SelectedIndex = -1

@@ -874,8 +874,8 @@ Partial Public Class ServiceMasterControl
             End If
 
             If imported Then
-                ' In the six-tab order, index 4 is tab_SogojigyoServiceAlone.
-                tab_Service.SelectedIndex = 4
+                ' Selects tab_SogojigyoServiceAlone: index 4 in the six-tab order, 2 in the four-tab one.
+                tab_Service.SelectedIndex = tab_Service.TabPages.IndexOf(tab_SogojigyoServiceAlone)
             Else
                 ' Handlers are detached only around the reset to -1. Setting 0 afterwards then
                 ' raises Selecting and SelectedIndexChanged once, and that loads the first list.

@@ -138,6 +138,15 @@ Namespace Master.DAO
             Execute(tx, "DELETE FROM T0SVC01" & CareKeyWhere(), CareKey(service))
         End Sub
 
+        ''' <summary>
+        ''' 同じサービス提供種別、種類、項目で、新しいサービスの適用開始を期間に含む介護サービスを、その前日で打ち切る
+        ''' </summary>
+        Public Sub CutOffCareServices(ByRef tx As IDbTransaction, ByVal service As CareService)
+            Execute(tx, "UPDATE T0SVC01 SET DB_TKYEND_YMD = ? WHERE DB_SVS_KBN = ? AND DB_SVSSYU_COD = ? AND DB_SVSKMK_COD = ? AND DB_TKYSTA_YMD < ? AND DB_TKYEND_YMD >= ?", _
+                    New Object() {DayBefore(service.GetStartDate()), ServiceTypeValue(service.GetServiceType()), service.GetServiceKindCode(), _
+                                  service.GetServiceItemCode(), service.GetStartDate(), service.GetStartDate()})
+        End Sub
+
         ''' <summary>介護サービスのキーの条件</summary>
         Private Function CareKeyWhere() As String
             Return " WHERE DB_SVS_KBN = ? AND DB_SVSSYU_COD = ? AND DB_SVSKMK_COD = ? AND DB_TKYSTA_YMD = ?"
@@ -226,6 +235,20 @@ Namespace Master.DAO
             key.Add(service.GetServiceName())
             Execute(tx, "DELETE FROM T0SVC03" & EnterpriseKeyWhere() & " AND DB_SERVICENAME = ?", key.ToArray())
         End Sub
+
+        ''' <summary>
+        ''' 同じ保険者、種類、項目で、新しいサービスの適用開始を期間に含む総合事業のサービスを、その前日で打ち切る
+        ''' </summary>
+        Public Sub CutOffEnterpriseServices(ByRef tx As IDbTransaction, ByVal service As EnterpriseService)
+            Execute(tx, "UPDATE T0SVC03 SET DB_TKYEND_YMD = ? WHERE DB_PWI_BAN = ? AND DB_SVSSYU_COD = ? AND DB_SVSKMK_COD = ? AND DB_TKYSTA_YMD < ? AND DB_TKYEND_YMD >= ?", _
+                    New Object() {DayBefore(service.GetStartDate()), service.GetInsuranceNo(), service.GetServiceKindCode(), _
+                                  service.GetServiceItemCode(), service.GetStartDate(), service.GetStartDate()})
+        End Sub
+
+        ''' <summary>年月日（yyyyMMdd）の前日</summary>
+        Private Function DayBefore(ByVal ymd As String) As String
+            Return Util.DateUtil.ToDate(ymd).AddDays(-1).ToString("yyyyMMdd")
+        End Function
 
         ''' <summary>総合事業のサービスのキー（略称を除く）の条件</summary>
         Private Function EnterpriseKeyWhere() As String
