@@ -9,8 +9,11 @@ Public NotInheritable Class DateUtil
     ''' <summary> 元号名と開始年月日（新しい順） </summary>
     Private Shared ReadOnly eras As String(,) = {{"令和", "20190501"}, {"平成", "19890108"}, {"昭和", "19261225"}, {"大正", "19120730"}, {"明治", "18680125"}}
 
-    ''' <summary> 最大の年月 </summary>
-    Private Const MaxDominicalMonth As String = "999912"
+    ''' <summary> 最大の年月（期限なし） </summary>
+    Private Const MaxDominicalMonth As String = "999999"
+
+    ''' <summary> 最大の年月日（期限なし） </summary>
+    Private Const MaxDominicalDate As String = "99999999"
 
     Private Sub New()
     End Sub
@@ -42,6 +45,7 @@ Public NotInheritable Class DateUtil
         Dim month As String = ToDominicalMonth(japanese)
         If month.Length = 0 Then Return String.Empty
         If japanese.Length = 8 AndAlso IsNumeric(japanese) Then Return japanese
+        If month = MaxDominicalMonth Then Return MaxDominicalDate
         If isStart Then Return month & "01"
         Return month & DateTime.DaysInMonth(CInt(month.Substring(0, 4)), CInt(month.Substring(4, 2))).ToString("00")
     End Function

@@ -86,10 +86,13 @@ Public Class CustomDateTime
         Get
             Dim year, month As Integer
             If cmbGengou.SelectedIndex < 1 OrElse Not Integer.TryParse(txtYear.Text, year) OrElse Not Integer.TryParse(txtMonth.Text, month) _
-                OrElse year < 1 OrElse month < 1 OrElse month > 12 Then
+                OrElse year < 1 OrElse month < 1 Then
                 Return String.Empty
             End If
-            Return CStr(cmbGengou.SelectedItem) & year.ToString("00") & "年" & month.ToString("00") & "月"
+            Dim text As String = CStr(cmbGengou.SelectedItem) & year.ToString("00") & "年" & month.ToString("00") & "月"
+            ' 13 月以上は、期限なしを表す最大の年月（DateUtil.GetMaxDominicalMonth）のときだけ
+            If month > 12 AndAlso DateUtil.ToDominicalMonth(text) <> DateUtil.GetMaxDominicalMonth() Then Return String.Empty
+            Return text
         End Get
     End Property
 
@@ -117,12 +120,13 @@ Public Class CustomDateTime
     End Property
 
     ''' <summary>
-    ''' 入力された年月の初日（未入力のときは Date.MinValue）
+    ''' 入力された年月の初日（未入力のときは Date.MinValue、期限なしのときは Date.MaxValue の日付）
     ''' </summary>
     Public ReadOnly Property DateValue As Date
         Get
             Dim month As String = DominicalDate
             If month.Length = 0 Then Return Date.MinValue
+            If month = DateUtil.GetMaxDominicalMonth() Then Return Date.MaxValue.Date
             Return DateUtil.ToDate(month & "01")
         End Get
     End Property

@@ -91,8 +91,6 @@ Public Class RegisterServiceTest
         Dim shown = Dialogs(Sub() Find(Of Button)(alone, "btn_DispMaster").PerformClick(), Function(f) DialogResult.OK)
         Assert.Equal({"CommunityServiceListForm"}, shown)
         Assert.Equal("2222", Find(Of CustomTextBox)(alone, "ied_Code").Text)
-        ' The master's open end is no month, so the period is typed.
-        Find(Of CustomDateTime)(alone, "idt_KikanEnd").DominicalDate = "999912"
         Assert.Empty(Save(screen))
         Assert.Equal({"A2-2222 201904 訪問型独自"}, Rows(screen))
         Assert.Equal("131011", screen.spr_List.Rows(0).Cells(7).Value)

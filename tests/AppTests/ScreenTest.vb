@@ -144,7 +144,7 @@ Public MustInherit Class ScreenTest
     ''' <summary>Stores a service of the care, prevention, community or municipality tab (type 1 to 4), from April 2024 on.</summary>
     Protected Sub SeedService(ByVal serviceType As Integer, ByVal kind As String, ByVal item As String, ByVal name As String)
         Exec("INSERT INTO T0SVC01 (DB_SVS_KBN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_INP_KBN, DB_SERVICENAME, " &
-             "DB_UNITAGE, DB_CALCUNIT, DB_NEEDOFCARE1, DB_NEEDOFSUPPORT1, DB_SERVICEDAYTYPE) VALUES (?, ?, ?, '20240401', '99991231', '1', ?, 250, '01', '1', '1', '1')",
+             "DB_UNITAGE, DB_CALCUNIT, DB_NEEDOFCARE1, DB_NEEDOFSUPPORT1, DB_SERVICEDAYTYPE) VALUES (?, ?, ?, '20240401', '99999999', '1', ?, 250, '01', '1', '1', '1')",
              serviceType.ToString(), kind, item, name)
     End Sub
 

@@ -80,12 +80,12 @@ Public Class UIDataValidatorTest
     Public Sub PeriodsAgainstExistingRows()
         ' 既存：平成27年04月～（無期限）
         Dim rowStart As String = "20150401"
-        Dim rowEnd As String = "99991231"
-        Assert.Equal("WKB007", Fails(Sub() CheckCopyServiceDate(Month("201504"), Month("999912"), rowStart, rowEnd)).GetCode())
+        Dim rowEnd As String = "99999999"
+        Assert.Equal("WKB007", Fails(Sub() CheckCopyServiceDate(Month("201504"), Month("999999"), rowStart, rowEnd)).GetCode())
         Assert.Equal("WKB007", Fails(Sub() CheckCopyServiceDate(Month("201404"), Month("201504"), rowStart, rowEnd)).GetCode())
         ' 既存の途中から始まる新規は、既存を打ち切って登録できる
-        CheckCopyServiceDate(Month("201804"), Month("999912"), rowStart, rowEnd)
-        Assert.True(CheckServiceDateToMsg(Month("201804"), Month("999912"), rowStart, rowEnd))
+        CheckCopyServiceDate(Month("201804"), Month("999999"), rowStart, rowEnd)
+        Assert.True(CheckServiceDateToMsg(Month("201804"), Month("999999"), rowStart, rowEnd))
         Assert.False(CheckServiceDateToMsg(Month("201404"), Month("201503"), rowStart, rowEnd))
         CheckCopyServiceDate(Month("201404"), Month("201503"), rowStart, rowEnd)
 
