@@ -430,7 +430,6 @@ Public Class UserLedger
 
     ''' <summary>
     ''' 指定保険者に所属する利用者数を返す.
-    ''' 利用者は最新の住所を保持している前提になっている.
     ''' </summary>
     ''' <returns>利用者数.</returns>
     Public Function GetUserAdressCount(ByVal insuranceNo As String) As Integer

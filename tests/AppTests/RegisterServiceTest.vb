@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports CustomControl
 Imports Xunit
@@ -39,6 +40,34 @@ Public Class RegisterServiceTest
         shown = Answer(Sub() Toolbar(screen, 6), DialogResult.Yes)
         Assert.StartsWith("[QKC069]", Assert.Single(shown))
         Assert.Equal({"11-1111 202404 身体介護１"}, Rows(screen))
+    End Sub
+
+    <Fact>
+    Public Sub CareKindOffersItsRemarksAndCategoriesAndTheCategoryIsStoredWithItsRule()
+        Dim screen = Open()
+        Dim care = SelectTab(screen, "CareService")
+        NewService(screen, care, "11", "1111", "緊急時", "202404", "chk_Kaigo1")
+        Pick(care, "icmb_Jyoken", "03")
+        Pick(care, "icmb_Kubun", "04")
+        Assert.Empty(Save(screen))
+        Dim saved = Business.Master.ServiceMaster.GetInstance().GetCareService("11", "1111", "20240401")
+        Assert.Equal("03", saved.GetRemarksCondition())
+        Assert.Equal("1", saved.GetControlConfiguration().GetEmergencyCalcType())
+    End Sub
+
+    <Fact>
+    Public Sub TypingASampleCodeTakesItsCategoryAndRate()
+        Dim screen = Open()
+        Dim care = SelectTab(screen, "CareService")
+        NewService(screen, care, "11", "8000", "特別地域加算", "202404", "chk_Kaigo1")
+        GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Find(Of CustomTextBox)(care, "ied_Code"), New Object() {EventArgs.Empty})
+        Dim kubun As CustomComboBox = Find(Of CustomComboBox)(care, "icmb_Kubun")
+        Assert.Equal("01", CStr(kubun.SubItems(kubun.SelectedIndex)))
+        Assert.False(kubun.Enabled)
+        Assert.Empty(Save(screen))
+        Dim saved = Business.Master.ServiceMaster.GetInstance().GetCareService("11", "8000", "20240401")
+        Assert.Equal(15, saved.GetUnitage())
+        Assert.Equal("2", saved.GetSearchConfiguration().GetSpecialAreaAdder())
     End Sub
 
     <Theory>

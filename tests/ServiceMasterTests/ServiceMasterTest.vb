@@ -180,7 +180,7 @@ Public Class ServiceMasterTest
         Exec(columns, "63", "6268", "20190401", "20240531", "08", "2", "")
 
         Dim all As IList = EnterpriseServiceMaster.GetInstance().FindAllSampleService()
-        Assert.Equal("63-6268,63-6269", Keys(all))
+        Assert.Contains("63-6268,63-6269", Keys(all))
 
         Dim condition As New EnterpriseService()
         condition.SetServiceKindCode("63")

@@ -132,6 +132,19 @@ Public Class UserLedgerTest
     End Sub
 
     <Fact>
+    Public Sub AddressCountCountsUsersNotTheirPeriods()
+        Dim twoPeriods As User = NewUser("0000000001", "00131011", "21", "20240101", "20241231", 90)
+        Dim second As New UserJusyochi()
+        second.SetStartDate("20250101")
+        second.SetInsuranceNo("131011")
+        twoPeriods.AddUserJusyochiInfo(second)
+        ledger.RegistUser(twoPeriods)
+        ledger.RegistUser(NewUser("0000000002", "00131011", "21", "20240101", "20241231", 90))
+        ledger.RegistUser(NewUser("0000000003", "00131029", "21", "20240101", "20241231", 90))
+        Assert.Equal(2, ledger.GetUserAdressCount("131011"))
+    End Sub
+
+    <Fact>
     Public Sub CountsWithAndWithoutTheInsurerPrefix()
         ledger.RegistUser(NewUser("0000000001", "00131016", "21", "20240101", "20241231", 90))
         Dim other As User = NewUser("0000000002", "00131024", "21", "20240101", "20241231", 90)

@@ -53,7 +53,7 @@ Namespace DAO
         Function GetUserCount(ByRef con As IDbConnection, ByVal insuranceNo As String) As Integer
         ''' <summary>指定事業所でサービスを受ける利用者数を返します。</summary>
         Function GetUserCount(ByRef con As IDbConnection, ByVal office As Office) As Integer
-        ''' <summary>指定保険者番号（施設所在保険者番号）の住所地特例の件数を返します。</summary>
+        ''' <summary>指定保険者番号（施設所在保険者番号）の住所地特例を持つ利用者数を返します。</summary>
         Function GetUserAdressCount(ByRef con As IDbConnection, ByVal insuranceNo As String) As Integer
         ''' <summary>指定保険者番号（8桁）の利用者のうち社会福祉法人等軽減を持つ利用者数を返します。</summary>
         Function GetUserSocialWelfareReductionsCount(ByRef con As IDbConnection, ByVal insuranceNo As String) As Integer

@@ -117,7 +117,7 @@ Namespace DAO
         End Function
 
         Public Function GetUserAdressCount(ByRef con As IDbConnection, ByVal insuranceNo As String) As Integer Implements IUserLedgerDAO.GetUserAdressCount
-            Return ReadInteger(con, "SELECT COUNT(*) AS CNT FROM T2RYS08 WHERE DB_SSZPWI_BAN = ?", New OleDbParameter("DB_SSZPWI_BAN", insuranceNo))
+            Return ReadInteger(con, "SELECT COUNT(DISTINCT DB_RYS_SEQ) AS CNT FROM T2RYS08 WHERE DB_SSZPWI_BAN = ?", New OleDbParameter("DB_SSZPWI_BAN", insuranceNo))
         End Function
 
         Public Function GetUserSocialWelfareReductionsCount(ByRef con As IDbConnection, ByVal insuranceNo As String) As Integer Implements IUserLedgerDAO.GetUserSocialWelfareReductionsCount

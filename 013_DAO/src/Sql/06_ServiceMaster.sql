@@ -125,3 +125,34 @@ INSERT INTO T0COD01 VALUES
     ('K2A1', '67', '処遇改善加算(区分S・令和8年6月以降)', '200004', '999999', 39),
     ('K2A1', '68', '処遇改善加算(区分8・令和8年6月以降)', '200004', '999999', 40),
     ('K2A1', '69', '処遇改善加算(区分T・令和8年6月以降)', '200004', '999999', 41);
+
+-- 介護・介護予防・地域密着型のタブが並べる種類（市町村特別給付と 59 を除く）の備考条件（K1）と特別設定（K2）。
+-- 備考条件はどの種類も A1 と同じ 01、03。特別設定は各タブの画面（AssembleCareService ほか）が規則を持つ区分で、
+-- 名称は A1 と同じ（A1 に無い区分は介護の画面のコメントから）。居宅介護支援（43）と介護予防支援（46）の画面は
+-- 41、65 のほかの区分を登録しないので、この二つだけ。
+INSERT INTO T0COD01 SELECT DISTINCT 'K1' || k.DB_SVSSYU_COD, c.DB_COD1XX_COD, c.DB_CODNAM_KNJ, c.DB_TKYSTA_YMM, c.DB_TKYEND_YMM, c.DB_IDX_SEQ
+    FROM T0SVK01 k, T0COD01 c
+    WHERE k.DB_SVS_KBN IN ('1', '2', '3') AND k.DB_SCSTKBKYF_FLG = '0' AND k.DB_SVSSYU_COD <> '59' AND c.DB_COD1XX_KBN = 'K1A1';
+WITH c (cod, nam) AS (
+    SELECT DB_COD1XX_COD, DB_CODNAM_KNJ FROM T0COD01 WHERE DB_COD1XX_KBN = 'K2A1'
+    UNION ALL VALUES ('04', '緊急時施設療養費'), ('05', '老人訪問看護の宿泊を伴う項目'), ('06', '老人訪問看護の相談対応加算項目'),
+        ('07', '老人訪問看護の緊急訪問看護'), ('08', '夜勤を行う職員の員数が一に満たない場合'), ('12', 'ターミナルケアマネジメント加算'),
+        ('13', 'サービス提供体制強化加算'))
+INSERT INTO T0COD01 SELECT DISTINCT 'K2' || k.DB_SVSSYU_COD, c.cod, c.nam, '200004', '999999', 0
+    FROM T0SVK01 k, c
+    WHERE k.DB_SCSTKBKYF_FLG = '0' AND k.DB_SVSSYU_COD <> '59' AND CASE
+        WHEN k.DB_SVSSYU_COD IN ('43', '46') THEN c.cod IN ('41', '65')
+        WHEN k.DB_SVS_KBN = '1' THEN c.cod NOT IN ('47', '48')
+        WHEN k.DB_SVS_KBN = '2' THEN c.cod NOT IN ('07', '08', '12', '42', '43', '45', '47', '48')
+        WHEN k.DB_SVS_KBN = '3' THEN c.cod NOT IN ('07', '43', '44', '45', '64') END;
+
+-- 見本のサービス（T0SVC02）：各タブの種類にいくつか。加算の率は単位数（処遇改善加算は 10 倍）に持つ。
+INSERT INTO T0SVC02 (DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_SERVICENAME, DB_UNITAGE, DB_UNITAGETYPE,
+    DB_SPECIALAREAADDER, DB_AREADIVISION, DB_SYOGUKSN) VALUES
+    ('11', '8000', '20000401', '99999999', '特別地域訪問介護加算', 15, '03', '2', '0', '0'),
+    ('11', '6275', '20240601', '99999999', '訪問介護処遇改善加算Ⅰ', 245, '08', '0', '0', '9'),
+    ('63', '8000', '20060401', '99999999', '特別地域介護予防訪問看護加算', 15, '03', '2', '0', '0'),
+    ('78', '8110', '20160401', '99999999', '地域密着型通所介護中山間地域等提供加算', 5, '03', '0', '2', '0'),
+    ('A1', '8000', '20150401', '20210331', '訪問型サービス特別地域加算', 15, '03', '2', '0', '0'),
+    ('A2', '8000', '20150401', '99999999', '訪問型独自サービス特別地域加算', 15, '03', '2', '0', '0'),
+    ('A3', '8000', '20150401', '99999999', '訪問型独自定率サービス特別地域加算', 15, '03', '2', '0', '0');
