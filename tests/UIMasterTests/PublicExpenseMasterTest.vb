@@ -190,7 +190,19 @@ Public Class PublicExpenseMasterTest
         Type("inm_Yuusen", "1")
         Month("idt_StartNengetsu", "200305")
         Assert.Equal("WKW014", save())
-        Assert.Throws(Of Global.DAO.EntityNotFoundException)(Function() controller.GetPublicExpense("10", "200305"))
+        Assert.Throws(Of Business.BusinessException)(Function() controller.GetPublicExpense("10", "200305"))
+    End Sub
+
+    <Fact>
+    Public Sub EntryDeletedBehindTheScreenShowsEKD010AndTheScreenGoesOn()
+        Open()
+        controller.RemovePublicExpense(controller.GetPublicExpense("86", "200304"))
+        Pick(Grid(), "86", 1)
+        Click("btn_Up")
+        Assert.Equal(New String() {"EKD010"}, shown.ToArray())
+        Pick(Grid(), "21", 1)
+        Click("btn_Up")
+        Assert.Equal("21", Ctl(Of Control)(form, "ied_HoubetsuNo").Text)
     End Sub
 
     <Fact>
@@ -248,7 +260,7 @@ Public Class PublicExpenseMasterTest
         Assert.Equal(15, Grid().RowCount)
         Toolbar(4)
         Assert.Equal(14, Grid().RowCount)
-        Assert.Throws(Of Global.DAO.EntityNotFoundException)(Function() controller.GetPublicExpense("99", "202404"))
+        Assert.Throws(Of Business.BusinessException)(Function() controller.GetPublicExpense("99", "202404"))
         Assert.NotNull(controller.GetPublicExpense("10", "200304"))
     End Sub
 

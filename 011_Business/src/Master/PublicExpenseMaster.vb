@@ -9,8 +9,8 @@ Namespace Master
     ''' 公費マスタ（公費と、その公費適用サービス種類）の業務クラス
     ''' </summary>
     ''' <remarks>
-    ''' 各メソッドは自分のコネクションを開き、Finally で閉じる。DAOException はそのまま、
-    ''' それ以外の例外はログに書いて EKB301 の BusinessException にして投げる。
+    ''' 各メソッドは自分のコネクションを開き、Finally で閉じる。DAOException（EntityNotFoundException を含む）は
+    ''' そのメッセージの BusinessException に、それ以外の例外はログに書いて EKB301 の BusinessException にして投げる。
     ''' </remarks>
     Public Class PublicExpenseMaster
 
@@ -105,7 +105,7 @@ Namespace Master
                 tx.Commit()
             Catch ex As Global.DAO.DAOException
                 tx.Rollback()
-                Throw ex
+                Throw New BusinessException(ex.Message, ex)
             Catch ex As Exception
                 tx.Rollback()
                 LogUtil.WriteLog(ex, publicExpense)
@@ -123,7 +123,7 @@ Namespace Master
             Try
                 Return query(con)
             Catch ex As Global.DAO.DAOException
-                Throw ex
+                Throw New BusinessException(ex.Message, ex)
             Catch ex As Exception
                 LogUtil.WriteLog(ex, Nothing)
                 Throw New BusinessException(UIMessageResource.GetInstance().GetUIMessage("EKB301").GetMessage(), ex)
