@@ -552,6 +552,8 @@ Public Class PublicExpenseServiceKindForm
     End Sub
 
     Private Sub Spr_SelectionList_VsBar_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' Mono's grid hides the bar again on each paint of a short list, so showing it here would never end.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Exit Sub
         ' Detached while the bar is moved and shown, so Show() does not re-enter this handler.
         RemoveHandler spr_SelectionListVsBar.VisibleChanged, AddressOf Spr_SelectionList_VsBar_VisibleChanged
         If spr_SelectionListVsBar.Visible = False Then
