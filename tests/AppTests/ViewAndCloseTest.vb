@@ -26,12 +26,30 @@ Public Class ViewAndCloseTest
 
     <Fact>
     Public Sub ManualOpensFromTheHelpMenu()
-        Dim screen = Open()
-        screen.ToolStripMenuItem.ShowDropDown()
-        Dim enabled As Boolean = screen.mnu_Manual.Enabled
-        screen.ToolStripMenuItem.HideDropDown()
-        Assert.True(enabled)
-        Assert.True(File.Exists(Util.Info.ApplicationInfo.GetInstance().GetHtmlDirectory() & "ServiceMasterControl.html"))
+        ' Off Windows the page is handed to xdg-open: one on the PATH here records what it gets.
+        Dim bin As String = Path.Combine(Path.GetTempPath(), "kaigo-xdg-" & Guid.NewGuid().ToString("N"))
+        Dim opened As String = Path.Combine(bin, "opened")
+        Directory.CreateDirectory(bin)
+        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & opened & ".tmp"" && mv """ & opened & ".tmp"" """ & opened & """" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
+        Dim searchPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", bin & Path.PathSeparator & searchPath)
+        Try
+            Dim screen = Open()
+            screen.ToolStripMenuItem.ShowDropDown()
+            Dim enabled As Boolean = screen.mnu_Manual.Enabled
+            screen.ToolStripMenuItem.HideDropDown()
+            Assert.True(enabled)
+            Assert.Empty(Answer(Sub() screen.mnu_Manual.PerformClick(), DialogResult.OK))
+            Dim limit As Date = Date.Now.AddSeconds(10)
+            While Not File.Exists(opened) AndAlso Date.Now < limit
+                Threading.Thread.Sleep(100)
+            End While
+            Assert.Equal(Util.Info.ApplicationInfo.GetInstance().GetHtmlDirectory() & "ServiceMasterControl.html", File.ReadAllText(opened).Trim())
+        Finally
+            Environment.SetEnvironmentVariable("PATH", searchPath)
+            Directory.Delete(bin, True)
+        End Try
     End Sub
 
     <Fact>

@@ -39,6 +39,11 @@ Namespace Hlp
         ''' <param name="name">画面のクラス名</param>
         Public Shared Sub DoManual(ByVal name As String)
             Try
+                ' Windows 以外ではファイルをシェルで開けない（Mono は Win32Exception）ため、デスクトップの xdg-open に渡す
+                If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
+                    Process.Start("xdg-open", """" & GetManualPath(name) & """")
+                    Exit Sub
+                End If
                 Process.Start(GetManualPath(name))
             Catch ex As Win32Exception
                 MessageBoxViewer.ShowErrorDialog(ex)
