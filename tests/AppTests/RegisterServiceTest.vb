@@ -145,6 +145,26 @@ Public Class RegisterServiceTest
     End Sub
 
     <Fact>
+    Public Sub PickingAnotherRowWhileEditingAsksFirst()
+        SeedService(1, "11", "1111", "身体介護１")
+        SeedService(1, "11", "2222", "身体介護２")
+        Dim screen = Open()
+        SelectTab(screen, "CareService")
+        Answer(Sub() screen.btn_Right.PerformClick(), DialogResult.OK)
+        ' No keeps the edited row selected and in edit; another cell of that row asks nothing.
+        Assert.StartsWith("[QKC002]", Assert.Single(Answer(Sub() ClickRow(screen, 1), DialogResult.No)))
+        Assert.Empty(Answer(Sub() ClickRow(screen, 0), DialogResult.No))
+        Assert.Equal(0, screen.spr_List.SelectedRows(0).Index)
+        Assert.True(screen.btn_Left.Enabled)
+        Assert.False(screen.tlb_btn_Delete.Enabled)
+        ' Yes ends the edit on the row picked.
+        Assert.StartsWith("[QKC002]", Assert.Single(Answer(Sub() ClickRow(screen, 1), DialogResult.Yes)))
+        Assert.Equal(1, screen.spr_List.SelectedRows(0).Index)
+        Assert.False(screen.btn_Left.Enabled)
+        Assert.True(screen.tlb_btn_Delete.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub UnsentClaimsWarnBeforeEditAndDelete()
         SeedService(1, "11", "1111", "身体介護１")
         Exec("INSERT INTO T3SKM01 VALUES ('1234567890', 'ひまわり', '202405', '10', '様式第二', '介護太郎', '11', '1111', '0', '0')")

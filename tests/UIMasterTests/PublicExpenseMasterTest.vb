@@ -77,6 +77,16 @@ Public Class PublicExpenseMasterTest
         list.CurrentCell = list.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(column).Value) = code).Cells(0)
     End Sub
 
+    ''' <summary>一覧の行（2 列目のセル）をマウスと同じようにクリックする（一覧にフォーカスが移ってから押下）</summary>
+    Private Sub ClickRow(ByVal law As String)
+        Dim list As DataGridView = Grid()
+        form.ActiveControl = list
+        Dim cell As Drawing.Rectangle = list.GetCellDisplayRectangle(1, list.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(1).Value) = law).Index, False)
+        GetType(DataGridView).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance) _
+            .Invoke(list, New Object() {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y + 2, 0)})
+        Application.DoEvents()
+    End Sub
+
     Private Sub Click(ByVal button As String)
         Ctl(Of Button)(form, button).PerformClick()
     End Sub
@@ -250,6 +260,22 @@ Public Class PublicExpenseMasterTest
         Assert.Equal(14, Grid().RowCount)
         Assert.Throws(Of Global.DAO.EntityNotFoundException)(Function() controller.GetPublicExpense("99", "202404"))
         Assert.NotNull(controller.GetPublicExpense("10", "200304"))
+    End Sub
+
+    <Fact>
+    Public Sub ChangingTheRowWhileEditingAsksFirst()
+        Open()
+        Pick(Grid(), "21", 1)
+        Click("btn_Up")
+        answers.Enqueue(DialogResult.No)
+        ClickRow("15")
+        Assert.Equal(New String() {"QKC002"}, shown.ToArray())
+        Assert.Equal("21", CStr(Grid().SelectedRows(0).Cells(1).Value))
+        Assert.True(Ctl(Of Button)(form, "btn_Down").Enabled)
+        ClickRow("15")
+        Assert.Equal(New String() {"QKC002", "QKC002"}, shown.ToArray())
+        Assert.Equal("15", CStr(Grid().SelectedRows(0).Cells(1).Value))
+        Assert.False(Ctl(Of Button)(form, "btn_Down").Enabled)
     End Sub
 
     <Fact>
