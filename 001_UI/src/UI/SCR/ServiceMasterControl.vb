@@ -891,6 +891,11 @@ Partial Public Class ServiceMasterControl
                 ' Six tabs at a third of the width each (620 \ 3 - 2 = 204 pixels) wrap onto two
                 ' rows, because the tab control is multiline.
                 Dim widthItemWidth As Integer = (tab_Service.Width \ 3) - 2
+                ' Mono's TabControl ends a row only after the tab that crosses its right edge, so there
+                ' the third tab is made to cross it by a few pixels (rows of three, two and one).
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                    widthItemWidth = (tab_Service.Width \ 3) + 1
+                End If
                 tab_Service.ItemSize = New Size(widthItemWidth, tab_Service.ItemSize.Height)
                 tab_Service.SizeMode = TabSizeMode.Fixed
                 tab_Service.TabPages.Add(tab_CareService)
@@ -918,6 +923,11 @@ Partial Public Class ServiceMasterControl
             End If
         End If
 
+        ' Mono's TabControl does not hide the page shown before SelectedIndex = -1 (the first page),
+        ' which then stays drawn over the page selected after it.
+        If tab_Service.SelectedIndex > 0 Then
+            tab_Service.TabPages(0).Hide()
+        End If
 
     End Sub
 
@@ -1512,6 +1522,9 @@ Partial Public Class ServiceMasterControl
         If areaChanged Then
             spr_List.Location = New Point(18, 234)
             spr_List.Size = New System.Drawing.Size(355, 395)
+            ' The insurer panel is scaled with the font (AutoScaleMode.Font), the numbers above are not:
+            ' the list starts 10 pixels below the panel (y=234 unscaled) and keeps its bottom edge.
+            spr_List.Bounds = Rectangle.FromLTRB(spr_List.Left, tab_List.Top + tab_p_ServiceMaster.Bottom + 10, spr_List.Right, spr_List.Bottom)
 
             lbl_InsNo.Visible = True
             icmb_InsNo.Visible = True
