@@ -384,6 +384,36 @@ Partial Public Class ServiceMasterControl
         End If
     End Sub
     ''' <summary>
+    ''' Mono's DataGridView raises no RowValidating when the row changes (by mouse or key), and raises
+    ''' RowLeave even when only the column changes. There the row left is kept here, and the same
+    ''' check runs as another row is entered; a change refused with No is undone once the grid has
+    ''' moved, so the edited row stays selected and in edit.
+    ''' </summary>
+    Private leftRow As Integer = -1
+
+    Private Sub spr_List_RowLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles spr_List.RowLeave
+        leftRow = e.RowIndex
+    End Sub
+
+    Private Sub spr_List_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles spr_List.RowEnter
+        Dim row As Integer = leftRow
+        leftRow = -1
+        If Type.GetType("Mono.Runtime") Is Nothing OrElse row = -1 OrElse row = e.RowIndex Then
+            Exit Sub
+        End If
+        Dim validating As New DataGridViewCellCancelEventArgs(e.ColumnIndex, row)
+        spr_List_RowValidating(sender, validating)
+        If validating.Cancel Then
+            Me.BeginInvoke(New MethodInvoker(Sub()
+                                                 RemoveHandler spr_List.RowLeave, AddressOf spr_List_RowLeave
+                                                 spr_List.CurrentCell = spr_List.Rows(row).Cells(0)
+                                                 AddHandler spr_List.RowLeave, AddressOf spr_List_RowLeave
+                                                 SelectRow(row)
+                                                 tlb_btn_Delete.Enabled = False
+                                             End Sub))
+        End If
+    End Sub
+    ''' <summary>
     ''' 一覧の「選択行」が 変更された時の処理
     ''' </summary>
     ''' <param name="sender">参照イベント</param>
@@ -861,6 +891,11 @@ Partial Public Class ServiceMasterControl
                 ' Six tabs at a third of the width each (620 \ 3 - 2 = 204 pixels) wrap onto two
                 ' rows, because the tab control is multiline.
                 Dim widthItemWidth As Integer = (tab_Service.Width \ 3) - 2
+                ' Mono's TabControl ends a row only after the tab that crosses its right edge, so there
+                ' the third tab is made to cross it by a few pixels (rows of three, two and one).
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                    widthItemWidth = (tab_Service.Width \ 3) + 1
+                End If
                 tab_Service.ItemSize = New Size(widthItemWidth, tab_Service.ItemSize.Height)
                 tab_Service.SizeMode = TabSizeMode.Fixed
                 tab_Service.TabPages.Add(tab_CareService)
@@ -888,6 +923,11 @@ Partial Public Class ServiceMasterControl
             End If
         End If
 
+        ' Mono's TabControl does not hide the page shown before SelectedIndex = -1 (the first page),
+        ' which then stays drawn over the page selected after it.
+        If tab_Service.SelectedIndex > 0 Then
+            tab_Service.TabPages(0).Hide()
+        End If
 
     End Sub
 
@@ -1482,6 +1522,9 @@ Partial Public Class ServiceMasterControl
         If areaChanged Then
             spr_List.Location = New Point(18, 234)
             spr_List.Size = New System.Drawing.Size(355, 395)
+            ' The insurer panel is scaled with the font (AutoScaleMode.Font), the numbers above are not:
+            ' the list starts 10 pixels below the panel (y=234 unscaled) and keeps its bottom edge.
+            spr_List.Bounds = Rectangle.FromLTRB(spr_List.Left, tab_List.Top + tab_p_ServiceMaster.Bottom + 10, spr_List.Right, spr_List.Bottom)
 
             lbl_InsNo.Visible = True
             icmb_InsNo.Visible = True
