@@ -53,6 +53,7 @@ Partial Public Class PublicExpenseMasterControl
     ''' <param name="e">イベントデータ</param>
     ''' <remarks></remarks>
     Private Sub PublicExpenseMasterForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        GridRowValidation.Attach(spr_PublicExpenseList, AddressOf spr_PublicExpenseList_RowValidating, AddressOf SelectRow)
         Try
             '前回表示情報 = 同旧稼動情報　の最新情報一覧を表示
             '公費マスタ情報全件または、最新情報一覧を表示するコンボボックスの初期表示は、最新情報一覧にする。
@@ -952,36 +953,6 @@ Partial Public Class PublicExpenseMasterControl
                     End If
                 End If
             End If
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' Mono's DataGridView raises no RowValidating when the row changes (by mouse or key), and raises
-    ''' RowLeave even when only the column changes. There the row left is kept here, and the same
-    ''' check runs as another row is entered; a change refused with No is undone once the grid has
-    ''' moved, so the edited entry stays selected.
-    ''' </summary>
-    Private leftRow As Integer = -1
-
-    Private Sub spr_PublicExpenseList_RowLeave(sender As Object, e As DataGridViewCellEventArgs) Handles spr_PublicExpenseList.RowLeave
-        leftRow = e.RowIndex
-    End Sub
-
-    Private Sub spr_PublicExpenseList_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles spr_PublicExpenseList.RowEnter
-        Dim row As Integer = leftRow
-        leftRow = -1
-        If Type.GetType("Mono.Runtime") Is Nothing OrElse row = -1 OrElse row = e.RowIndex Then
-            Exit Sub
-        End If
-        Dim validating As New DataGridViewCellCancelEventArgs(e.ColumnIndex, row)
-        spr_PublicExpenseList_RowValidating(sender, validating)
-        If validating.Cancel Then
-            Me.BeginInvoke(New MethodInvoker(Sub()
-                                                 RemoveHandler spr_PublicExpenseList.RowLeave, AddressOf spr_PublicExpenseList_RowLeave
-                                                 spr_PublicExpenseList.CurrentCell = spr_PublicExpenseList.Rows(row).Cells(0)
-                                                 AddHandler spr_PublicExpenseList.RowLeave, AddressOf spr_PublicExpenseList_RowLeave
-                                                 Me.SelectRow(row)
-                                             End Sub))
         End If
     End Sub
 

@@ -152,6 +152,10 @@ Partial Public Class ServiceMasterControl
     ''' <param name="e">イベント</param>
     ''' <remarks></remarks>
     Private Sub ServiceMasterControl_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        GridRowValidation.Attach(spr_List, AddressOf spr_List_RowValidating, Sub(row As Integer)
+                                                                                SelectRow(row)
+                                                                                tlb_btn_Delete.Enabled = False
+                                                                            End Sub)
         strCommInfo.GamenName = FormName.FormName_SCR
         strCommInfo.IsReference = strIsRef
         Me.Text = SetFormTitle.SetTitle(strCommInfo)
@@ -381,36 +385,6 @@ Partial Public Class ServiceMasterControl
                 Exit Sub
             End If
 
-        End If
-    End Sub
-    ''' <summary>
-    ''' Mono's DataGridView raises no RowValidating when the row changes (by mouse or key), and raises
-    ''' RowLeave even when only the column changes. There the row left is kept here, and the same
-    ''' check runs as another row is entered; a change refused with No is undone once the grid has
-    ''' moved, so the edited row stays selected and in edit.
-    ''' </summary>
-    Private leftRow As Integer = -1
-
-    Private Sub spr_List_RowLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles spr_List.RowLeave
-        leftRow = e.RowIndex
-    End Sub
-
-    Private Sub spr_List_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles spr_List.RowEnter
-        Dim row As Integer = leftRow
-        leftRow = -1
-        If Type.GetType("Mono.Runtime") Is Nothing OrElse row = -1 OrElse row = e.RowIndex Then
-            Exit Sub
-        End If
-        Dim validating As New DataGridViewCellCancelEventArgs(e.ColumnIndex, row)
-        spr_List_RowValidating(sender, validating)
-        If validating.Cancel Then
-            Me.BeginInvoke(New MethodInvoker(Sub()
-                                                 RemoveHandler spr_List.RowLeave, AddressOf spr_List_RowLeave
-                                                 spr_List.CurrentCell = spr_List.Rows(row).Cells(0)
-                                                 AddHandler spr_List.RowLeave, AddressOf spr_List_RowLeave
-                                                 SelectRow(row)
-                                                 tlb_btn_Delete.Enabled = False
-                                             End Sub))
         End If
     End Sub
     ''' <summary>
