@@ -1,3 +1,4 @@
+Imports System.Data
 Imports System.IO
 
 <Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
@@ -14,6 +15,21 @@ Public Class TempDatabase
     Public Sub New()
         System.IO.Directory.CreateDirectory(Directory)
         AppDomain.CurrentDomain.SetData("DataDirectory", Directory)
+    End Sub
+
+    ''' <summary>Runs SQL with positional parameters on the test database.</summary>
+    Public Sub Exec(ByVal sql As String, ByVal ParamArray values As Object())
+        Dim con As IDbConnection = Global.DAO.ConnectionFactory.GetOpenConnection()
+        Try
+            Dim command As IDbCommand = con.CreateCommand()
+            command.CommandText = sql
+            For Each value As Object In values
+                command.Parameters.Add(New OleDbParameter("p", value))
+            Next
+            command.ExecuteNonQuery()
+        Finally
+            con.Close()
+        End Try
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -53,7 +53,7 @@ Public Class OpenScreenTest
     <InlineData("4")>
     Public Sub ImportedMasterLocksTheCareTabs(ByVal officeType As String)
         SetOffice(officeType)
-        Exec("UPDATE T0VER01 SET DB_VER_BAN = '1' WHERE DB_OBJ_IDX = 'SERVICEMASTER' AND DB_OBJ_KBN = '1'")
+        database.Exec("UPDATE T0VER01 SET DB_VER_BAN = '1' WHERE DB_OBJ_IDX = 'SERVICEMASTER' AND DB_OBJ_KBN = '1'")
         Dim screen = Open()
         Assert.Equal("SogojigyoServiceAlone", CStr(screen.tab_Service.SelectedTab.Tag))
         For Each tag As String In {"CareService", "SogojigyoServiceMinashi"}

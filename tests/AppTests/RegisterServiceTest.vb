@@ -106,7 +106,7 @@ Public Class RegisterServiceTest
     <Fact>
     Public Sub AloneNeedsAValidInsurerAndTakesAMasterService()
         ' With the service master imported, 独自 services are taken from the master list.
-        Exec("UPDATE T0VER01 SET DB_VER_BAN = '1' WHERE DB_OBJ_IDX = 'SERVICEMASTER' AND DB_OBJ_KBN = '1'")
+        database.Exec("UPDATE T0VER01 SET DB_VER_BAN = '1' WHERE DB_OBJ_IDX = 'SERVICEMASTER' AND DB_OBJ_KBN = '1'")
         SeedEnterprise("000000", "A2", "2222", "訪問型独自", "2")
         Dim screen = Open()
         Dim alone = SelectTab(screen, "SogojigyoServiceAlone")
@@ -196,7 +196,7 @@ Public Class RegisterServiceTest
     <Fact>
     Public Sub UnsentClaimsWarnBeforeEditAndDelete()
         SeedService(1, "11", "1111", "身体介護１")
-        Exec("INSERT INTO T3SKM01 VALUES ('1234567890', 'ひまわり', '202405', '10', '様式第二', '介護太郎', '11', '1111', '0', '0')")
+        database.Exec("INSERT INTO T3SKM01 VALUES ('1234567890', 'ひまわり', '202405', '10', '様式第二', '介護太郎', '11', '1111', '0', '0')")
         Dim screen = Open()
         SelectTab(screen, "CareService")
         Dim shown = Answer(Sub() screen.btn_Right.PerformClick(), DialogResult.OK)

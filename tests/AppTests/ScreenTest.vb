@@ -10,7 +10,7 @@ Imports UI.SCR
 Public MustInherit Class ScreenTest
     Implements IDisposable
 
-    Private ReadOnly database As New TempDatabase()
+    Protected ReadOnly database As New TempDatabase()
 
     ''' <summary>Observer that records the screen's closing notice.</summary>
     Protected Class Observer
@@ -22,21 +22,6 @@ Public MustInherit Class ScreenTest
     End Class
 
     Protected ReadOnly Closing As New Observer()
-
-    ''' <summary>Runs SQL with positional parameters on the test database.</summary>
-    Protected Sub Exec(ByVal sql As String, ByVal ParamArray values As Object())
-        Dim con As IDbConnection = DAO.ConnectionFactory.GetOpenConnection()
-        Try
-            Dim command As IDbCommand = con.CreateCommand()
-            command.CommandText = sql
-            For Each value As Object In values
-                command.Parameters.Add(New OleDbParameter("p", value))
-            Next
-            command.ExecuteNonQuery()
-        Finally
-            con.Close()
-        End Try
-    End Sub
 
     ''' <summary>Opens the screen through Show(observer, CommonInfo, Nothing), as the start does.</summary>
     Protected Function Open(Optional ByVal reference As Boolean = False) As ServiceMasterControl
@@ -144,22 +129,22 @@ Public MustInherit Class ScreenTest
     ''' <summary>Makes the login office of the test config the given type, or removes it (Nothing).</summary>
     Protected Sub SetOffice(ByVal officeType As String)
         If officeType Is Nothing Then
-            Exec("DELETE FROM T2JGY01")
+            database.Exec("DELETE FROM T2JGY01")
         Else
-            Exec("UPDATE T2JGY01 SET DB_JGYSYB_KBN = ?", officeType)
+            database.Exec("UPDATE T2JGY01 SET DB_JGYSYB_KBN = ?", officeType)
         End If
     End Sub
 
     ''' <summary>Stores a service of the care, prevention, community or municipality tab (type 1 to 4), from April 2024 on.</summary>
     Protected Sub SeedService(ByVal serviceType As Integer, ByVal kind As String, ByVal item As String, ByVal name As String)
-        Exec("INSERT INTO T0SVC01 (DB_SVS_KBN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_INP_KBN, DB_SERVICENAME, " &
+        database.Exec("INSERT INTO T0SVC01 (DB_SVS_KBN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_INP_KBN, DB_SERVICENAME, " &
              "DB_UNITAGE, DB_CALCUNIT, DB_NEEDOFCARE1, DB_NEEDOFSUPPORT1, DB_SERVICEDAYTYPE) VALUES (?, ?, ?, '20240401', '99999999', '1', ?, 250, '01', '1', '1', '1')",
              serviceType.ToString(), kind, item, name)
     End Sub
 
     ''' <summary>Stores a 総合事業 service of an insurer and category ("1" みなし, "2" 独自, "" 定率定額), from April 2019 on.</summary>
     Protected Sub SeedEnterprise(ByVal insuranceNo As String, ByVal kind As String, ByVal item As String, ByVal name As String, ByVal category As String)
-        Exec("INSERT INTO T0SVC03 (DB_PWI_BAN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_SERVICENAME, DB_UNITAGE, " &
+        database.Exec("INSERT INTO T0SVC03 (DB_PWI_BAN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_SERVICENAME, DB_UNITAGE, " &
              "DB_CALCUNIT, DB_NEEDOFSUPPORT1, DB_SOGOSERVICECATEGORYTYPE) VALUES (?, ?, ?, '20190401', '99999999', ?, 250, '01', '1', ?)",
              insuranceNo, kind, item, name, category)
     End Sub

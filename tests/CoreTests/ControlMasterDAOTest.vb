@@ -17,18 +17,9 @@ Public Class ControlMasterDAOTest
         db.Dispose()
     End Sub
 
-    Private Sub Exec(ByVal sql As String, ByVal ParamArray values As Object())
-        Dim command As IDbCommand = con.CreateCommand()
-        command.CommandText = sql
-        For Each value As Object In values
-            command.Parameters.Add(New OleDbParameter("p", value))
-        Next
-        command.ExecuteNonQuery()
-    End Sub
-
     <Fact>
     Public Sub MasterUseStatusIsReadAndReset()
-        Exec("UPDATE T9KNR01 SET DB_RYO_JYOTAI_CD = ?, DB_TTK_YMD = ?", MasterUseStatus.RyoJyotaiCdTryConst, "20240401")
+        db.Exec("UPDATE T9KNR01 SET DB_RYO_JYOTAI_CD = ?, DB_TTK_YMD = ?", MasterUseStatus.RyoJyotaiCdTryConst, "20240401")
         Dim dao As MasterUseStatusDAO = MasterUseStatusDAO.GetInstance()
         Dim status As MasterUseStatus = dao.FindMasterUseStatusTable(con)
         Assert.Equal("9", status.GetRyoJyotaiCd())
@@ -43,9 +34,9 @@ Public Class ControlMasterDAOTest
 
     <Fact>
     Public Sub DivisionPayLimitsByMonthAndMostRecent()
-        Exec("INSERT INTO T0LMT01 VALUES (?, ?, ?, ?)", "21", "201904", "201909", 16692)
-        Exec("INSERT INTO T0LMT01 VALUES (?, ?, ?, ?)", "21", "201910", "999999", 16765)
-        Exec("INSERT INTO T0LMT01 VALUES (?, ?, ?, ?)", "12", "201904", "999999", 5003)
+        db.Exec("INSERT INTO T0LMT01 VALUES (?, ?, ?, ?)", "21", "201904", "201909", 16692)
+        db.Exec("INSERT INTO T0LMT01 VALUES (?, ?, ?, ?)", "21", "201910", "999999", 16765)
+        db.Exec("INSERT INTO T0LMT01 VALUES (?, ?, ?, ?)", "12", "201904", "999999", 5003)
         Dim dao As DivisionPayLimitMasterDAO = DivisionPayLimitMasterDAO.GetInstance()
 
         Dim forMonth As IList = dao.FindByStartMonth(con, "201905")
@@ -64,8 +55,8 @@ Public Class ControlMasterDAOTest
 
     <Fact>
     Public Sub ServiceUnitPricesForMonth()
-        Exec("INSERT INTO T0TNK01 VALUES (?, ?, ?, ?, ?)", "11", "1", "200904", "201403", 11)
-        Exec("INSERT INTO T0TNK01 VALUES (?, ?, ?, ?, ?)", "11", "1", "201404", "999999", 12)
+        db.Exec("INSERT INTO T0TNK01 VALUES (?, ?, ?, ?, ?)", "11", "1", "200904", "201403", 11)
+        db.Exec("INSERT INTO T0TNK01 VALUES (?, ?, ?, ?, ?)", "11", "1", "201404", "999999", 12)
         Dim prices As IList = ServiceUnitPriceMasterDAO.GetInstance().FindByServiceMonth(con, "201504")
         Assert.Equal(1, prices.Count)
         Assert.Equal(12, CType(prices(0), ServiceUnitPrice).GetUnitPrice())
@@ -73,7 +64,7 @@ Public Class ControlMasterDAOTest
 
     <Fact>
     Public Sub VersionIsReadAndUpdatedInTransaction()
-        Exec("INSERT INTO T0VER01 VALUES (?, ?, ?, ?, ?)", "SVC", "1", "1.0", "20240101", "20240101")
+        db.Exec("INSERT INTO T0VER01 VALUES (?, ?, ?, ?, ?)", "SVC", "1", "1.0", "20240101", "20240101")
         Dim dao As VersionManageMasterDAO = VersionManageMasterDAO.GetInstance()
         Dim tx As IDbTransaction = con.BeginTransaction()
         Dim version As Version = dao.FindByPrimaryKeyForUpdate(tx, "SVC", "1")
@@ -92,7 +83,7 @@ Public Class ControlMasterDAOTest
 
     <Fact>
     Public Sub SqlErrorSurfacesAsDAOExceptionWithEKD002()
-        Exec("DROP TABLE T0VER01")
+        db.Exec("DROP TABLE T0VER01")
         Dim e As Global.DAO.DAOException = Assert.Throws(Of Global.DAO.DAOException)(
             Sub() VersionManageMasterDAO.GetInstance().FindByPrimaryKey(con, "SVC", "1"))
         Assert.Contains("EKD002", e.Message)
@@ -101,19 +92,19 @@ Public Class ControlMasterDAOTest
 
     <Fact>
     Public Sub OtherServiceKindPayLimitsIdentificationNumbersAndSearchTypes()
-        Exec("INSERT INTO T0LMT02 VALUES (?, ?, ?, ?, ?)", "17", "21", "200604", "999999", 1000)
+        db.Exec("INSERT INTO T0LMT02 VALUES (?, ?, ?, ?, ?)", "17", "21", "200604", "999999", 1000)
         Dim limits As IList = ExternalServiceKindPayLimitMasterDAO.GetInstance().FindAllExternalServiceKindPayLimit(con)
         Assert.Equal(1000, CType(limits(0), ExternalServiceKindPayLimit).GetLimitUnitage())
 
-        Exec("INSERT INTO T0SKB01 VALUES (?, ?, ?, ?, ?, ?, ?, ?)", "1", "200904", "999999", "7111", "様式第一", "介護給付費請求書", Nothing, "副")
+        db.Exec("INSERT INTO T0SKB01 VALUES (?, ?, ?, ?, ?, ?, ?, ?)", "1", "200904", "999999", "7111", "様式第一", "介護給付費請求書", Nothing, "副")
         Dim numbers As IList = IdentificationNoMasterDAO.GetInstance().FindAllIdentificationNo(con)
         Dim number As IdentificationNo = CType(numbers(0), IdentificationNo)
         Assert.Equal("7111", number.GetNo())
         Assert.Null(number.GetStyleSubName())
         Assert.Equal("副", number.GetStyleSubName2())
 
-        Exec("INSERT INTO T0SEL01 VALUES (?, ?, ?, ?, ?, ?, ?, ?)", "1", "2", "11", "20000401", "99999999", 2, " 1111 ", "身体")
-        Exec("INSERT INTO T0SEL01 VALUES (?, ?, ?, ?, ?, ?, ?, ?)", "1", "2", "11", "20000401", "99999999", 1, "2222", "生活")
+        db.Exec("INSERT INTO T0SEL01 VALUES (?, ?, ?, ?, ?, ?, ?, ?)", "1", "2", "11", "20000401", "99999999", 2, " 1111 ", "身体")
+        db.Exec("INSERT INTO T0SEL01 VALUES (?, ?, ?, ?, ?, ?, ?, ?)", "1", "2", "11", "20000401", "99999999", 1, "2222", "生活")
         Dim types As IList = ServiceCodeSearchTypeMasterDAO.GetInstance().FindByType(con, "1", "2", "11", "20240401")
         Assert.Equal(2, types.Count)
         Assert.Equal("2222", CType(types(0), ServiceCodeSearchType).GetCode())

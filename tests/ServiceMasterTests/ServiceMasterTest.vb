@@ -19,17 +19,6 @@ Public Class ServiceMasterTest
         db.Dispose()
     End Sub
 
-    Private Sub Exec(ByVal sql As String, ByVal ParamArray values As Object())
-        Dim con As IDbConnection = Global.DAO.ConnectionFactory.GetOpenConnection()
-        Dim command As IDbCommand = con.CreateCommand()
-        command.CommandText = sql
-        For Each value As Object In values
-            command.Parameters.Add(New OleDbParameter("p", value))
-        Next
-        command.ExecuteNonQuery()
-        con.Close()
-    End Sub
-
     Private Shared Function NewCareService(ByVal type As ServiceType, ByVal kind As String, ByVal item As String, ByVal start As String) As CareService
         Dim service As New CareService()
         service.SetServiceType(type)
@@ -108,7 +97,7 @@ Public Class ServiceMasterTest
     <Fact>
     Public Sub ImportedMasterRowsAreToldApartFromRegisteredOnes()
         master.RegistCareService(NewCareService(ServiceType.COMMUNITY, "71", "1111", "20240401"))
-        Exec("INSERT INTO T0SVC01 (DB_SVS_KBN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_INP_KBN, DB_UNITAGE) VALUES ('3', '71', '2222', '20060401', '99999999', '0', 500)")
+        db.Exec("INSERT INTO T0SVC01 (DB_SVS_KBN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_INP_KBN, DB_UNITAGE) VALUES ('3', '71', '2222', '20060401', '99999999', '0', 500)")
 
         Assert.False(master.IsExistsServiceMaster("71", "1111"))
         Assert.True(master.IsExistsServiceMaster("71", "2222"))
@@ -176,8 +165,8 @@ Public Class ServiceMasterTest
     <Fact>
     Public Sub SampleServicesAreFoundByItemAndByAllowanceCategory()
         Const columns As String = "INSERT INTO T0SVC02 (DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_UNITAGETYPE, DB_SYOGUKSN, DB_RIYOUTEIINTYPE) VALUES (?, ?, ?, ?, ?, ?, ?)"
-        Exec(columns, "63", "6269", "20240601", "99999999", "08", "9", "1")
-        Exec(columns, "63", "6268", "20190401", "20240531", "08", "2", "")
+        db.Exec(columns, "63", "6269", "20240601", "99999999", "08", "9", "1")
+        db.Exec(columns, "63", "6268", "20190401", "20240531", "08", "2", "")
 
         Dim all As IList = EnterpriseServiceMaster.GetInstance().FindAllSampleService()
         Assert.Contains("63-6268,63-6269", Keys(all))
@@ -220,11 +209,11 @@ Public Class ServiceMasterTest
     <Fact>
     Public Sub UnsentClaimLinesOfAServiceInAPeriodAreRead()
         Const columns As String = "INSERT INTO T3SKM01 VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
-        Exec(columns, "1310000001", "事業所A", "202404", "18", "様式第二", "山田太郎", "11", "1111", "0", "0")
-        Exec(columns, "1310000001", "事業所A", "202405", "18", "様式第二", "佐藤花子", "11", "1111", "0", "1")
-        Exec(columns, "1310000001", "事業所A", "202403", "18", "様式第二", "鈴木一郎", "11", "1111", "0", "0")
-        Exec(columns, "1310000001", "事業所A", "202404", "18", "様式第二", "田中次郎", "11", "2222", "0", "0")
-        Exec(columns, "1310000002", "事業所B", "202404", "27", "様式第二の三", "高橋三郎", "11", "1111", "1", "0")
+        db.Exec(columns, "1310000001", "事業所A", "202404", "18", "様式第二", "山田太郎", "11", "1111", "0", "0")
+        db.Exec(columns, "1310000001", "事業所A", "202405", "18", "様式第二", "佐藤花子", "11", "1111", "0", "1")
+        db.Exec(columns, "1310000001", "事業所A", "202403", "18", "様式第二", "鈴木一郎", "11", "1111", "0", "0")
+        db.Exec(columns, "1310000001", "事業所A", "202404", "18", "様式第二", "田中次郎", "11", "2222", "0", "0")
+        db.Exec(columns, "1310000002", "事業所B", "202404", "27", "様式第二の三", "高橋三郎", "11", "1111", "1", "0")
 
         Dim condition As New ServiceCondition()
         condition.SetServiceKindCode("11")
@@ -247,13 +236,13 @@ Public Class ServiceMasterTest
         Assert.False(master.IsLoadedForTry())
         Assert.False(master.IsSeikiMasterTorigomi())
 
-        Exec("UPDATE T0VER01 SET DB_VER_BAN = ?, DB_VER_YMD = ? WHERE DB_OBJ_IDX = 'SERVICEMASTER' AND DB_OBJ_KBN = ?", "1.0", "20240315", "9")
+        db.Exec("UPDATE T0VER01 SET DB_VER_BAN = ?, DB_VER_YMD = ? WHERE DB_OBJ_IDX = 'SERVICEMASTER' AND DB_OBJ_KBN = ?", "1.0", "20240315", "9")
         Dim ttkymd As String = Nothing
         Assert.True(master.IsLoadedForTry2(ttkymd))
         Assert.Equal("20240315", ttkymd)
         Assert.False(master.IsLoaded())
 
-        Exec("UPDATE T0VER01 SET DB_VER_BAN = ?, DB_VER_YMD = ? WHERE DB_OBJ_IDX = 'SERVICEMASTER' AND DB_OBJ_KBN = ?", "2.0", "20240401", "1")
+        db.Exec("UPDATE T0VER01 SET DB_VER_BAN = ?, DB_VER_YMD = ? WHERE DB_OBJ_IDX = 'SERVICEMASTER' AND DB_OBJ_KBN = ?", "2.0", "20240401", "1")
         Assert.True(master.IsLoaded())
         Assert.Equal("20240401", master.GetLoadedDate())
 
@@ -275,8 +264,8 @@ Public Class ServiceMasterTest
         Assert.Equal(1, master.GetCareServiceMaster(ServiceType.CARE).Count)
         Assert.Throws(Of BusinessException)(Function() master.GetCareService("11", "1111", "20240501"))
 
-        Exec("DROP TABLE T0SVC01")
-        Exec("DROP TABLE T0COD01")
+        db.Exec("DROP TABLE T0SVC01")
+        db.Exec("DROP TABLE T0COD01")
         Dim failed As BusinessException = Assert.Throws(Of BusinessException)(Function() master.GetCareServiceMaster(ServiceType.CARE))
         Assert.Contains("マスタを取得できませんでした", failed.Message)
         Assert.Throws(Of BusinessException)(Function() CodeNameMaster.GetInstance().GetCalcUnits())
