@@ -31,7 +31,7 @@ Public Class ViewAndCloseTest
         Dim opened As String = Path.Combine(bin, "opened")
         Directory.CreateDirectory(bin)
         File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & opened & ".tmp"" && mv """ & opened & ".tmp"" """ & opened & """" & vbLf)
-        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
+        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit(10000)
         Dim searchPath As String = Environment.GetEnvironmentVariable("PATH")
         Environment.SetEnvironmentVariable("PATH", bin & Path.PathSeparator & searchPath)
         Try
