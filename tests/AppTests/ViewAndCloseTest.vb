@@ -27,7 +27,7 @@ Public Class ViewAndCloseTest
     <Fact>
     Public Sub ManualOpensFromTheHelpMenu()
         ' Off Windows the page is handed to xdg-open: one on the PATH here records what it gets.
-        Dim bin As String = Path.Combine(Path.GetTempPath(), "kaigo-xdg-" & Guid.NewGuid().ToString("N"))
+        Dim bin As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "xdg-" & Guid.NewGuid().ToString("N"))
         Dim opened As String = Path.Combine(bin, "opened")
         Directory.CreateDirectory(bin)
         File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & opened & ".tmp"" && mv """ & opened & ".tmp"" """ & opened & """" & vbLf)
