@@ -181,6 +181,10 @@ Public MustInherit Class ScreenTest
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()
         Next
+        ' Mono's System.Drawing crashes now and then when finalizers free fonts and images beside a
+        ' working screen: the closed screens' objects are finalized here, while no screen works.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         database.Dispose()
     End Sub
 

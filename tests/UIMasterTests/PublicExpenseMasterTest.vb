@@ -32,6 +32,9 @@ Public Class PublicExpenseMasterTest
     Public Sub Dispose() Implements IDisposable.Dispose
         If Not form.IsDisposed Then form.Dispose()
         timer.Dispose()
+        ' As in AppTests' ScreenTest: the closed screen's fonts and images are finalized while no screen works.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         db.Dispose()
     End Sub
 
