@@ -181,13 +181,13 @@ Public Class RegisterServiceTest
         SelectTab(screen, "CareService")
         Answer(Sub() screen.btn_Right.PerformClick(), DialogResult.OK)
         ' No keeps the edited row selected and in edit; another cell of that row asks nothing.
-        Assert.StartsWith("[QKC002]", Assert.Single(Answer(Sub() ClickRow(screen, 1), DialogResult.No)))
-        Assert.Empty(Answer(Sub() ClickRow(screen, 0), DialogResult.No))
+        Assert.StartsWith("[QKC002]", Assert.Single(Answer(Sub() ClickRow(screen.spr_List, 1), DialogResult.No)))
+        Assert.Empty(Answer(Sub() ClickRow(screen.spr_List, 0), DialogResult.No))
         Assert.Equal(0, screen.spr_List.SelectedRows(0).Index)
         Assert.True(screen.btn_Left.Enabled)
         Assert.False(screen.tlb_btn_Delete.Enabled)
         ' Yes ends the edit on the row picked.
-        Assert.StartsWith("[QKC002]", Assert.Single(Answer(Sub() ClickRow(screen, 1), DialogResult.Yes)))
+        Assert.StartsWith("[QKC002]", Assert.Single(Answer(Sub() ClickRow(screen.spr_List, 1), DialogResult.Yes)))
         Assert.Equal(1, screen.spr_List.SelectedRows(0).Index)
         Assert.False(screen.btn_Left.Enabled)
         Assert.True(screen.tlb_btn_Delete.Enabled)

@@ -80,15 +80,6 @@ Public MustInherit Class ScreenTest
             .Invoke(screen.tlb_Menu, New Object() {New ToolBarButtonClickEventArgs(screen.tlb_Menu.Buttons(index))})
     End Sub
 
-    ''' <summary>Clicks a list row (its second cell) as the mouse does: the list takes the focus, then the press.</summary>
-    Protected Shared Sub ClickRow(ByVal screen As ServiceMasterControl, ByVal row As Integer)
-        screen.ActiveControl = screen.spr_List
-        Dim cell As Drawing.Rectangle = screen.spr_List.GetCellDisplayRectangle(1, row, False)
-        GetType(DataGridView).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(screen.spr_List, New Object() {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y + 2, 0)})
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>Selects the tab whose Tag is given and returns its register control.</summary>
     Protected Shared Function SelectTab(ByVal screen As ServiceMasterControl, ByVal tag As String) As Control
         For Each page As TabPage In screen.tab_Service.TabPages

@@ -80,14 +80,9 @@ Public Class PublicExpenseMasterTest
         list.CurrentCell = list.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(column).Value) = code).Cells(0)
     End Sub
 
-    ''' <summary>一覧の行（2 列目のセル）をマウスと同じようにクリックする（一覧にフォーカスが移ってから押下）</summary>
+    ''' <summary>一覧の法別番号の行をマウスと同じようにクリックする</summary>
     Private Sub ClickRow(ByVal law As String)
-        Dim list As DataGridView = Grid()
-        form.ActiveControl = list
-        Dim cell As Drawing.Rectangle = list.GetCellDisplayRectangle(1, list.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(1).Value) = law).Index, False)
-        GetType(DataGridView).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(list, New Object() {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y + 2, 0)})
-        Application.DoEvents()
+        GridClick.ClickRow(Grid(), Grid().Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(1).Value) = law).Index)
     End Sub
 
     Private Sub Click(ByVal button As String)
