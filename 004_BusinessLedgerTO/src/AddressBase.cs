@@ -136,7 +136,7 @@ namespace Business.Ledger.TO
         /// </summary>
         /// <returns>文字列</returns>
         /// -------------------------------------------------------
-        public String ToString()
+        public override String ToString()
         {
             System.Text.StringBuilder str = new System.Text.StringBuilder();
             // Each field goes on its own CRLF-terminated line, so the result always ends with a
