@@ -173,7 +173,7 @@ Public Class IdentificationNo
         Return Me.styleNo.GetHashCode Xor Me.startMonth.GetHashCode
     End Function
 
-    Public Overloads Function ToString() As String
+    Public Overrides Function ToString() As String
         Dim str As New System.Text.StringBuilder()
 
         ' Labels are padded with full-width spaces so the colons line up. Every line ends in CRLF,
