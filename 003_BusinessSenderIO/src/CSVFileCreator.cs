@@ -17,7 +17,7 @@ namespace Business.Sender.IO
         /// <summary>
         /// CSVファイルを生成する
         /// </summary>
-        /// <param name="claimYear">ClaimYearBasisTO</param>
+        /// <param name="claimYear">ClaimYear</param>
         /// <param name="dataList">dataList</param>
         /// <param name="path">path</param>
         /// <param name="fileName">fileName</param>
@@ -71,7 +71,7 @@ namespace Business.Sender.IO
         /// <summary>
         /// ヘッダーレコード文字列の作成
         /// </summary>
-        /// <param name="claimYear">ClaimYearBasisTO</param>
+        /// <param name="claimYear">ClaimYear</param>
         /// <param name="medium">medium</param>
         /// <param name="dataCount">dataCount</param>
         /// <remarks>ヘッダーレコードの文字列を作成する</remarks>
@@ -114,14 +114,14 @@ namespace Business.Sender.IO
         /// <summary>
         /// フォーマットの取得
         /// </summary>
-        /// <param name="claimYear">ClaimYearBasisTO</param>
+        /// <param name="claimYear">ClaimYear</param>
         /// <remarks>フォーマットを返却する</remarks>
         /// <returns>フォーマット</returns>
         private string GetFormat(ClaimYear claimYear)
         {
             string fmt;
-            // Each exchange identification number maps to a three-character format code; most keep
-            // the first three characters, while "7113" maps to "71R".
+            // Each exchange identification number maps to its own three-character format code:
+            // "7111" to "711", "8121" to "821", "71B1" to "71B" and "7113" to "71R".
             switch (claimYear.GetExchangeInfoIdentificationNo())
             {
                 case "7111":

@@ -193,9 +193,8 @@ Public Class ClaimDataDefinition
             Case Business.ControlMaster.TO.ClaimDataDefinition.ReexaminationCode '再審査の場合
                 Return Business.ControlMaster.TO.ClaimDataDefinition.ReexaminationName
 
-            ' The header code for this kind, 71R, is not the first three characters of 7113. The
-            ' other three are (7111→711, 8121→821, 71B1→71B), so header codes cannot be derived by
-            ' truncation.
+            ' The header codes (7111→711, 8121→821, 71B1→71B, 7113→71R) cannot be derived by
+            ' truncation: 8121 and 7113 do not keep their first three characters.
             Case Business.ControlMaster.TO.ClaimDataDefinition.EnterpriseCode '総合事業総合の場合
                 Return Business.ControlMaster.TO.ClaimDataDefinition.EnterpriseName
 
