@@ -7,7 +7,7 @@ Imports System.Data
 Public Interface IDivisionPayLimitMasterDAO
 
     ''' <summary>
-    ''' 開始年月を条件とし、該当する app_classification_limit_master レコードをすべて抽出する。
+    ''' 開始年月を条件とし、該当する T0LMT01 レコードをすべて抽出する。
     ''' </summary>
     ''' <param name="con">コネクション</param>
     ''' <param name="startMonth">開始年月</param>

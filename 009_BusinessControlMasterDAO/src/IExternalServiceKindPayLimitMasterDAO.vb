@@ -7,7 +7,7 @@ Imports System.Data
 Public Interface IExternalServiceKindPayLimitMasterDAO
 
     ''' <summary>
-    ''' 現在有効な app_service_kind_payment_limit_master レコードをすべて抽出する。
+    ''' 現在有効な T0LMT02 レコードをすべて抽出する。
     ''' </summary>
     ''' <param name="con">コネクション</param>
     ''' <returns>該当する他サービス種類毎支給限度額マスタのリスト</returns>

@@ -7,7 +7,7 @@ Imports System.Collections
 ''' </summary>
 Public Interface IIdentificationNoMasterDAO
     ''' <summary>
-    ''' app_identification_no_master テーブルのレコードをすべて抽出する
+    ''' T0SKB01 テーブルのレコードをすべて抽出する
     ''' </summary>
     ''' <param name="con">コネクション</param>
     ''' <returns>識別番号マスタのリスト</returns>

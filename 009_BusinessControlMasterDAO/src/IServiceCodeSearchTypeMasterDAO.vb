@@ -6,7 +6,7 @@ Imports System.Data
 ''' </summary>
 Public Interface IServiceCodeSearchTypeMasterDAO
     ''' <summary>
-    ''' 対象となる service_type_code_master レコードを抽出する。
+    ''' 対象となる T0SEL01 レコードを抽出する。
     ''' </summary>
     ''' <param name="con">コネクション</param>
     ''' <param name="codeKindNo">コード種類番号</param>

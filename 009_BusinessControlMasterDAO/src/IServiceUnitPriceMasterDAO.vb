@@ -6,7 +6,7 @@ Imports System.Data
 ''' </summary>
 Public Interface IServiceUnitPriceMasterDAO
     ''' <summary>
-    ''' 対象となる app_service_unit_price_master レコードを抽出する。
+    ''' 対象となる T0TNK01 レコードを抽出する。
     ''' </summary>
     ''' <param name="con">コネクション</param>
     ''' <param name="serviceYmm">サービス年月</param>
