@@ -730,8 +730,8 @@ Partial Public Class PublicExpenseMasterControl
         Dim publicExpense As Business.Master.TO.PublicExpense = _
             masterController.GetPublicExpense(lawNo, startMonth)
 
-        ' When IsDeletable is True, WKW021 is shown and nothing is deleted.
-        If publicExpense.IsDeletable Then
+        ' When IsUndeletable is True, WKW021 is shown and nothing is deleted.
+        If publicExpense.IsUndeletable Then
             '削除不可
             Call MessageBoxViewer.ShowDialog("WKW021")
             Exit Sub

@@ -169,7 +169,7 @@ Public Class PublicExpenseMasterTest
         Assert.Equal(95, saved.GetBenefitsRate())
         Assert.False(saved.IsBurden())
         Assert.Equal("999999", saved.GetEndMonth())
-        Assert.False(saved.IsDeletable())
+        Assert.False(saved.IsUndeletable())
         Assert.Equal("99", CStr(Grid().SelectedRows(0).Cells(1).Value))
     End Sub
 

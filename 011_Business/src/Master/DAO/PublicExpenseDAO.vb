@@ -180,7 +180,7 @@ Namespace Master.DAO
                 command.Parameters.Add(New OleDbParameter("DB_HNNFTN_KBN", ToKbn(publicExpense.IsBurden())))
                 command.Parameters.Add(New OleDbParameter("DB_SHOTNDK_KBN", ToKbn(publicExpense.IsOnlyLifeInsuranceWithPublicExpense())))
                 If isInsert Then
-                    command.Parameters.Add(New OleDbParameter("DB_SKJFK_KBN", ToKbn(publicExpense.IsDeletable())))
+                    command.Parameters.Add(New OleDbParameter("DB_SKJFK_KBN", ToKbn(publicExpense.IsUndeletable())))
                 End If
                 command.Parameters.Add(New OleDbParameter("DB_HBT_BAN", publicExpense.GetLawNo()))
                 command.Parameters.Add(New OleDbParameter("DB_TKYSTA_YMM", publicExpense.GetStartMonth()))
@@ -262,7 +262,7 @@ Namespace Master.DAO
             publicExpense.SetBenefitsRate(Global.DAO.DBUtil.ToShort(reader("DB_KYF_PER")))
             publicExpense.SetBurden(IsOn(reader("DB_HNNFTN_KBN")))
             publicExpense.SetOnlyLifeInsuranceWithPublicExpense(IsOn(reader("DB_SHOTNDK_KBN")))
-            publicExpense.SetDeletable(IsOn(reader("DB_SKJFK_KBN")))
+            publicExpense.SetUndeletable(IsOn(reader("DB_SKJFK_KBN")))
             Return publicExpense
         End Function
 

@@ -23,7 +23,7 @@ Namespace Master.TO
         ''' <summary>生保単独のみ公費併用</summary>
         Private onlyLifeInsuranceWithPublicExpense As Boolean
         ''' <summary>削除不可（あらかじめ登録されている公費）</summary>
-        Private deletable As Boolean
+        Private undeletable As Boolean
         ''' <summary>公費適用サービス種類（PublicExpenseService の一覧、追加順）</summary>
         Private publicExpenseServices As IList = New ArrayList()
 
@@ -76,8 +76,8 @@ Namespace Master.TO
         ''' 削除不可フラグを取得します。
         ''' </summary>
         ''' <returns>True：あらかじめ登録されている公費で、削除できない（画面はこのとき WKW021 を出す）</returns>
-        Public Function IsDeletable() As Boolean
-            Return Me.deletable
+        Public Function IsUndeletable() As Boolean
+            Return Me.undeletable
         End Function
 
         ''' <summary>公費適用サービス種類の一覧を取得します（Nothing にはならない）。</summary>
@@ -131,8 +131,8 @@ Namespace Master.TO
         End Sub
 
         ''' <summary>削除不可フラグを設定します（True：削除できない）。</summary>
-        Public Sub SetDeletable(ByVal deletable As Boolean)
-            Me.deletable = deletable
+        Public Sub SetUndeletable(ByVal undeletable As Boolean)
+            Me.undeletable = undeletable
         End Sub
 
         ''' <summary>公費適用サービス種類を末尾に追加します。</summary>
