@@ -165,8 +165,8 @@ namespace Business.Sender.IO
         {
             StringBuilder controlData = new StringBuilder();
             controlData.Append(CSVUtil.ToCSVNonDoubleQuart("2"));
-            // The sequence number is written through the zero-padding variant, the same one used
-            // for counts in the header and end record.
+            // The sequence number is written as a plain unquoted integer (no zero padding), like
+            // the counts in the header and end record.
             controlData.Append(CSVUtil.ToCSVNonDoubleQuartZero(seq));
             controlData.Append(data);
             controlData.Append("\r\n");

@@ -175,11 +175,11 @@ namespace Business.Sender.IO
         }
 
         /// <summary>
-        /// ログインした保険者の番号からデータ送信の作業フォルダ名を取得
+        /// ログインした事業所の番号からデータ送信の作業フォルダ名を取得
         /// </summary>
         /// <returns>"KJ"、番号の先頭2桁、番号を連結した文字列</returns>
         /// <remarks>
-        /// ログイン中の保険者の番号が3文字以上の場合は先頭2桁を取り出し、
+        /// ログイン中の事業所の番号が3文字以上の場合は先頭2桁を取り出し、
         /// "KJ"と先頭2桁と番号を結合した文字列を返却
         /// </remarks>
         private static string GetDataSendOfficeNoInternet()

@@ -349,14 +349,14 @@ namespace Business.Ledger.MInsurance {
                     // Removing the newer row reopens the remaining one: the end month is set back
                     // to the open-ended value 999999, which must be kept on the insurer and on
                     // every area price.
-                    newInsurance.SetEndMonth("999999");
+                    newInsurance.SetEndMonth(DateUtil.GetMaxDominicalMonth());
 
                     IList ip = newInsurance.GetInsuranceAreaPriceList();
                     if (ip != null && ip.Count != 0)
                     {
                         foreach (InsuranceDistrictCost idc in ip)
                         {
-                            idc.SetEndMonth("999999");
+                            idc.SetEndMonth(DateUtil.GetMaxDominicalMonth());
                         }
                     }
 

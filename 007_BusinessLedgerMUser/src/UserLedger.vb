@@ -163,7 +163,7 @@ Public Class UserLedger
         Try
             Dim userLedgerDAO As IUserLedgerDAO = UserLedgerDAOFactory.GetUserLedgerDAO()
 
-            ' GetCompleteUser runs nine queries on this one connection: the user row first,
+            ' GetCompleteUser runs eight queries on this one connection: the user row first,
             ' then seven related lookups.
             Return GetCompleteUser(con, userLedgerDAO, insuredNo, insuranceNo)
         Catch ex As Global.DAO.EntityNotFoundException
@@ -429,7 +429,7 @@ Public Class UserLedger
     End Function
 
     ''' <summary>
-    ''' 指定保険者に所属する利用者数を返す.
+    ''' 住所地特例（T2RYS08）の保険者番号（DB_SSZPWI_BAN）が指定保険者番号である利用者数を返す.
     ''' </summary>
     ''' <returns>利用者数.</returns>
     Public Function GetUserAdressCount(ByVal insuranceNo As String) As Integer

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 区分別支給限度管理マスタを保持するクラス
+''' 外部サービス種類別支給限度額マスタを保持するクラス
 ''' </summary>
 ''' <remarks></remarks>
 Public Class ExternalServiceKindPayLimit

@@ -25,7 +25,7 @@ Public Class IdentificationNo
     ''' <summary> 様式名称３ </summary>
     Private styleSubName As String = String.Empty
 
-    ''' <summary> 様式名称３ </summary>
+    ''' <summary> 様式名称３の１（DB_YSKNAM3_1XX_KNJ） </summary>
     Private styleSubName2 As String = String.Empty
 
     ''' <summary>様式番号を取得するメソッド</summary>
@@ -77,8 +77,8 @@ Public Class IdentificationNo
         Return styleSubName
     End Function
 
-    ''' <summary>様式名称３を取得するメソッド</summary>
-    ''' <returns>styleSubName</returns>
+    ''' <summary>様式名称３の１を取得するメソッド</summary>
+    ''' <returns>styleSubName2</returns>
     ''' <remarks></remarks>
     Public Function GetStyleSubName2() As String
         Return styleSubName2
@@ -133,8 +133,8 @@ Public Class IdentificationNo
         Me.styleSubName = subName
     End Sub
 
-    ''' <summary> 様式名称３をセットするメソッド </summary>
-    ''' <param name="subName">様式名称３</param>
+    ''' <summary> 様式名称３の１をセットするメソッド </summary>
+    ''' <param name="subName">様式名称３の１</param>
     ''' <remarks></remarks>
     Public Sub SetStyleSubName2(subName As String)
         Me.styleSubName2 = subName

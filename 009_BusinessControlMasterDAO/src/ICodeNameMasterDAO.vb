@@ -22,7 +22,7 @@ Public Interface ICodeNameMasterDAO
     Function FindByType(ByRef con As IDbConnection, ByVal type As String, ByVal serviceYM As String) As IList
 
     ''' <summary>
-    ''' コード種別と順位を指定してコード種別一件を検索する
+    ''' コード種別を指定し、該当するコード名称を順位（DB_IDX_SEQ）の順に検索する
     ''' </summary>
     ''' <param name="type">コード種別</param>
     ''' <returns>該当するコード種別のリスト</returns>

@@ -2,7 +2,7 @@ Imports System.Data
 
 ''' <summary>
 ''' Lookups in the classification payment limit master. Start months are passed as strings.
-''' FindRecentStartMonth returns only the year-month values, not full records.
+''' FindRecentStartMonth returns the full records whose start month is the latest one in the table.
 ''' </summary>
 Public Interface IDivisionPayLimitMasterDAO
 
@@ -22,10 +22,10 @@ Public Interface IDivisionPayLimitMasterDAO
     Function FindRecentDivisionPayLimit(ByRef con As IDbConnection) As IList
 
     ''' <summary>
-    ''' 現在有効な区分支給限度額マスタの開始年月一覧を取得する
+    ''' 開始年月が最新の区分支給限度額マスタのレコードをすべて取得する
     ''' </summary>
     ''' <param name="con">コネクション</param>
-    ''' <returns>現在有効な区分支給限度額マスタの開始年月一覧(年月のみ)</returns>
+    ''' <returns>最新の開始年月の区分支給限度額マスタのリスト(レコード全体)</returns>
     Function FindRecentStartMonth(ByRef con As IDbConnection) As IList
 
 End Interface

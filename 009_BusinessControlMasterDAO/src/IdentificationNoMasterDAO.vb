@@ -8,7 +8,7 @@ Imports DAO
 
 
 ''' <summary>
-''' 市町村別保険者マスタDAO
+''' 識別番号マスタDAO
 ''' </summary>
 ''' <remarks></remarks>
 Public Class IdentificationNoMasterDAO
@@ -49,10 +49,10 @@ Public Class IdentificationNoMasterDAO
 
 
     ''' <summary>
-    ''' 市町村別保険者マスタを全件検索する
+    ''' 識別番号マスタを全件検索する
     ''' </summary>
     ''' <param name="con">データベースコネクション</param>
-    ''' <returns>市町村別保険者TOのリスト</returns>
+    ''' <returns>識別番号TOのリスト</returns>
     ''' <remarks></remarks>
     Public Function FindAllIdentificationNo(ByRef con As IDbConnection) As IList Implements IIdentificationNoMasterDAO.FindAllIdentificationNo
 
@@ -83,9 +83,9 @@ Public Class IdentificationNoMasterDAO
     End Function
 
     ''' <summary>
-    ''' 市町村別保険者マスタ検索SQL生成メソッド
+    ''' 識別番号マスタ検索SQL生成メソッド
     ''' </summary>
-    ''' <returns>市町村別保険者マスタ検索SQL</returns>
+    ''' <returns>識別番号マスタ検索SQL</returns>
     ''' <remarks></remarks>
     Private Function CreateFindAllIdentificationNoSql() As String
 
@@ -99,10 +99,10 @@ Public Class IdentificationNoMasterDAO
     End Function
 
     ''' <summary>
-    ''' 市町村別保険者TOオブジェクトの生成を行う
+    ''' 識別番号TOオブジェクトの生成を行う
     ''' </summary>
     ''' <param name="dataReader">検索行</param>
-    ''' <returns>市町村別保険者オブジェクト</returns>
+    ''' <returns>識別番号オブジェクト</returns>
     ''' <remarks></remarks>
     Private Function AssembleIdentificationNo(ByVal dataReader As IDataReader) As IdentificationNo
 

@@ -60,8 +60,8 @@ Public Class VersionManageMasterDAO
                 result.SetObjectID(objectID)
                 result.SetObjectType(objectType)
                 result.SetVersionNo(Global.DAO.DBUtil.ToStr(reader("DB_VER_BAN")))
-                result.SetVersionDate(Global.DAO.DBUtil.ToStr(reader("DB_VER_YMD")).ToString)
-                result.SetDataDate(Global.DAO.DBUtil.ToStr(reader("DB_DAT_YMD")).ToString)
+                result.SetVersionDate(Global.DAO.DBUtil.ToStr(reader("DB_VER_YMD")))
+                result.SetDataDate(Global.DAO.DBUtil.ToStr(reader("DB_DAT_YMD")))
                 reader.Close()
                 Return result
             Else
@@ -199,8 +199,8 @@ Public Class VersionManageMasterDAO
         result.SetObjectID(CStr(dataReader("DB_OBJ_IDX")))
         result.SetObjectType(CStr(dataReader("DB_OBJ_KBN")))
         result.SetVersionNo(Global.DAO.DBUtil.ToStr(dataReader("DB_VER_BAN")))
-        result.SetVersionDate(Global.DAO.DBUtil.ToStr(dataReader("DB_VER_YMD")).ToString)
-        result.SetDataDate(Global.DAO.DBUtil.ToStr(dataReader("DB_DAT_YMD")).ToString)
+        result.SetVersionDate(Global.DAO.DBUtil.ToStr(dataReader("DB_VER_YMD")))
+        result.SetDataDate(Global.DAO.DBUtil.ToStr(dataReader("DB_DAT_YMD")))
 
         Return result
 

@@ -38,6 +38,6 @@ Public Interface IInsuranceLedgerDAO
     Function GetInsuranceCount(ByRef con As IDbConnection) As Integer
     Function FindInsuranceAreaPriceForUpdate(ByRef tx As IDbTransaction, ByVal insuranceNo As String, startMonth As String) As IList
     Function FindInsuranceAreaPrice(ByRef con As IDbConnection, ByVal insuranceNo As String) As IList
-    Function FindInsuranceMaxAreaPrice(ByRef con As IDbConnection, ByVal insuranceNo As String, startYM As String) As IList
+    Function FindInsuranceMaxAreaPrice(ByRef con As IDbConnection, ByVal chiikiKubun As String, startYM As String) As IList
     Sub UpdateOldInsurance(ByRef tx As IDbTransaction, ByVal insurance As Insurance, ByVal updatableInsurance As Insurance)
 End Interface

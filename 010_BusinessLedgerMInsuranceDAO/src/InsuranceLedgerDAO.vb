@@ -149,7 +149,6 @@ Public Class InsuranceLedgerDAO
             ' number and start month. All three statements share tx, so a failure in any of
             ' them can be rolled back together.
             command.ExecuteNonQuery()
-            Dim iInsurance As IList = insurance.GetInsuranceServices()
             DeleteInsuranceServices(tx, insurance.GetInsuranceNo(), insurance.GetStartMonth())
             DeleteInsuranceAreaPrice(tx, insurance.GetInsuranceNo(), insurance.GetStartMonth())
         Catch oleEx As OleDbException
@@ -199,15 +198,15 @@ Public Class InsuranceLedgerDAO
             command.CommandText = strSql
             command.Connection = con
 
-            Dim ppInfos As IList = New ArrayList()
+            Dim insurances As IList = New ArrayList()
             Dim dataReader As IDataReader = command.ExecuteReader()
             While dataReader.Read()
-                Dim ppInfoTO As Insurance = AssembleInsurance(dataReader)
-                ppInfos.Add(ppInfoTO)
+                Dim insurance As Insurance = AssembleInsurance(dataReader)
+                insurances.Add(insurance)
             End While
             dataReader.Close()
 
-            Return ppInfos
+            Return insurances
         Catch oleEx As OleDbException
             LogUtil.WriteLog(oleEx, strSql, Nothing)
             Throw New DAOException(UIMessageResource.GetInstance().GetUIMessage("EKD002").GetMessage(), oleEx)
@@ -495,8 +494,9 @@ Public Class InsuranceLedgerDAO
             iDataReader = cmd.ExecuteReader(CommandBehavior.SingleResult)
             While iDataReader.Read()
                 ' One payroll type code can serve several service kinds. The row read here
-                ' becomes one entry, while the later queries turn their single row into three
-                ' or six entries that carry the same DB_JKHWI_KBN value.
+                ' becomes one entry, as do the A043 (A5) and A047 (AF) rows; each A044 and A045
+                ' row becomes three entries (A2-A4, A6-A8) and each A046 row six (A9-AE), all
+                ' carrying the same DB_JKHWI_KBN value.
                 iDistrictCosts = AssembleInsuranceMaxAreaPrice(iDataReader, "A1")
                 iOutList.Add(iDistrictCosts)
             End While
@@ -1462,18 +1462,17 @@ Public Class InsuranceLedgerDAO
     ''' <param name="command">NGNdl</param>
     ''' <param name="startYM">Jn</param>
     Private Sub SetFindInsuranceMaxAreaPrice(ByRef command As IDbCommand, ByVal chiikiKubun As String, ByVal codeKbn As String, ByVal startYM As String)
-        Dim yyyymm As String = startYM
         ' The SQL has eight positional markers. The inner query takes district, month, month
         ' and code kind, and the outer query takes the same four again. OleDb binds '?'
         ' markers by position and ignores the parameter names, so the repeated names do no
         ' harm. The order of these Add calls must still match the SQL exactly.
         command.Parameters.Add(New OleDbParameter("DB_TIK_KBN", chiikiKubun))
-        command.Parameters.Add(New OleDbParameter("DB_TKYSTA_YMM", yyyymm))
-        command.Parameters.Add(New OleDbParameter("DB_TKYEND_YMM", yyyymm))
+        command.Parameters.Add(New OleDbParameter("DB_TKYSTA_YMM", startYM))
+        command.Parameters.Add(New OleDbParameter("DB_TKYEND_YMM", startYM))
         command.Parameters.Add(New OleDbParameter("DB_COD1XX_KBN", codeKbn))
         command.Parameters.Add(New OleDbParameter("DB_TIK_KBN", chiikiKubun))
-        command.Parameters.Add(New OleDbParameter("DB_TKYSTA_YMM", yyyymm))
-        command.Parameters.Add(New OleDbParameter("DB_TKYEND_YMM", yyyymm))
+        command.Parameters.Add(New OleDbParameter("DB_TKYSTA_YMM", startYM))
+        command.Parameters.Add(New OleDbParameter("DB_TKYEND_YMM", startYM))
         command.Parameters.Add(New OleDbParameter("DB_COD1XX_KBN", codeKbn))
     End Sub
 

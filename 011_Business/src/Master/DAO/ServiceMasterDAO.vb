@@ -21,9 +21,9 @@ Namespace Master.DAO
             Enterprise
         End Enum
 
-        ''' <summary>介護サービスの列の並び（キーの後）</summary>
+        ''' <summary>介護サービスの INSERT で値の列より前に並べる列（キー、適用終了年月日、入力区分）</summary>
         Private Const CareKeyColumns As String = "DB_SVS_KBN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_INP_KBN"
-        ''' <summary>総合事業のサービスの列の並び（キーの後）</summary>
+        ''' <summary>総合事業のサービスの INSERT で値の列より前に並べる列（キーと適用終了年月日）</summary>
         Private Const EnterpriseKeyColumns As String = "DB_PWI_BAN, DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD"
 
         ''' <summary>三つのサービスの表に共通の列。値の並びは ServiceValues と同じ。</summary>

@@ -1,6 +1,6 @@
 Namespace Ledger.MInsurance.TO
 	''' <summary>
-	''' 被保険者番号が無効な場合にスローされます。
+	''' 保険者番号が無効な場合にスローされます。
 	''' </summary>
 	Public Class InvalidInsuranceNoException
 		Inherits Exception
