@@ -564,17 +564,17 @@ Partial Public Class PublicExpenseMasterControl
 
             ' 優先と法別番号の関連チェック
             For row As Integer = 0 To Me.spr_PublicExpenseList.RowCount - 1
-                Dim PressPriority As String = Me.spr_PublicExpenseList.Rows(row).Cells(0).Value.ToString
-                Dim pressLawNo As String = Me.spr_PublicExpenseList.Rows(row).Cells(1).Value.ToString
-                If PressPriority.Equals(Me.inm_Yuusen.Text) Then
-                    CheckCorrelation(Me.inm_Yuusen, Me.ied_HoubetsuNo, pressLawNo)
+                Dim rowPriority As String = Me.spr_PublicExpenseList.Rows(row).Cells(0).Value.ToString
+                Dim rowLawNo As String = Me.spr_PublicExpenseList.Rows(row).Cells(1).Value.ToString
+                If rowPriority.Equals(Me.inm_Yuusen.Text) Then
+                    CheckCorrelation(Me.inm_Yuusen, Me.ied_HoubetsuNo, rowLawNo)
                 End If
             Next
             '法別番号と優先の関連チェック
             For row As Integer = 0 To Me.spr_PublicExpenseList.RowCount - 1
-                Dim PressPriority As String = Me.spr_PublicExpenseList.Rows(row).Cells(0).Value.ToString
+                Dim rowPriority As String = Me.spr_PublicExpenseList.Rows(row).Cells(0).Value.ToString
                 If Me.spr_PublicExpenseList.Rows(row).Cells(1).Value.ToString.Equals(Me.ied_HoubetsuNo.Text) Then
-                    CheckCorrelation(Me.ied_HoubetsuNo, Me.inm_Yuusen, PressPriority)
+                    CheckCorrelation(Me.ied_HoubetsuNo, Me.inm_Yuusen, rowPriority)
                 End If
             Next
 
@@ -853,7 +853,7 @@ Partial Public Class PublicExpenseMasterControl
         UIDataValidator.CheckUnicodeCharacterInclude2(sender)
     End Sub
 
-    Private Sub PublicExPublicExpenseList_DoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles spr_PublicExpenseList.CellDoubleClick
+    Private Sub spr_PublicExpenseList_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles spr_PublicExpenseList.CellDoubleClick
         ' Row index -1 is the header row.
         If e.RowIndex <> -1 Then
             Me.spr_PublicExpenseList.Rows(e.RowIndex).Cells(0).Selected = True

@@ -161,7 +161,7 @@ Public Class PublicExpenseServiceKindForm
                     spr_ServiceList.Rows(i).DefaultCellStyle.BackColor = System.Drawing.Color.White
                 End If
             Next
-            '削除後、最後の行を選択する
+            '削除後、同じ位置の行（末尾を削除した場合は一つ前の行）を選択する
             If spr_SelectionList.Rows.Count > 0 Then
                 ' Keeps the cursor near the removed row. With 3 rows, removing index 2 leaves 2
                 ' rows, so index 1 is selected. Removing index 0 selects the new row 0.
@@ -209,7 +209,7 @@ Public Class PublicExpenseServiceKindForm
     ''' <param name="e">EventArgs</param>
     ''' <remarks></remarks>
     Private Sub btn_Cancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_Cancel.Click
-        'CellClickイベントを解除する
+        'SelectionChangedイベントを解除する
         RemoveHandler Me.spr_SelectionList.SelectionChanged, AddressOf Me.spr_SelectionList_SelectionChanged
         ' Handlers are detached while the grids are refilled, so the restore does not drive the
         ' button logic. They are attached again after Close so a later ShowDialog on this instance
@@ -227,7 +227,7 @@ Public Class PublicExpenseServiceKindForm
         End If
         editting = False '編集を行ったかをチェックするフラグを初期化
         Me.Close()
-        'CellClickイベントを追加する
+        'SelectionChangedイベントを追加する
         AddHandler Me.spr_SelectionList.SelectionChanged, AddressOf Me.spr_SelectionList_SelectionChanged
         AddHandler Me.spr_ServiceList.SelectionChanged, AddressOf Me.spr_ServiceList_SelectionChanged
     End Sub
@@ -235,7 +235,7 @@ Public Class PublicExpenseServiceKindForm
     ''' <summary>
     ''' デフォルト表示状態にする。
     ''' </summary>
-    ''' <remarks>ボタンはOK、追加、削除を使用不可にする。</remarks>
+    ''' <remarks>追加・削除ボタンを使用不可にし、OKボタンは選択一覧に行がある場合のみ使用可にする。</remarks>
     Private Sub SetDefaultMode()
         btn_Right.Enabled = False
         btn_Left.Enabled = False
@@ -396,7 +396,7 @@ Public Class PublicExpenseServiceKindForm
     ''' <param name="index"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Private Function IsRecentService(ByVal index As Integer) As Boolean
+    Private Function IsChosenServiceKind(ByVal index As Integer) As Boolean
         ' Cells(0) is the code column in both grids. Returning True means the kind is already
         ' chosen, which keeps duplicates out.
         Dim selectedServiceKind As String = spr_ServiceList.Rows(index).Cells(0).Value.ToString()
@@ -421,7 +421,7 @@ Public Class PublicExpenseServiceKindForm
             spr_ServiceList.Rows(e.RowIndex).Cells(0).Selected = True '選択
             ' A double-click adds the kind only if it is not chosen yet. Otherwise it just leaves
             ' add disabled.
-            If Me.IsRecentService(e.RowIndex) Then
+            If Me.IsChosenServiceKind(e.RowIndex) Then
                 btn_Right.Enabled = False
             Else
                 btn_Right.Enabled = True
@@ -455,7 +455,7 @@ Public Class PublicExpenseServiceKindForm
                 btn_Right.Enabled = True '追加を可能にする
                 btn_Left.Enabled = False '削除を不可にする
                 Dim index As Integer = spr_ServiceList.SelectedRows(0).Index
-                If Me.IsRecentService(index) Then
+                If Me.IsChosenServiceKind(index) Then
                     btn_Right.Enabled = False
                 Else
                     btn_Right.Enabled = True

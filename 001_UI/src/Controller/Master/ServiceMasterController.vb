@@ -239,7 +239,7 @@ Public Class ServiceMasterController
     End Function
 
     ''' <summary>
-    ''' 全ての対照と正規サービスマスタをデータベース上で正規化済に移行する
+    ''' 正規のサービスマスタの取込状態を控えに移し、正規を未取込にする
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub MoveSeikiMasterIntoHikae()
@@ -249,7 +249,7 @@ Public Class ServiceMasterController
     End Sub
 
     ''' <summary>
-    ''' 対照マスタをデータベース上で正規化済に移行する
+    ''' 控えの取込状態を正規に戻し、控えを空にする
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub MoveHikaeMasterIntoSeiki()
@@ -291,7 +291,7 @@ Public Class ServiceMasterController
     End Function
 
     ''' <summary>
-    ''' BLL.FindAllSampleServiceメソットを直接呼ぶだけ
+    ''' 初回だけBLL.FindAllSampleServiceを呼び、結果をキャッシュして返す
     ''' </summary>
     ''' <returns>全てSampleServiceのリスト</returns>
     ''' <remarks></remarks>
@@ -474,7 +474,7 @@ Public Class ServiceMasterController
 
         ' Any sample found with a non-empty kind code counts as use; the sample's dates are not
         ' checked here.
-        If GetSampleService(condition).GetServiceKindCode.ToString.Equals(String.Empty) Then
+        If GetSampleService(condition).GetServiceKindCode.Equals(String.Empty) Then
             result = False
         End If
 
@@ -731,17 +731,11 @@ Public Class ServiceMasterController
     ''' </summary>
     Public Function GetSampleServiceBySyoguksnKbn(ByVal enterpriseServiceInfo As Business.Master.TO.EnterpriseService) As Business.Master.TO.EnterpriseService
 
-        Dim service As EnterpriseService
-        service = Business.Master.ServiceMaster.GetInstance().FindSampleServiceBySyoguksnKbn(enterpriseServiceInfo)
-
-        Return service
+        Return Business.Master.ServiceMaster.GetInstance().FindSampleServiceBySyoguksnKbn(enterpriseServiceInfo)
     End Function
     Public Function GetSampleServiceBySyoguksnKbn(ByVal careService As Business.Master.TO.CareService) As Business.Master.TO.CareService
 
-        Dim service As CareService
-        service = Business.Master.ServiceMaster.GetInstance().FindSampleServiceBySyoguksnKbn(careService)
-
-        Return service
+        Return Business.Master.ServiceMaster.GetInstance().FindSampleServiceBySyoguksnKbn(careService)
     End Function
 
 End Class

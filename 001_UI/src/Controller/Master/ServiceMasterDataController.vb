@@ -246,7 +246,7 @@ Namespace Controller.Master
             ' revision month. The text must hold at least six characters, year then month, or
             ' Substring throws. A month equal to or after the revision month takes this first
             ' branch.
-            If service.GetStartDate().ToString().Substring(0, 6).CompareTo("202606") >= 0 Then
+            If service.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                 ' From the revision month on, "2", "7" and "8" map to new codes. "S" and "T" add
                 ' an item only in this branch.
                 If confSearch.GetSyoguksn().Equals("2") Then

@@ -61,7 +61,7 @@ Namespace UI.SCR
         ''' <param name="isNew">新規登録かどうか</param>
         ''' <param name="editting">更新かどうか</param>
         ''' <param name="isCopy">複写かどうか</param>
-        ''' <param name="dataModel">想定外人数データグリッド</param>
+        ''' <param name="dataModel">単位数マスタ一覧のグリッド</param>
         Sub CheckData(ByVal isNew As Boolean, ByVal editting As Boolean, ByVal isCopy As Boolean, ByVal dataModel As DataGridView)
 
         ''' <summary>

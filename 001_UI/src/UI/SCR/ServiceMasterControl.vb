@@ -21,7 +21,7 @@ Partial Public Class ServiceMasterControl
     '
     ' 作成日時 2011/11/1
     ' 
-    ' 修正履歴 2013/02/07 グレースケール対応にて記述を変更(詳細:ix01)
+    ' 修正履歴 2013/02/07 グレースケール対応にて記述を変更
 
 
     ''' <summary>オブザーバー（通知先）</summary>
@@ -120,7 +120,7 @@ Partial Public Class ServiceMasterControl
         ' here rather than in InitializeComponent. Size and location match the designer-placed
         ' controls.
         tab_SogojigyoServiceMinashi.Controls.Add(ctrl_SogojigyoServiceMinashi)
-        Me.ctrl_SogojigyoServiceMinashi.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(183, Byte), Integer))
+        Me.ctrl_SogojigyoServiceMinashi.BackColor = System.Drawing.Color.FromArgb(250, 240, 183)
         Me.ctrl_SogojigyoServiceMinashi.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.ctrl_SogojigyoServiceMinashi.Location = New System.Drawing.Point(0, 0)
         Me.ctrl_SogojigyoServiceMinashi.Name = "ctrl_SogojigyoServiceMinashi"
@@ -128,7 +128,7 @@ Partial Public Class ServiceMasterControl
         Me.ctrl_SogojigyoServiceMinashi.TabIndex = 0
 
         tab_SogojigyoServiceAlone.Controls.Add(ctrl_SogojigyoServiceAlone)
-        Me.ctrl_SogojigyoServiceAlone.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(183, Byte), Integer))
+        Me.ctrl_SogojigyoServiceAlone.BackColor = System.Drawing.Color.FromArgb(250, 240, 183)
         Me.ctrl_SogojigyoServiceAlone.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.ctrl_SogojigyoServiceAlone.Location = New System.Drawing.Point(0, 0)
         Me.ctrl_SogojigyoServiceAlone.Name = "ctrl_SogojigyoServiceAlone"
@@ -136,7 +136,7 @@ Partial Public Class ServiceMasterControl
         Me.ctrl_SogojigyoServiceAlone.TabIndex = 0
 
         tab_SogojigyoServiceFixed.Controls.Add(ctrl_SogojigyoServiceFixed)
-        Me.ctrl_SogojigyoServiceFixed.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(183, Byte), Integer))
+        Me.ctrl_SogojigyoServiceFixed.BackColor = System.Drawing.Color.FromArgb(250, 240, 183)
         Me.ctrl_SogojigyoServiceFixed.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.ctrl_SogojigyoServiceFixed.Location = New System.Drawing.Point(0, 0)
         Me.ctrl_SogojigyoServiceFixed.Name = "ctrl_SogojigyoServiceFixed"
@@ -241,9 +241,9 @@ Partial Public Class ServiceMasterControl
         regsiter.SetServiceKindData()
         ' Needs a selected row. The button is disabled whenever the list is empty.
         Dim selectedRowIndex As Integer = spr_List.SelectedRows(0).Index
-        Dim selectedServiceCodeItemCodeStartDate As String = spr_List.Rows(selectedRowIndex).Cells(0).Value.ToString()
-        Dim serviceKindCode As String = selectedServiceCodeItemCodeStartDate.Substring(0, 2)
-        Dim serviceItemCode As String = selectedServiceCodeItemCodeStartDate.Substring(3, 4)
+        Dim selectedKindItemCode As String = spr_List.Rows(selectedRowIndex).Cells(0).Value.ToString()
+        Dim serviceKindCode As String = selectedKindItemCode.Substring(0, 2)
+        Dim serviceItemCode As String = selectedKindItemCode.Substring(3, 4)
         Dim startDate As String = Util.DateUtil.ToDominicalDate(spr_List.Rows(selectedRowIndex).Cells(1).Value.ToString(), True)
         selectedServiceKindCode = serviceKindCode
         Try
@@ -253,7 +253,7 @@ Partial Public Class ServiceMasterControl
                 Dim searchCondition As New EnterpriseService()
                 ' Sogojigyo entries are keyed by insurance number and name as well as code and
                 ' start date. The insurance number comes from hidden cell 7.
-                searchCondition.SetInsuranceNo(spr_List.Rows(selectedRowIndex).Cells(7).Value.ToString())
+                searchCondition.SetInsuranceNo(spr_List.Rows(selectedRowIndex).Cells(SERVICE_HOKENNO).Value.ToString())
                 searchCondition.SetServiceKindCode(serviceKindCode)
                 searchCondition.SetServiceItemCode(serviceItemCode)
                 searchCondition.SetStartDate(startDate)
@@ -264,7 +264,7 @@ Partial Public Class ServiceMasterControl
                 ' another insurer.
                 Me.icmb_InsNo.Text = DirectCast(targetService, EnterpriseService).GetInsuranceNo()
                 Me.icmb_InsNo.Enabled = False
-                Me.lbl_InsNo.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_InsNo.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_InsNo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                 btn_Clear.Enabled = True
                 btn_Kakutei.Enabled = False
@@ -401,9 +401,9 @@ Partial Public Class ServiceMasterControl
             End If
             ' Reads the index only after the count check, because SelectedRows can be empty while
             ' rows exist.
-            Dim selectedserviceKind As Integer = spr_List.SelectedRows(0).Index
+            Dim selectedRowIndex As Integer = spr_List.SelectedRows(0).Index
 
-            SetDeleteButtonEnabled(selectedserviceKind)
+            SetDeleteButtonEnabled(selectedRowIndex)
         End If
     End Sub
 
@@ -421,7 +421,7 @@ Partial Public Class ServiceMasterControl
 
         Dim selectedServiceType As ServiceType = GetSelectingServiceType(e)
         ' When imported is set, the care, prevention, community and Minashi tabs cannot be
-        ' selected. These are the same four tabs that TabControl1_DrawItem draws in gray.
+        ' selected. These are the same four tabs that tab_Service_DrawItem draws in gray.
         If imported Then
             If selectedServiceType = ServiceType.CARE OrElse _
                selectedServiceType = ServiceType.PRESERVATION OrElse _
@@ -470,8 +470,8 @@ Partial Public Class ServiceMasterControl
             Return
         End If
 
-        ' Records the tab now shown. GetServiceRegister1, and through it SetDefaultMode, resets
-        ' the control of this tab.
+        ' Records the tab now shown. GetPreviousTabServiceRegister, and through it SetDefaultMode,
+        ' resets the control of this tab.
         Me.oldSelectedTab = Me.tab_Service.SelectedTab.Tag
 
         ' Detached while the list is reloaded so that changes made here do not re-enter this
@@ -513,8 +513,7 @@ Partial Public Class ServiceMasterControl
         Select Case buttonIndex
 
             ' These indexes count the separator buttons too: 0 close, 2 new, 4 copy, 6 delete, 8
-            ' manual. Reordering tlb_Menu buttons in the designer changes these cases, and also
-            ' the Buttons(2/4/6) lookups further down.
+            ' manual. Reordering tlb_Menu buttons in the designer changes these cases.
             Case 0 '- [0]閉る
                 DoReturn()
 
@@ -554,7 +553,7 @@ Partial Public Class ServiceMasterControl
     Private Function GetHasUntransmission(ByVal messageCode As String) As String
         Dim hasUntransmissionRet As String = String.Empty
         Dim selectedRowIndex As Integer = spr_List.SelectedRows(0).Index
-        Dim currentServiceCodeItemCodeStartDate As String = spr_List.Rows(selectedRowIndex).Cells(0).Value.ToString()
+        Dim currentKindItemCode As String = spr_List.Rows(selectedRowIndex).Cells(0).Value.ToString()
 
         Dim condition As New ServiceCondition()
         Dim ysk_banFlg As Boolean = False
@@ -571,10 +570,10 @@ Partial Public Class ServiceMasterControl
         Dim listSeikyuumeyi As IList = New ArrayList
         ' Cell 0 is always "kind-item", a 2-character kind code, a hyphen, then a 4-character item
         ' code. For example, "11-1111" gives kind "11" and item "1111".
-        condition.SetServiceKindCode(currentServiceCodeItemCodeStartDate.Substring(0, 2))
-        condition.SetServiceItemCode(currentServiceCodeItemCodeStartDate.Substring(3, 4))
+        condition.SetServiceKindCode(currentKindItemCode.Substring(0, 2))
+        condition.SetServiceItemCode(currentKindItemCode.Substring(3, 4))
         condition.SetStartDate(Util.DateUtil.ToDominicalMonth(spr_List.Rows(selectedRowIndex).Cells(1).Value.ToString()))
-        condition.SetEndDate(Util.DateUtil.ToDominicalMonth(spr_List.Rows(selectedRowIndex).Cells(4).Value.ToString()))
+        condition.SetEndDate(Util.DateUtil.ToDominicalMonth(spr_List.Rows(selectedRowIndex).Cells(SERVICE_ENDDATE_COLUMN_INDEX).Value.ToString()))
         condition.SetYsk_banFlg(ysk_banFlg)
         listSeikyuumeyi = masterController.SeyikyuuMeyisayisyo(condition)
         'listのカウント０の場合
@@ -732,12 +731,12 @@ Partial Public Class ServiceMasterControl
             msg = msg + blackDiamond + sName + lineFeed
             countLine = countLine + 1
             For Each strMeiName As String In resultTable(sName).Keys
-                For Each ysk_banNumber As String In resultTable(sName)(strMeiName)
+                For Each userName As String In resultTable(sName)(strMeiName)
                     If (countLine = maxLine) Then
                         isFinish = True
                         Exit For
                     End If
-                    msg = msg + strMeiName + colon + ysk_banNumber + lineFeed
+                    msg = msg + strMeiName + colon + userName + lineFeed
                     countLine = countLine + 1
                 Next
                 If (isFinish) Then
@@ -759,7 +758,7 @@ Partial Public Class ServiceMasterControl
     ''' <remarks>デフォルトコントロール状態にする</remarks>
     Private Sub SetDefaultMode()
         spr_List.TabStop = True
-        GetServiceRegister1().SetDefaultMode()
+        GetPreviousTabServiceRegister().SetDefaultMode()
         btn_Left.Enabled = False
         editting = False
         isNew = False
@@ -905,7 +904,7 @@ Partial Public Class ServiceMasterControl
 
     End Sub
 
-    Private Sub TabControl1_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles tab_Service.DrawItem
+    Private Sub tab_Service_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles tab_Service.DrawItem
         '  Get the item from the collection.
         Dim strTabPageName = DirectCast(sender, TabControl).TabPages.Item(e.Index).Text
 
@@ -920,9 +919,7 @@ Partial Public Class ServiceMasterControl
         '  Draw the control's text and/or image based on the state of e.State.
         Dim textBrush As Brush
         If Me.imported = True Then
-            '    ix01↓    
             textBrush = System.Drawing.Brushes.Gray
-            '    ix01↑
 
         Else
             textBrush = System.Drawing.Brushes.Black
@@ -1029,7 +1026,7 @@ Partial Public Class ServiceMasterControl
 
                 ' New entries do not take their insurer from the combo, so it is locked.
                 icmb_InsNo.Enabled = False
-                Me.lbl_InsNo.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_InsNo.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_InsNo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
             End If
 
@@ -1058,7 +1055,7 @@ Partial Public Class ServiceMasterControl
                 End If
             Else
                 icmb_InsNo.Enabled = False
-                Me.lbl_InsNo.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_InsNo.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_InsNo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
             End If
             GetServiceRegister().SetServiceKindData()
@@ -1066,9 +1063,9 @@ Partial Public Class ServiceMasterControl
             Dim register As IServiceRegister = GetServiceRegister()
             register.SetServiceKindData()
             Dim selectedRowIndex As Integer = spr_List.SelectedRows(0).Index
-            Dim selectedServiceCodeItemCodeStartDate As String = spr_List.Rows(selectedRowIndex).Cells(0).Value.ToString()
-            Dim serviceKindCode As String = selectedServiceCodeItemCodeStartDate.Substring(0, 2)
-            Dim serviceItemCode As String = selectedServiceCodeItemCodeStartDate.Substring(3, 4)
+            Dim selectedKindItemCode As String = spr_List.Rows(selectedRowIndex).Cells(0).Value.ToString()
+            Dim serviceKindCode As String = selectedKindItemCode.Substring(0, 2)
+            Dim serviceItemCode As String = selectedKindItemCode.Substring(3, 4)
             Dim startDate As String = Util.DateUtil.ToDominicalDate(spr_List.Rows(selectedRowIndex).Cells(1).Value.ToString(), True)
             selectedServiceKindCode = serviceKindCode
             Try
@@ -1084,7 +1081,7 @@ Partial Public Class ServiceMasterControl
                     End If
                     '一覧選択から
                     Dim searchCondition As New EnterpriseService()
-                    searchCondition.SetInsuranceNo(spr_List.Rows(selectedRowIndex).Cells(7).Value.ToString())
+                    searchCondition.SetInsuranceNo(spr_List.Rows(selectedRowIndex).Cells(SERVICE_HOKENNO).Value.ToString())
                     searchCondition.SetServiceKindCode(serviceKindCode)
                     searchCondition.SetServiceItemCode(serviceItemCode)
                     searchCondition.SetStartDate(startDate)
@@ -1093,7 +1090,7 @@ Partial Public Class ServiceMasterControl
 
                     Me.icmb_InsNo.Text = DirectCast(targetService, EnterpriseService).GetInsuranceNo()
                     Me.icmb_InsNo.Enabled = False
-                    Me.lbl_InsNo.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                    Me.lbl_InsNo.BackColor = Color.FromArgb(192, 255, 255)
                     Me.lbl_InsNo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
 
                     btn_Clear.Enabled = True
@@ -1129,15 +1126,15 @@ Partial Public Class ServiceMasterControl
     ''' <remarks></remarks>
     Private Sub DeleteCareService()
         Dim selectedRowIndex As Integer = spr_List.SelectedRows(0).Index
-        Dim selectedServiceCodeItemCodeStartDate As String = spr_List.Rows(selectedRowIndex).Cells(0).Value.ToString()
+        Dim selectedKindItemCode As String = spr_List.Rows(selectedRowIndex).Cells(0).Value.ToString()
 
         If isSelectedEnterpriseService() Then
 
             '削除対象のサービスを表すエンティティを組み立てる
             Dim deleteEnterpriseService As New EnterpriseService()
-            deleteEnterpriseService.SetInsuranceNo(spr_List.Rows(selectedRowIndex).Cells(7).Value.ToString())
-            deleteEnterpriseService.SetServiceKindCode(selectedServiceCodeItemCodeStartDate.Substring(0, 2))
-            deleteEnterpriseService.SetServiceItemCode(selectedServiceCodeItemCodeStartDate.Substring(3, 4))
+            deleteEnterpriseService.SetInsuranceNo(spr_List.Rows(selectedRowIndex).Cells(SERVICE_HOKENNO).Value.ToString())
+            deleteEnterpriseService.SetServiceKindCode(selectedKindItemCode.Substring(0, 2))
+            deleteEnterpriseService.SetServiceItemCode(selectedKindItemCode.Substring(3, 4))
             deleteEnterpriseService.SetStartDate(Util.DateUtil.ToDominicalDate(spr_List.Rows(selectedRowIndex).Cells(1).Value.ToString(), True))
             deleteEnterpriseService.SetServiceName(spr_List.Rows(selectedRowIndex).Cells(2).Value.ToString())
             Dim enterpriseServiceMasterController As New ServiceMasterController
@@ -1145,8 +1142,8 @@ Partial Public Class ServiceMasterControl
         Else
             '削除対象のサービスを表すエンティティを組み立てる
             Dim deleteService As New CareService()
-            deleteService.SetServiceKindCode(selectedServiceCodeItemCodeStartDate.Substring(0, 2))
-            deleteService.SetServiceItemCode(selectedServiceCodeItemCodeStartDate.Substring(3, 4))
+            deleteService.SetServiceKindCode(selectedKindItemCode.Substring(0, 2))
+            deleteService.SetServiceItemCode(selectedKindItemCode.Substring(3, 4))
             deleteService.SetStartDate(Util.DateUtil.ToDominicalDate(spr_List.Rows(selectedRowIndex).Cells(1).Value.ToString(), True))
             ' Care entries also need the service type of the current tab to identify the row.
             deleteService.SetServiceType(GetServiceRegister().GetServiceType())
@@ -1214,12 +1211,12 @@ Partial Public Class ServiceMasterControl
             spr_List.Rows(i).Cells(0).Value = rowService.GetServiceKindCode() + "-" + rowService.GetServiceItemCode
             spr_List.Rows(i).Cells(1).Value = Util.DateUtil.ToJapaneseMonth(rowService.GetStartDate())
             spr_List.Rows(i).Cells(2).Value = rowService.GetServiceName()
-            spr_List.Rows(i).Cells(4).Value = DateUtil.ToJapaneseMonth(rowService.GetEndDate())
+            spr_List.Rows(i).Cells(SERVICE_ENDDATE_COLUMN_INDEX).Value = DateUtil.ToJapaneseMonth(rowService.GetEndDate())
             Dim searchConfig As ServiceSearchConfiguration = rowService.GetSearchConfiguration()
-            spr_List.Rows(i).Cells(5).Value = searchConfig.GetSyoguksn()
+            spr_List.Rows(i).Cells(SERVICE_SYOGUKSN_COLUMN_INDEX).Value = searchConfig.GetSyoguksn()
 
-            spr_List.Rows(i).Cells(6).Value = searchConfig.GetFacilityType()
-            spr_List.Rows(i).Cells(8).Value = searchConfig.GetTokuteiSyoguksn()
+            spr_List.Rows(i).Cells(SERVICE_FACILITY_TYPE_COLUMN_INDEX).Value = searchConfig.GetFacilityType()
+            spr_List.Rows(i).Cells(SERVICE_TOKUTEISYOGUKSN_COLUMN_INDEX).Value = searchConfig.GetTokuteiSyoguksn()
         Next i
         If spr_List.RowCount > 0 Then
             Call SelectRow(0)
@@ -1271,13 +1268,13 @@ Partial Public Class ServiceMasterControl
                 spr_List.Rows(i).Cells(0).Value = rowService.GetServiceKindCode() + "-" + rowService.GetServiceItemCode
                 spr_List.Rows(i).Cells(1).Value = Util.DateUtil.ToJapaneseMonth(rowService.GetStartDate())
                 spr_List.Rows(i).Cells(2).Value = rowService.GetServiceName()
-                spr_List.Rows(i).Cells(4).Value = DateUtil.ToJapaneseMonth(rowService.GetEndDate())
+                spr_List.Rows(i).Cells(SERVICE_ENDDATE_COLUMN_INDEX).Value = DateUtil.ToJapaneseMonth(rowService.GetEndDate())
                 Dim searchConfig As ServiceSearchConfiguration = rowService.GetSearchConfiguration()
-                spr_List.Rows(i).Cells(5).Value = searchConfig.GetSyoguksn()
+                spr_List.Rows(i).Cells(SERVICE_SYOGUKSN_COLUMN_INDEX).Value = searchConfig.GetSyoguksn()
 
-                spr_List.Rows(i).Cells(6).Value = searchConfig.GetFacilityType()
-                spr_List.Rows(i).Cells(7).Value = rowService.GetInsuranceNo()
-                spr_List.Rows(i).Cells(8).Value = searchConfig.GetTokuteiSyoguksn()
+                spr_List.Rows(i).Cells(SERVICE_FACILITY_TYPE_COLUMN_INDEX).Value = searchConfig.GetFacilityType()
+                spr_List.Rows(i).Cells(SERVICE_HOKENNO).Value = rowService.GetInsuranceNo()
+                spr_List.Rows(i).Cells(SERVICE_TOKUTEISYOGUKSN_COLUMN_INDEX).Value = searchConfig.GetTokuteiSyoguksn()
 
 
             Next i
@@ -1356,9 +1353,9 @@ Partial Public Class ServiceMasterControl
     End Sub
 
     ''' <summary>
-    ''' 一覧で選択された指定行の状態に応じて処置（削除ボタンの状態、更新対象のサービスタイプ保持）を行う
+    ''' 一覧の指定行にコードがあれば、削除ボタンと複写ボタンを使用可にする
     ''' </summary>
-    ''' <param name="row">スタイルを設定する行のインデックス</param>
+    ''' <param name="row">対象行のインデックス</param>
     ''' <remarks></remarks>
     Private Sub SetDeleteButtonEnabled(ByVal row As Integer)
         Dim serviceCode As String = spr_List.Rows(row).Cells(0).Value.ToString()
@@ -1367,7 +1364,6 @@ Partial Public Class ServiceMasterControl
         If serviceCode.Length < 7 Then
             Exit Sub
         End If
-        Dim serviceKindCode As String = serviceCode.Substring(0, 2)
 
         tlb_btn_Delete.Enabled = True
         tlb_btn_Fukusya.Enabled = True
@@ -1413,7 +1409,7 @@ Partial Public Class ServiceMasterControl
     ''' Resolves by the tab recorded at the last SelectedIndexChanged, not by SelectedTab. Before
     ''' any tab change has been recorded, it returns Nothing.
     ''' </summary>
-    Private Function GetServiceRegister1() As IServiceRegister
+    Private Function GetPreviousTabServiceRegister() As IServiceRegister
         Select Case Me.oldSelectedTab
             Case "CareService"
                 Return ctrl_CareService
@@ -1627,7 +1623,7 @@ Partial Public Class ServiceMasterControl
 
     End Sub
 
-    Private Sub icmb_InsNo_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles icmb_InsNo.TextChanged
+    Private Sub icmb_InsNo_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles icmb_InsNo.TextChanged
         If insuranceEntityList Is Nothing Then
             Return
         End If
@@ -1692,13 +1688,13 @@ Partial Public Class ServiceMasterControl
             spr_List.Rows(i).Cells(0).Value = rowService.GetServiceKindCode() + "-" + rowService.GetServiceItemCode
             spr_List.Rows(i).Cells(1).Value = Util.DateUtil.ToJapaneseMonth(rowService.GetStartDate())
             spr_List.Rows(i).Cells(2).Value = rowService.GetServiceName()
-            spr_List.Rows(i).Cells(4).Value = Util.DateUtil.ToJapaneseMonth(rowService.GetEndDate())
+            spr_List.Rows(i).Cells(SERVICE_ENDDATE_COLUMN_INDEX).Value = Util.DateUtil.ToJapaneseMonth(rowService.GetEndDate())
             Dim searchConfig As ServiceSearchConfiguration = rowService.GetSearchConfiguration()
-            spr_List.Rows(i).Cells(5).Value = searchConfig.GetSyoguksn()
+            spr_List.Rows(i).Cells(SERVICE_SYOGUKSN_COLUMN_INDEX).Value = searchConfig.GetSyoguksn()
 
-            spr_List.Rows(i).Cells(6).Value = searchConfig.GetFacilityType()
-            spr_List.Rows(i).Cells(7).Value = rowService.GetInsuranceNo()
-            spr_List.Rows(i).Cells(8).Value = searchConfig.GetTokuteiSyoguksn()
+            spr_List.Rows(i).Cells(SERVICE_FACILITY_TYPE_COLUMN_INDEX).Value = searchConfig.GetFacilityType()
+            spr_List.Rows(i).Cells(SERVICE_HOKENNO).Value = rowService.GetInsuranceNo()
+            spr_List.Rows(i).Cells(SERVICE_TOKUTEISYOGUKSN_COLUMN_INDEX).Value = searchConfig.GetTokuteiSyoguksn()
         Next i
         If spr_List.RowCount > 0 Then
             Call SelectRow(0)
@@ -1807,11 +1803,11 @@ Partial Public Class ServiceMasterControl
         btn_Left.Enabled = False
 
         '新規作成
-        tlb_Menu.Buttons(2).Enabled = False
+        tlb_btn_New.Enabled = False
         '複写作成
-        tlb_Menu.Buttons(4).Enabled = False
+        tlb_btn_Fukusya.Enabled = False
         '削除
-        tlb_Menu.Buttons(6).Enabled = False
+        tlb_btn_Delete.Enabled = False
 
         GetServiceRegister().ClearGrpTouroku()
 
@@ -1821,19 +1817,19 @@ Partial Public Class ServiceMasterControl
     Private Sub setCareserviceDefault()
 
         '新規作成
-        tlb_Menu.Buttons(2).Enabled = True
+        tlb_btn_New.Enabled = True
 
         ' Copy and delete need a selected row, so they are enabled only when the list has rows.
         If spr_List.RowCount > 0 Then
             '複写作成
-            tlb_Menu.Buttons(4).Enabled = True
+            tlb_btn_Fukusya.Enabled = True
             '削除
-            tlb_Menu.Buttons(6).Enabled = True
+            tlb_btn_Delete.Enabled = True
         Else
             '複写作成
-            tlb_Menu.Buttons(4).Enabled = False
+            tlb_btn_Fukusya.Enabled = False
             '削除
-            tlb_Menu.Buttons(6).Enabled = False
+            tlb_btn_Delete.Enabled = False
         End If
 
 
@@ -1844,7 +1840,7 @@ Partial Public Class ServiceMasterControl
     ''' </summary>
     Private Sub setEnterpriseDecide()
         icmb_InsNo.Enabled = False
-        Me.lbl_InsNo.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_InsNo.BackColor = Color.FromArgb(192, 255, 255)
         Me.lbl_InsNo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
         btn_Kakutei.Enabled = False
         btn_Clear.Enabled = True
@@ -1852,9 +1848,9 @@ Partial Public Class ServiceMasterControl
         btn_Right.Enabled = True
         btn_Left.Enabled = False
         '新規作成
-        tlb_Menu.Buttons(2).Enabled = True
+        tlb_btn_New.Enabled = True
         '複写作成
-        tlb_Menu.Buttons(4).Enabled = True
+        tlb_btn_Fukusya.Enabled = True
     End Sub
 
     Private Sub clearnList()
