@@ -156,7 +156,7 @@ Namespace UI.SCR
             ' month. For example, "20260531" gives "202605", which sorts before "202606" and takes
             ' the older rules, while "20260601" takes the Else branch. A string shorter than six
             ' characters makes Substring throw.
-            If service.GetStartDate().ToString().Substring(0, 6).CompareTo("202606") < 0 Then
+            If service.GetStartDate().Substring(0, 6).CompareTo("202606") < 0 Then
 
                 If searchConfig.GetSyoguksn().Equals("2") Then
                     Dim kubun14 As Business.ControlMaster.TO.CodeName = searchForKubun(specialSettings, "14")

@@ -202,7 +202,7 @@ Partial Public Class CareServiceControl
         Me.icmb_ShisetuRukei.Clear()
         Me.regist = False
         '特殊設定分の制御を初期化
-        SetRateControl(False, 0)
+        SetRateControl(False, RateControlID.MD)
     End Sub
 
 #End Region

@@ -173,7 +173,7 @@ Partial Public Class CareServiceControl
         ' Clearing the category turns the rate input off.
         If icmb_Kubun.SelectedItem Is Nothing Then
 
-            Call SetRateControl(False, 0)
+            Call SetRateControl(False, RateControlID.MD)
 
         Else
 
@@ -207,18 +207,18 @@ Partial Public Class CareServiceControl
                     If CStr(SetCategory).Equals("14") OrElse _
                             CStr(SetCategory).Equals("17") OrElse CStr(SetCategory).Equals("18") OrElse _
                             CStr(SetCategory).Equals("30") OrElse CStr(SetCategory).Equals("31") OrElse CStr(SetCategory).Equals("46") Then
-                        Call SetRateControl(True, 2)
+                        Call SetRateControl(True, RateControlID.Shogu)
 
                     ElseIf CStr(SetCategory).Equals("15") OrElse CStr(SetCategory).Equals("16") Then
 
-                        Call SetRateControl(True, 1)
+                        Call SetRateControl(True, RateControlID.Syogu)
 
                     ElseIf CStr(SetCategory).Equals("25") Then
 
-                        Call SetRateControl(True, 3)
+                        Call SetRateControl(True, RateControlID.Sybsgsn)
 
                     Else
-                        Call SetRateControl(True, 0)
+                        Call SetRateControl(True, RateControlID.MD)
 
                     End If
 
@@ -253,7 +253,7 @@ Partial Public Class CareServiceControl
                     rdo_Taisyogai1.Checked = True
                     rdo_Taisyogai2.Checked = True
 
-                    Call SetRateControl(True, 2)
+                    Call SetRateControl(True, RateControlID.Shogu)
 
                 Case "65", "66", "67", "68", "69"
 
@@ -267,7 +267,7 @@ Partial Public Class CareServiceControl
                     rdo_Taisyogai1.Checked = True
                     rdo_Taisyogai2.Checked = True
 
-                    Call SetRateControl(True, 2)
+                    Call SetRateControl(True, RateControlID.Shogu)
 
                 Case "20", "41", "43", "44", "45"
 
@@ -291,7 +291,7 @@ Partial Public Class CareServiceControl
                     ' Unlike the cases above, the second group is set to "applicable" here.
                     rdo_Taisyo2.Checked = True
 
-                    Call SetRateControl(True, 3)
+                    Call SetRateControl(True, RateControlID.Sybsgsn)
 
                     ' This must come after SetRateControl, because that call has just enabled the
                     ' rate. Category "41" then turns the rate off again.
@@ -308,7 +308,7 @@ Partial Public Class CareServiceControl
                     rdo_Taisyogai1.Checked = True
                     rdo_Taisyogai2.Checked = True
 
-                    SetRateControl(False, 0)
+                    SetRateControl(False, RateControlID.MD)
 
                 Case "13"
 
@@ -319,7 +319,7 @@ Partial Public Class CareServiceControl
                     rdo_Taisyogai1.Checked = True
                     rdo_Taisyogai2.Checked = True
 
-                    SetRateControl(False, 0)
+                    SetRateControl(False, RateControlID.MD)
 
                 Case "08", "09"
 
@@ -330,14 +330,14 @@ Partial Public Class CareServiceControl
                     '対象と対象外の登録選択
                     rdo_Taisyogai1.Checked = True
 
-                    SetRateControl(False, 0)
+                    SetRateControl(False, RateControlID.MD)
 
                 Case "12"
 
                     '対象と対象外の登録選択
                     rdo_Taisyogai1.Checked = True
 
-                    SetRateControl(False, 0)
+                    SetRateControl(False, RateControlID.MD)
 
                     'サービス日数部の表示設定
                     Me.lbl_ServiceNissu.Enabled = False
@@ -353,7 +353,7 @@ Partial Public Class CareServiceControl
                     rdo_Taisyogai1.Checked = True
                     rdo_Taisyo2.Checked = True
 
-                    Call SetRateControl(True, 3)
+                    Call SetRateControl(True, RateControlID.Sybsgsn)
                     ' Sets the remarks label back to light cyan and regular weight, undoing the
                     ' lime highlight.
                     lbl_Tekiyou.BackColor = Color.FromArgb(192, 255, 255)
@@ -371,7 +371,7 @@ Partial Public Class CareServiceControl
 
                     End If
 
-                    Call SetRateControl(False, 0)
+                    Call SetRateControl(False, RateControlID.MD)
 
             End Select
 
@@ -403,7 +403,7 @@ Partial Public Class CareServiceControl
             ' Service kind "17" always ends with the rate turned off, whatever the category
             ' enabled. This check must stay after every other SetRateControl call.
             If Me.GetSelectedServiceKind.GetServiceKindCode.Equals("17") Then
-                Call SetRateControl(False, 0)
+                Call SetRateControl(False, RateControlID.MD)
             End If
 
         End If
@@ -434,7 +434,7 @@ Partial Public Class CareServiceControl
             ' The handler raised by this line already turns the rate off. The service-day inputs
             ' are re-enabled because categories "12" and "41" can leave them disabled.
             Me.icmb_Kubun.SelectedIndex = -1
-            Call SetRateControl(False, 0)
+            Call SetRateControl(False, RateControlID.MD)
             Me.lbl_ServiceNissu.Enabled = True
             Me.grp_TaisyoTaisyogai.Enabled = True
         End If

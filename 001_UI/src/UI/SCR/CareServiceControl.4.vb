@@ -299,40 +299,28 @@ Namespace UI.SCR
                 Me.grp_Touroku.Enabled = False
 
                 '色を変更
-                lbl_Ryakusyo.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), _
-                                                        CType(CType(255, Byte), Integer), _
-                                                        CType(CType(255, Byte), Integer))
+                lbl_Ryakusyo.BackColor = Color.FromArgb(192, 255, 255)
 
                 lbl_Ryakusyo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75F)
 
-                lbl_Tanisu.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), _
-                                                        CType(CType(255, Byte), Integer), _
-                                                        CType(CType(255, Byte), Integer))
+                lbl_Tanisu.BackColor = Color.FromArgb(192, 255, 255)
 
                 lbl_Tanisu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75F)
 
 
-                lbl_NengetsuKikan.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), _
-                                                        CType(CType(255, Byte), Integer), _
-                                                        CType(CType(255, Byte), Integer))
+                lbl_NengetsuKikan.BackColor = Color.FromArgb(192, 255, 255)
 
                 lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75F)
 
-                lbl_SanteiTani.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), _
-                                                        CType(CType(255, Byte), Integer), _
-                                                        CType(CType(255, Byte), Integer))
+                lbl_SanteiTani.BackColor = Color.FromArgb(192, 255, 255)
 
                 lbl_SanteiTani.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75F)
 
-                lbl_ShisetuRukei.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), _
-                                                        CType(CType(255, Byte), Integer), _
-                                                        CType(CType(255, Byte), Integer))
+                lbl_ShisetuRukei.BackColor = Color.FromArgb(192, 255, 255)
 
                 lbl_ShisetuRukei.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75F)
 
-                lbl_Tekiyou.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), _
-                                                        CType(CType(255, Byte), Integer), _
-                                                        CType(CType(255, Byte), Integer))
+                lbl_Tekiyou.BackColor = Color.FromArgb(192, 255, 255)
 
                 lbl_Tekiyou.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75F)
 

@@ -175,13 +175,13 @@ Partial Public Class CareServiceControl
         UIDataValidator.CheckRange(idt_KikanStart, idt_KikanEnd, New String() {"終了年月", "開始年月"})
 
         '開始年月日と終了年月日の整合性チェック
-        Dim salv As String = serviceKindEntity.GetEndMonth()
+        Dim kindEndMonth As String = serviceKindEntity.GetEndMonth()
         ' Months are compared as strings. That orders them correctly only while both values have
         ' the same fixed-width digit form. An end later than the service kind's last month is
         ' rejected, and the message shows that month.
-        If Util.DateUtil.ToDominicalMonth(idt_KikanEnd.JapaneseDate).CompareTo(salv) > 0 Then
+        If Util.DateUtil.ToDominicalMonth(idt_KikanEnd.JapaneseDate).CompareTo(kindEndMonth) > 0 Then
             idt_KikanEnd.ComboColor = Color.Pink
-            Throw New InvalidDataException("WKN110", New String() {Util.DateUtil.ToJapaneseMonth(salv)}, idt_KikanEnd)
+            Throw New InvalidDataException("WKN110", New String() {Util.DateUtil.ToJapaneseMonth(kindEndMonth)}, idt_KikanEnd)
         End If
 
         If Not String.IsNullOrEmpty(CType(icmb_Kubun.SelectedItem, String)) Then
@@ -209,8 +209,8 @@ Partial Public Class CareServiceControl
         For rowCnt As Integer = 0 To dataModel.RowCount - 1
             ' Every row needs non-Nothing values in cells 0, 1, 4, 5 and 6, or ToString throws.
             ' Cell 0 must have at least two characters for the Substring that follows.
-            Dim serviceKind As String = dataModel.Rows(rowCnt).Cells(0).Value.ToString '行のサービス種類を取得
-            Dim code As String = serviceKind.Substring(0, 2).ToString '行のサービス種類から2桁のみのコードを取得
+            Dim rowServiceKey As String = dataModel.Rows(rowCnt).Cells(0).Value.ToString '行のサービス種類を取得
+            Dim code As String = rowServiceKey.Substring(0, 2) '行のサービス種類から2桁のみのコードを取得
             Dim start As String = Util.DateUtil.ToDominicalDate(dataModel.Rows(rowCnt).Cells(1).Value.ToString, True) '行の開始年月を取得
             Dim finish As String = Util.DateUtil.ToDominicalDate(dataModel.Rows(rowCnt).Cells(4).Value.ToString, False) '行の終了年月日を取得
             Dim kind As String = dataModel.Rows(rowCnt).Cells(5).Value.ToString '行の種類を取得
@@ -227,17 +227,17 @@ Partial Public Class CareServiceControl
             ' editing, a row that has the same start as the screen is not checked for overlap,
             ' which keeps the edited row from being compared with itself. Any other row with the
             ' same key must not overlap the screen period.
-            If isNew AndAlso serviceKind.Equals(serviceKindEntity.GetServiceKindCode & "-" & ied_Code.Text) Then
+            If isNew AndAlso rowServiceKey.Equals(serviceKindEntity.GetServiceKindCode & "-" & ied_Code.Text) Then
                 '新規押下時、かつ行のコードが画面のコードと同一の場合(= 新規登録)
 
                 '日付の検証を行う
                 UIDataValidator.CheckCopyServiceDate(idt_KikanStart, idt_KikanEnd, start, finish)
 
-            ElseIf isCopy AndAlso serviceKind.Equals(serviceKindEntity.GetServiceKindCode & "-" & ied_Code.Text) Then
+            ElseIf isCopy AndAlso rowServiceKey.Equals(serviceKindEntity.GetServiceKindCode & "-" & ied_Code.Text) Then
                 ' A copy gets the same date check as a new entry.
                 UIDataValidator.CheckCopyServiceDate(idt_KikanStart, idt_KikanEnd, start, finish)
 
-            ElseIf editting AndAlso serviceKind.Equals(serviceKindEntity.GetServiceKindCode & "-" & ied_Code.Text) _
+            ElseIf editting AndAlso rowServiceKey.Equals(serviceKindEntity.GetServiceKindCode & "-" & ied_Code.Text) _
                     AndAlso Not start.Equals(Util.DateUtil.ToDominicalDate(idt_KikanStart.JapaneseDate, True)) Then
                 '変更時、かつ行のコードが画面のコードと一致し、行の開始年月が画面と一致しない場合
 

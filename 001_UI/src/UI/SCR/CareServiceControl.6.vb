@@ -15,7 +15,6 @@ Partial Public Class CareServiceControl
     ''' </summary>
     ''' <remarks>利用サービス期間重複チェック処理</remarks>
     Private Sub CheckAndUpdateRepeatService(ByVal isNew As Boolean, ByVal isCopy As Boolean, ByVal dataModel As DataGridView)
-        Dim serviceMasterController As Controller.Master.ServiceMasterController = New Controller.Master.ServiceMasterController()
         Dim _serviceKind As ServiceKind = Me.GetSelectedServiceKind()
         Dim itemCode As String = Me.ied_Code.Text
         ' The key must match grid column 0 exactly, for example kind "11" and code "1234" give

@@ -334,9 +334,9 @@ Namespace UI.SCR
                         ' that form starts with a four-digit year and a two-digit month. A string
                         ' shorter than six characters makes Substring throw
                         ' ArgumentOutOfRangeException.
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202405") <= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202405") <= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("5")
-                        ElseIf proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        ElseIf proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("8")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -358,9 +358,9 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202405") <= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202405") <= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("2")
-                        ElseIf proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        ElseIf proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("9")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -415,9 +415,9 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202405") <= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202405") <= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("6")
-                        ElseIf proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        ElseIf proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("7")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -612,7 +612,7 @@ Namespace UI.SCR
                         ' start-date prefix is at or after the cutoff string. An earlier start
                         ' date leaves it at whatever the new record holds, or at "2" from the kind
                         ' "43" path.
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("A")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -630,7 +630,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("B")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -648,7 +648,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("C")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -666,7 +666,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("D")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -684,7 +684,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("E")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -702,7 +702,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("F")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -720,7 +720,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("G")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -738,7 +738,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("H")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -756,7 +756,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("J")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -774,7 +774,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("K")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -792,7 +792,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("L")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -810,7 +810,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("M")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -828,7 +828,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("N")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -846,7 +846,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("P")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -864,7 +864,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("R")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -904,7 +904,7 @@ Namespace UI.SCR
                         ' Cases "65", "66", "67" and "69" compare against a different cutoff
                         ' string than "49"–"63" and "68". Moving a category between these groups
                         ' changes which start dates receive a Syoguksn value.
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202606") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("2")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -922,7 +922,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202606") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("7")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -940,7 +940,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202606") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("S")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -958,7 +958,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("8")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")
@@ -976,7 +976,7 @@ Namespace UI.SCR
                         sscServiceSearchConfiguration.SetSpecialAreaAdder("0")
                         sscServiceSearchConfiguration.SetOfficedivision("0")
                         sscServiceSearchConfiguration.SetAreadivision("0")
-                        If proCareService.GetStartDate().ToString().Substring(0, 6).CompareTo("202606") >= 0 Then
+                        If proCareService.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                             sscServiceSearchConfiguration.SetSyoguksn("T")
                         End If
                         sscServiceSearchConfiguration.SetSybsgsn("0")

@@ -9,20 +9,16 @@ Partial Public Class CareServiceControl
     Private Function GetSelectedComboIndex(ByVal combo As CustomControl.CustomComboBox, ByVal value As String) As Integer
         ' Returns the index of the first item whose sub-item text equals value exactly. It returns
         ' -1 when none does, which includes an empty combo.
-        Dim retIndex As Integer
 
         ' With duplicate codes, the lowest index wins.
         For Cnt As Integer = 0 To combo.Items.Count - 1
             ' Equals is exact and case-sensitive, so "1" does not find "01".
             If CStr(combo.SubItems(Cnt)).Equals(value) Then
-                retIndex = Cnt
-
-                Return retIndex
+                Return Cnt
             End If
         Next
-        retIndex = -1
 
-        Return retIndex
+        Return -1
     End Function
 
     ''' <summary>選択している特殊設定のインデックスを取得します。</summary>
@@ -333,7 +329,7 @@ Partial Public Class CareServiceControl
             ' characters of the start date's string form must be yyyyMM digits. With 20260531,
             ' "202605" sorts before "202606" and the first table is used; with 20260601 the second
             ' table is used. A string form shorter than six characters makes Substring throw.
-            If service.GetStartDate.ToString.Substring(0, 6).CompareTo("202606") < 0 Then
+            If service.GetStartDate.Substring(0, 6).CompareTo("202606") < 0 Then
                 ' Within each date table the Syoguksn values form a chain: the first matching
                 ' value decides, and a missing code ends with -1. Values "3" to "6" were already
                 ' taken by the chain above and never reach this point. Values not listed in a

@@ -102,7 +102,6 @@ Partial Public Class CareServiceControl
     End Sub
 
     ''' <summary>
-    ''' for bug Mantis-15537
     ''' 計算単位ComboBoxの設定
     ''' </summary>
     ''' <remarks></remarks>
@@ -212,7 +211,6 @@ Partial Public Class CareServiceControl
         lbl_Rate3.Visible = False
         lbl_Rate4.Visible = False
 
-        ''For QA 6013
         If Not useMode Then
             ' Hiding zeroes both rates, so a hidden field never keeps a value from an earlier
             ' sample.
@@ -220,7 +218,6 @@ Partial Public Class CareServiceControl
             inm_Rate2.Text = "0"
         End If
 
-        ''for  Mantis.15327
         If useMode = False Then
             ' Hiding also returns the first rate to white, clearing any error color set on it.
             inm_Rate.BackColor = System.Drawing.Color.White
@@ -247,7 +244,7 @@ Partial Public Class CareServiceControl
     End Sub
 
     ''' <summary>
-    ''' 救護施設院入所者チェックOFF
+    ''' 旧措置入所者チェック変更時
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub chk_Kyushochinyusyosya_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_Kyushochinyusyosya.CheckedChanged
@@ -287,20 +284,20 @@ Partial Public Class CareServiceControl
         ' exactly on the other's start date does not count.
         If (endDate2.CompareTo(startDate) > 0 And endDate2.CompareTo(endDate) <= 0) _
         OrElse (endDate.CompareTo(startDate2) > 0 And endDate.CompareTo(endDate2) <= 0) Then
-            ' isDpl ends False when the selected category equals syoguKsnKbn and, while the
+            ' isDistinct ends False when the selected category equals syoguKsnKbn and, while the
             ' facility type combo is enabled, the facility type matches too. That case turns the
             ' fields pink and throws.
-            Dim isDpl As Boolean = True
+            Dim isDistinct As Boolean = True
             If Me.icmb_ShisetuRukei.Enabled = True Then
                 If Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex).Equals(syoguKsnKbn) _
                     And Me.icmb_ShisetuRukei.SubItems(Me.icmb_ShisetuRukei.SelectedIndex).Equals(facilityType) Then
-                    isDpl = False
+                    isDistinct = False
                 End If
             ElseIf Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex).Equals(syoguKsnKbn) Then
-                isDpl = False
+                isDistinct = False
             End If
 
-            If isDpl = False Then
+            If isDistinct = False Then
                 startDateBox.ComboColor = Color.Pink
                 endDateBox.ComboColor = Color.Pink
                 If cmbKubun.Enabled = True Then
@@ -356,12 +353,10 @@ Partial Public Class CareServiceControl
 
     '請求名称マスタ情報を取得する時、期間の初日を設定
     Private Sub setIdtKikanStart()
-        Dim cnt As New Controller.Master.ServiceMasterController
         Dim service As Business.Master.TO.CareService
         If Me.icmb_Code.SelectedIndex >= 0 _
             AndAlso Me.ied_Code.Text.Equals(String.Empty) = False Then
             service = Me.getSampleServiceEntity()
-            'Mantis 17184
             If (service.GetServiceItemCode = "6160") AndAlso _
                (service.GetServiceKindCode = "22" Or _
                service.GetServiceKindCode = "2A" Or _
@@ -383,17 +378,17 @@ Partial Public Class CareServiceControl
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub findSampleService()
-        Dim cnt As New Controller.Master.ServiceMasterController
+        Dim controller As New Controller.Master.ServiceMasterController
         ' A search needs a service type, a code and a start date. Without all three, the sample
         ' values are cleared and the method returns before anything is looked up.
         If Me.icmb_Code.SelectedIndex < 0 _
             OrElse Me.ied_Code.Text.Equals(String.Empty) OrElse Me.idt_KikanStart.DominicalDate Is String.Empty Then
 
-            cnt.clearSample(Me.icmb_Kubun)
+            controller.clearSample(Me.icmb_Kubun)
             ' GetSelectedServiceKind reads the selected index without checking it, so it is only
             ' called once a selection exists.
             If Me.icmb_Code.SelectedItem IsNot Nothing Then
-                cnt.ClearDefaultService(Me.GetSelectedServiceKind().GetServiceKindCode(), Me.idt_KikanStart, Me.idt_KikanEnd, Me.chk_Abbreviate)
+                controller.ClearDefaultService(Me.GetSelectedServiceKind().GetServiceKindCode(), Me.idt_KikanStart, Me.idt_KikanEnd, Me.chk_Abbreviate)
 
                 If Me.icmb_Code.SelectedIndex >= 0 Then
                     Dim code As String = Me.GetSelectedServiceKind().GetServiceKindCode()
@@ -401,17 +396,17 @@ Partial Public Class CareServiceControl
                         ' Type 43 also clears its own add-on checks, unit, count and target
                         ' choices; other types keep theirs.
                         Case "43"        '介護保険施設　実績連絡情報なし（不正解）
-                            '外泊加算
+                            '要介護1
                             Me.chk_Kaigo1.Checked = False
-                            '外出時加算
+                            '要介護2
                             Me.chk_Kaigo2.Checked = False
-                            'その他加算
+                            '要介護3
                             Me.chk_Kaigo3.Checked = False
-                            '初期加算
+                            '要介護4
                             Me.chk_Kaigo4.Checked = False
-                            'その他加算
+                            '要介護5
                             Me.chk_Kaigo5.Checked = False
-                            '日数
+                            '非該当
                             Me.chk_Higaito.Checked = False
 
                             '単位
@@ -444,27 +439,26 @@ Partial Public Class CareServiceControl
         Dim service As Business.Master.TO.CareService = Me.getSampleServiceEntity()
         ' With no match the sample is cleared. With one match it is used as is. With several, they
         ' are narrowed by start date and the first of those is used.
-        Dim services As IList = cnt.getSampleServicesByCode(service)
+        Dim services As IList = controller.getSampleServicesByCode(service)
         If services.Count = 0 Then
             '単位などのコントロールを初期状態(Enalbed=false)にする
-            cnt.clearSample(Me.icmb_Kubun)
+            controller.clearSample(Me.icmb_Kubun)
             Me.chk_Abbreviate.Checked = False
-            'Mantis 19824
             Select Case service.GetServiceKindCode
                 ' This is the same reset as for type 43 above, applied when the search finds no
                 ' sample.
                 Case "43"        '介護保険施設　実績連絡情報なし（不正解）
-                    '外泊加算
+                    '要介護1
                     Me.chk_Kaigo1.Checked = False
-                    '外出時加算
+                    '要介護2
                     Me.chk_Kaigo2.Checked = False
-                    'その他加算
+                    '要介護3
                     Me.chk_Kaigo3.Checked = False
-                    '初期加算
+                    '要介護4
                     Me.chk_Kaigo4.Checked = False
-                    'その他加算
+                    '要介護5
                     Me.chk_Kaigo5.Checked = False
-                    '日数
+                    '非該当
                     Me.chk_Higaito.Checked = False
 
                     '単位
@@ -491,7 +485,6 @@ Partial Public Class CareServiceControl
         Dim service_c As Business.Master.TO.CareService
         ''<Edit begin  disable control>
         If services.Count = 1 Then
-            'Mantis.15327 add
             service_c = DirectCast(services(0), Business.Master.TO.CareService)
             Me.SetSampleService(service_c)
             ' The end month comes from the sample; only the first six characters, year and month,
@@ -502,17 +495,16 @@ Partial Public Class CareServiceControl
             ' of its month. For example, an entered April and a sample starting on the first of
             ' June puts "…0601" above "…0401", so the start moves to June. A sample starting
             ' within April leaves the month unchanged.
-            If service_c.GetStartDate > Me.idt_KikanStart.DominicalDate.ToString.Substring(0, 6) + "01" Then
+            If service_c.GetStartDate > Me.idt_KikanStart.DominicalDate.Substring(0, 6) + "01" Then
                 Me.idt_KikanStart.DominicalDate = Util.DateUtil.ToNumberDate(service_c.GetStartDate).ToString.Substring(0, 6)
             End If
             ' The rate now comes from the sample, so it is shown but cannot be edited.
             inm_Rate.Enabled = False
             inm_Rate2.Enabled = False
         Else
-            Dim startDateServices As IList = cnt.getSampleServicesByCodeAndStart(service)
-            'Mantis.17481 df 
+            Dim startDateServices As IList = controller.getSampleServicesByCodeAndStart(service)
             If startDateServices.Count = 0 Then
-                cnt.clearSample(Me.icmb_Kubun)
+                controller.clearSample(Me.icmb_Kubun)
                 Me.chk_Abbreviate.Checked = False
             Else
                 service_c = DirectCast(startDateServices(0), Business.Master.TO.CareService)
@@ -586,12 +578,10 @@ Partial Public Class CareServiceControl
         '区分を無効にする
         Me.icmb_Kubun.Enabled = False
 
-        'Mantis0018257
         If service.GetSearchConfiguration().GetSpecialAreaAdder().Equals("2") OrElse service.GetSearchConfiguration().GetOfficedivision().Equals("2") OrElse service.GetSearchConfiguration().GetAreaivision().Equals("2") Then
-            ' for Mantis 14657
             If GetSelectedServiceKind().GetServiceKindCode().Equals("17") = False Then
                 '加算割合
-                SetRateControl(True, 0)
+                SetRateControl(True, RateControlID.MD)
                 ' Area and office rates are whole numbers. Kind 17 never reaches this line, so
                 ' when called from findSampleService its rate stays hidden and zero.
                 Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Number
@@ -605,7 +595,7 @@ Partial Public Class CareServiceControl
             OrElse service.GetSearchConfiguration.GetBaseupSienKsn.Equals("2") _
             Then
             '加算割合
-            SetRateControl(True, 2)
+            SetRateControl(True, RateControlID.Shogu)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.[Decimal]
             ' The stored unitage is in tenths of a percent here, so -55 is shown as 5.5. Abs drops
             ' the sign; the label, not the value, says whether it adds or subtracts.
@@ -631,7 +621,7 @@ Partial Public Class CareServiceControl
             OrElse service.GetSearchConfiguration.GetSyoguksn.Equals("S") _
             OrElse service.GetSearchConfiguration.GetSyoguksn.Equals("T") Then
             '加算割合
-            SetRateControl(True, 2)
+            SetRateControl(True, RateControlID.Shogu)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.[Decimal]
             Me.inm_Rate.Text = (Math.Abs(service.GetUnitage()) / 10).ToString()
         ElseIf service.GetSearchConfiguration.GetSyoguksn.Equals("3") OrElse service.GetSearchConfiguration.GetSyoguksn.Equals("4") Then
@@ -639,7 +629,7 @@ Partial Public Class CareServiceControl
             '点数2　そのまま
 
             '加算割合(特定)
-            SetRateControl(True, 1)
+            SetRateControl(True, RateControlID.Syogu)
 
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.[Decimal]
             ' In the two-field layout, the first rate is stored in tenths and divided by 10. The
@@ -650,30 +640,30 @@ Partial Public Class CareServiceControl
         ElseIf service.GetSearchConfiguration.GetSybsgsn.Equals("2") _
             OrElse service.GetSearchConfiguration.GetSmbldgsn.Equals("2") Then
             '減算割合
-            SetRateControl(True, 3)
+            SetRateControl(True, RateControlID.Sybsgsn)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Number
             Me.inm_Rate.Text = Math.Abs(service.GetUnitage()).ToString()
         ElseIf service.GetSearchConfiguration.GetKaigoKansenTokurei.Equals("2") Then
             '加算割合
-            SetRateControl(True, 0)
+            SetRateControl(True, RateControlID.MD)
 
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.[Decimal]
             Me.inm_Rate.Text = (Math.Abs(service.GetUnitage()) / 10).ToString()
         ElseIf service.GetSearchConfiguration.GetKansenTiaou.Equals("2") OrElse service.GetSearchConfiguration.GetTokuteiV.Equals("2") Then
             '特殊コード数値入力（一般）
-            SetRateControl(True, 0)
+            SetRateControl(True, RateControlID.MD)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Number
             Me.inm_Rate.Text = Math.Abs(service.GetUnitage()).ToString()
         ElseIf service.GetSearchConfiguration.GetSeikatuRiha.Equals("2") OrElse service.GetSearchConfiguration.GetIkouMitei.Equals("1") Then
             '生活行為向上リハ, ＡＤＬイ該当者に対する短期集中的リハ
             '特殊コード数値入力（一般）
-            SetRateControl(True, 3)
+            SetRateControl(True, RateControlID.Sybsgsn)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Number
             Me.inm_Rate.Text = Math.Abs(service.GetUnitage()).ToString()
         ElseIf service.GetSearchConfiguration.GetKaigoGyomuKeikakuMisakutei.Equals("2") Then
             '介護業務計画未作成減
             '特殊コード数値入力（一般）
-            SetRateControl(True, 3)
+            SetRateControl(True, RateControlID.Sybsgsn)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Number
             Me.inm_Rate.Text = Math.Abs(service.GetUnitage()).ToString()
         Else

@@ -352,7 +352,7 @@ Namespace UI.SCR
 
             ' No category selected means no rate input.
             If icmb_Kubun.SelectedItem Is Nothing Then
-                SetRateControl(False, 0)
+                SetRateControl(False, RateControlID.MD)
                 Exit Sub
             End If
 
@@ -386,14 +386,14 @@ Namespace UI.SCR
                    CStr(icmb_Kubun.SubItems.Item(icmb_Kubun.SelectedIndex)).Equals("30") OrElse
                    CStr(icmb_Kubun.SubItems.Item(icmb_Kubun.SelectedIndex)).Equals("31") OrElse
                    CStr(icmb_Kubun.SubItems.Item(icmb_Kubun.SelectedIndex)).Equals("46") Then
-                    SetRateControl(True, 2)
+                    SetRateControl(True, RateControlID.Shogu)
                 ElseIf CStr(icmb_Kubun.SubItems.Item(icmb_Kubun.SelectedIndex)).Equals("15") OrElse
                     CStr(icmb_Kubun.SubItems.Item(icmb_Kubun.SelectedIndex)).Equals("16") Then
-                    SetRateControl(True, 1)
+                    SetRateControl(True, RateControlID.Syogu)
                 ElseIf CStr(icmb_Kubun.SubItems.Item(icmb_Kubun.SelectedIndex)).Equals("25") Then
-                    SetRateControl(True, 3)
+                    SetRateControl(True, RateControlID.Sybsgsn)
                 Else
-                    SetRateControl(True, 0)
+                    SetRateControl(True, RateControlID.MD)
                 End If
 
                 ' For kind 67 only, categories 01, 10 and 11 mark the remarks label as required
@@ -428,7 +428,7 @@ Namespace UI.SCR
                 inm_Tani.Text = "0"
                 rdo_Taisyogai1.Checked = True
                 rdo_Taisyogai2.Checked = True
-                SetRateControl(True, 2)
+                SetRateControl(True, RateControlID.Shogu)
             ElseIf icmb_Kubun.SubItems.Item(icmb_Kubun.SelectedIndex).Equals("65") OrElse _
                 icmb_Kubun.SubItems.Item(icmb_Kubun.SelectedIndex).Equals("66") OrElse _
                 icmb_Kubun.SubItems.Item(icmb_Kubun.SelectedIndex).Equals("67") OrElse _
@@ -437,19 +437,19 @@ Namespace UI.SCR
                 inm_Tani.Text = "0"
                 rdo_Taisyogai1.Checked = True
                 rdo_Taisyogai2.Checked = True
-                SetRateControl(True, 2)
+                SetRateControl(True, RateControlID.Shogu)
             ElseIf icmb_Kubun.SubItems.Item(icmb_Kubun.SelectedIndex).Equals("20") Then
                 inm_Tani.Text = "0"
                 rdo_Taisyogai1.Checked = True
                 rdo_Taisyo2.Checked = True
-                SetRateControl(True, 3)
+                SetRateControl(True, RateControlID.Sybsgsn)
             ElseIf icmb_Kubun.SubItems.Item(icmb_Kubun.SelectedIndex).Equals("41") Then
                 inm_Tani.Text = "0"
                 If GetSelectedServiceKind.GetServiceKindCode().Equals("46") = False Then
                     rdo_Taisyogai1.Checked = True
                     rdo_Taisyo2.Checked = True
                 End If
-                SetRateControl(True, 0)
+                SetRateControl(True, RateControlID.MD)
                 ' Kept after SetRateControl so the disabled rate field is the last state applied
                 ' for category "41".
                 inm_Rate.Enabled = False
@@ -457,19 +457,19 @@ Namespace UI.SCR
                 inm_Tani.Text = "0"
                 rdo_Taisyogai1.Checked = True
                 rdo_Taisyo2.Checked = True
-                SetRateControl(True, 3)
+                SetRateControl(True, RateControlID.Sybsgsn)
             ElseIf icmb_Kubun.SubItems.Item(icmb_Kubun.SelectedIndex).Equals("64") Then
                 inm_Tani.Text = "0"
                 rdo_Taisyogai1.Checked = True
                 rdo_Taisyo2.Checked = True
-                SetRateControl(True, 3)
+                SetRateControl(True, RateControlID.Sybsgsn)
 
                 ' Category "64" returns the remarks label to the optional style, undoing the
                 ' highlight set for kind 67 with 01/10/11.
                 lbl_Tekiyou.BackColor = Color.FromArgb(192, 255, 255)
                 lbl_Tekiyou.Font = New Font("ＭＳ ゴシック", 9.75!)
             Else
-                SetRateControl(False, 0)
+                SetRateControl(False, RateControlID.MD)
             End If
 
             ' Kind 46 overrides whatever the branch above chose. Both target groups become
@@ -494,7 +494,7 @@ Namespace UI.SCR
             ' with the rate control switched off, even if a branch just turned it on.
             If GetSelectedServiceKind.GetServiceKindCode().Equals("67") Then
                 If icmb_Kubun.SubItems.Item(icmb_Kubun.SelectedIndex).Equals("64") = False Then
-                    SetRateControl(False, 0)
+                    SetRateControl(False, RateControlID.MD)
                 End If
             End If
 
@@ -552,7 +552,7 @@ Namespace UI.SCR
             ' path of the change handler.
             If e.KeyCode = Keys.Delete Then
                 icmb_Kubun.SelectedIndex = -1
-                SetRateControl(False, 0)
+                SetRateControl(False, RateControlID.MD)
             End If
         End Sub
 

@@ -125,7 +125,7 @@ Partial Public Class PreservationServiceControl
         regist = False
         ' Resets the rate inputs to their inactive state, so a rate shown for a previous service
         ' does not carry over.
-        SetRateControl(False, 0)
+        SetRateControl(False, RateControlID.MD)
 
     End Sub
 
@@ -176,7 +176,7 @@ Partial Public Class PreservationServiceControl
 
             ' 2011/9/1 利用者別日数表の算定項目を被保険者情報として登録できるよう、サービス種類34を対象に追加
             Case "34"    '夜間対応型訪問介護
-                '積雪限度額
+                '支給限度額対象区分
                 Me.lbl_Shikyugendogaku.Enabled = False
                 '対象・対象外(2)
                 Me.grp_TaisyoTaisyogai2.Enabled = False
@@ -190,7 +190,7 @@ Partial Public Class PreservationServiceControl
                 Me.lbl_SanteiTani.Font = New Font("ＭＳ ゴシック", 9.75!, FontStyle.Bold)
 
             Case "35"       '地域密着型介護老人福祉施設入所者生活介護
-                '積雪限度額
+                '支給限度額対象区分
                 Me.lbl_Shikyugendogaku.Enabled = True
                 '対象・対象外(2)
                 Me.grp_TaisyoTaisyogai2.Enabled = True
@@ -228,7 +228,7 @@ Partial Public Class PreservationServiceControl
                 Me.lbl_SanteiTani.Font = New Font("ＭＳ ゴシック", 9.75!)
 
             Case Else
-                '積雪限度額
+                '支給限度額対象区分
                 Me.lbl_Shikyugendogaku.Enabled = True
                 '対象・対象外(2)
                 Me.grp_TaisyoTaisyogai2.Enabled = True
@@ -317,10 +317,8 @@ Partial Public Class PreservationServiceControl
     '      ：strIsRef 参照モードか
     Friend Sub SetService(ByVal service As CareService, ByVal strIsRef As Boolean, ByVal isCopyFlag As Boolean) Implements IServiceRegister.SetService
 
-        ' 2011/11/08 101オリジナルの問題点の履歴（送付）No.108 対応 Start
         ' ダミーサービスではSubItems(Me.icmb_Code.SelectedIndex)がNothingになるため以下メソッドを抜ける
         If service Is Nothing Then Exit Sub
-        ' 2011/11/08 101オリジナルの問題点の履歴（送付）No.108 対応 End
 
         'サービス種類コードを選択
         Me.icmb_Code.SelectedIndex = -1
@@ -353,7 +351,7 @@ Partial Public Class PreservationServiceControl
             ' For kind 67 no rate control is set up; only the 摘要 label is marked required.
             If Me.GetSelectedServiceKind().GetServiceKindCode().Equals("67") = False Then
 
-                SetRateControl(True, 0)
+                SetRateControl(True, RateControlID.MD)
                 Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Target
                 ' Target format shows the stored unitage as a whole value with its sign dropped,
                 ' e.g. -30 becomes "30".
@@ -363,7 +361,7 @@ Partial Public Class PreservationServiceControl
                 '2010/03/30
                 '単位欄・摘要欄の青白反転対応
 
-                '摘要欄を赤色反転
+                '摘要欄を必須にする
                 Me.lbl_Tekiyou.BackColor = Color.Lime
                 Me.lbl_Tekiyou.Font = New Font("ＭＳ ゴシック", 9.75!, FontStyle.Bold)
             End If
@@ -375,7 +373,7 @@ Partial Public Class PreservationServiceControl
                service.GetSearchConfiguration().GetTokuteiSyoguksn().Equals("3") OrElse _
                service.GetSearchConfiguration().GetBaseupSienKsn().Equals("2") Then
 
-            SetRateControl(True, 2)
+            SetRateControl(True, RateControlID.Shogu)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Decimal
             ' The stored unitage is shown as its absolute value divided by 10, e.g. -125 becomes
             ' "12.5". The unit field is not filled in this branch.
@@ -402,14 +400,14 @@ Partial Public Class PreservationServiceControl
                service.GetSearchConfiguration().GetSyoguksn().Equals("S") OrElse _
                service.GetSearchConfiguration().GetSyoguksn().Equals("T") Then
 
-            SetRateControl(True, 2)
+            SetRateControl(True, RateControlID.Shogu)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Decimal
             Me.inm_Rate.Text = (Math.Abs(service.GetUnitage()) / 10).ToString()
 
         ElseIf service.GetSearchConfiguration().GetSyoguksn().Equals("3") OrElse _
                service.GetSearchConfiguration().GetSyoguksn().Equals("4") Then
 
-            SetRateControl(True, 1)
+            SetRateControl(True, RateControlID.Syogu)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Decimal
             Me.inm_Rate.Text = (Math.Abs(service.GetUnitage()) / 10).ToString()
             ' This is the only branch that fills inm_Rate2. It takes GetUnitageSyoguksn as stored,
@@ -419,24 +417,24 @@ Partial Public Class PreservationServiceControl
         ElseIf service.GetSearchConfiguration().GetSybsgsn().Equals("2") OrElse _
                service.GetSearchConfiguration().GetSmbldgsn().Equals("2") Then
 
-            SetRateControl(True, 3)
+            SetRateControl(True, RateControlID.Sybsgsn)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Target
             Me.inm_Rate.Text = Math.Abs(service.GetUnitage()).ToString()
         ElseIf service.GetSearchConfiguration().GetKaigoKansenTokurei().Equals("2") Then
 
-            SetRateControl(True, 0)
+            SetRateControl(True, RateControlID.MD)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Decimal
             Me.inm_Rate.Text = (Math.Abs(service.GetUnitage()) / 10).ToString()
 
         ElseIf service.GetSearchConfiguration().GetSeikatuRiha().Equals("2") Then
 
-            SetRateControl(True, 3)
+            SetRateControl(True, RateControlID.Sybsgsn)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Target
             Me.inm_Rate.Text = Math.Abs(service.GetUnitage()).ToString()
 
         ElseIf service.GetSearchConfiguration().GetKaigoGyomuKeikakuMisakutei().Equals("2") Then
 
-            SetRateControl(True, 3)
+            SetRateControl(True, RateControlID.Sybsgsn)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Target
             Me.inm_Rate.Text = Math.Abs(service.GetUnitage()).ToString()
         Else
@@ -450,9 +448,9 @@ Partial Public Class PreservationServiceControl
         '6:「将来1」(72x..、74x..)
         '7:「将来2」(モーニングケア)
         '9:「喀痰吸引（医療的ケア）」
-        If CType(service, CareService).GetUnitageType().Equals("06") = True OrElse _
-           CType(service, CareService).GetUnitageType().Equals("07") = True OrElse _
-           CType(service, CareService).GetUnitageType().Equals("09") = True Then
+        If service.GetUnitageType().Equals("06") = True OrElse _
+           service.GetUnitageType().Equals("07") = True OrElse _
+           service.GetUnitageType().Equals("09") = True Then
 
             Me.chk_Abbreviate.Checked = True
         Else
@@ -559,7 +557,7 @@ Partial Public Class PreservationServiceControl
 
             ' The first six characters of the start date are compared as text with "202606". This
             ' orders correctly only while both strings are digits of the same length.
-            If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202606") >= 0 AndAlso _
+            If service.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 AndAlso _
                searchConf.GetSyoguksn().Equals("2") AndAlso _
                service.GetUnitageType().Equals("01") Then
 

@@ -199,7 +199,7 @@ Partial Public Class PreservationServiceControl
                 ' When editing, a grid row with the same code and the same start month is taken to
                 ' be the entry being edited, so it is not compared with itself. Only rows with a
                 ' different start month get the overlap check.
-                If Not keyStart.Equals(CType(Util.DateUtil.ToDominicalDate(idt_KikanStart.JapaneseDate, True), String)) Then
+                If Not keyStart.Equals(Util.DateUtil.ToDominicalDate(idt_KikanStart.JapaneseDate, True)) Then
                     CheckOverlapping(idt_KikanStart, idt_KikanEnd, keyStart, keyEnd)
                 End If
             End If

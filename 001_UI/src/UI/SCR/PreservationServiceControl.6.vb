@@ -9,17 +9,16 @@ Partial Public Class PreservationServiceControl
     Inherits System.Windows.Forms.UserControl
     Implements IServiceRegister
 
-#Region "サービス予定項目の自動計算"
+#Region "利用サービス期間重複チェック処理"
 
     ''' <summary>
-    ''' サービス予定情報 反復再作成の場合、終了再作成をチェックする
+    ''' 利用サービス期間重複チェック処理
     ''' </summary>
     ''' <param name="isNew"></param>
     ''' <param name="isCopy"></param>
     ''' <param name="dataModel"></param>
     ''' <remarks></remarks>
     Private Sub CheckAndUpdateRepeatService(ByVal isNew As Boolean, ByVal isCopy As Boolean, ByVal dataModel As DataGridView)
-        Dim cMaster As New Controller.Master.ServiceMasterController
         '変更前の情報を取得する
         Dim beforeService As ServiceKind = GetSelectedServiceKind()
         Dim bfServeCode As String = ied_Code.Text

@@ -296,9 +296,9 @@ Partial Public Class PreservationServiceControl
                     ' no gap. A text beginning "20240531" gives "202405" and Syoguksn "2", while
                     ' "20240601" gives "202406" and "9". A text shorter than six characters makes
                     ' Substring throw ArgumentOutOfRangeException.
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202405") <= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202405") <= 0 Then
                         searchConfiguration.SetSyoguksn("2")
-                    ElseIf retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    ElseIf retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("9")
                     End If
 
@@ -371,9 +371,9 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetAreadivision("0")
 
                     ' Same month split as Kubun "14": "5" up to "202405", "8" from "202406".
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202405") <= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202405") <= 0 Then
                         searchConfiguration.SetSyoguksn("5")
-                    ElseIf retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    ElseIf retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("8")
                     End If
 
@@ -398,9 +398,9 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetAreadivision("0")
 
                     ' Same month split: "6" up to "202405", "7" from "202406".
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202405") <= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202405") <= 0 Then
                         searchConfiguration.SetSyoguksn("6")
-                    ElseIf retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    ElseIf retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("7")
                     End If
 
@@ -575,7 +575,7 @@ Partial Public Class PreservationServiceControl
                     ' case writes no Syoguksn at all, so the search configuration keeps whatever
                     ' it already held. Kubun "50" to "63" follow the same rule, each with its own
                     ' letter.
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("A")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -597,7 +597,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("B")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -619,7 +619,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("C")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -641,7 +641,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("D")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -662,7 +662,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("E")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -683,7 +683,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("F")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -703,7 +703,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("G")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -723,7 +723,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("H")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -743,7 +743,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("J")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -763,7 +763,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("K")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -783,7 +783,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("L")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -803,7 +803,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("M")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -823,7 +823,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("N")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -843,7 +843,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("P")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -863,7 +863,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("R")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -907,7 +907,7 @@ Partial Public Class PreservationServiceControl
                     ' The threshold here is "202606", not the "202406" used by most other Kubun
                     ' codes. For earlier start months this case writes no Syoguksn, although kind
                     ' "46" already has "2" from the block at the top.
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202606") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                         searchConfiguration.SetSyoguksn("2")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -920,22 +920,22 @@ Partial Public Class PreservationServiceControl
                     ' For kind "46" the unitage type comes from a sample service looked up in the
                     ' master, not from the abbreviation checkbox, which is ignored on this path.
                     If retService.GetServiceKindCode.Equals("46") Then
-                        Dim GetRyoyohikaService As CareService = New CareService
+                        Dim sampleService As CareService = New CareService
                         Dim ServiceController As New ServiceMasterController
 
                         ' retService is passed in its current state, with every field written
                         ' above this line, including the rate × 10 unitage and Syoguksn. Moving
                         ' this call earlier hands the lookup a less complete record.
-                        GetRyoyohikaService = ServiceController.GetSampleServiceBySyoguksnKbn(retService)
+                        sampleService = ServiceController.GetSampleServiceBySyoguksnKbn(retService)
                         ' Only sample types "08" and "01" are copied, and "01" also brings the
                         ' sample's UnitageSyoguksn. Any other type leaves retService's unitage
                         ' type as it was: "06" when abbreviation is checked, and not written by
                         ' this method otherwise.
-                        If GetRyoyohikaService.GetUnitageType = "08" Then
-                            retService.SetUnitageType(GetRyoyohikaService.GetUnitageType)
-                        ElseIf GetRyoyohikaService.GetUnitageType = "01" Then
-                            retService.SetUnitageType(GetRyoyohikaService.GetUnitageType)
-                            retService.SetUnitageSyoguksn(GetRyoyohikaService.GetUnitageSyoguksn)
+                        If sampleService.GetUnitageType = "08" Then
+                            retService.SetUnitageType(sampleService.GetUnitageType)
+                        ElseIf sampleService.GetUnitageType = "01" Then
+                            retService.SetUnitageType(sampleService.GetUnitageType)
+                            retService.SetUnitageSyoguksn(sampleService.GetUnitageSyoguksn)
                         End If
                     Else
                         If chk_Abbreviate.Checked Then
@@ -953,7 +953,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetAreadivision("0")
                     ' Uses the "202606" threshold, as "65", "67" and "69" do. Kubun "68" uses
                     ' "202406".
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202606") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                         searchConfiguration.SetSyoguksn("7")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -973,7 +973,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202606") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                         searchConfiguration.SetSyoguksn("S")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -993,7 +993,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfiguration.SetSyoguksn("8")
                     End If
                     searchConfiguration.SetSybsgsn("0")
@@ -1014,7 +1014,7 @@ Partial Public Class PreservationServiceControl
                     searchConfiguration.SetSpecialAreaAdder("0")
                     searchConfiguration.SetOfficedivision("0")
                     searchConfiguration.SetAreadivision("0")
-                    If retService.GetStartDate().ToString.Substring(0, 6).CompareTo("202606") >= 0 Then
+                    If retService.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                         searchConfiguration.SetSyoguksn("T")
                     End If
                     searchConfiguration.SetSybsgsn("0")

@@ -254,8 +254,7 @@ Partial Public Class PreservationServiceControl
                     Next
                 End If
 
-                'CASE 983
-                If service.GetStartDate().ToString().Substring(0, 6).CompareTo("202606") < 0 Then
+                If service.GetStartDate().Substring(0, 6).CompareTo("202606") < 0 Then
                     ' Once one of these Syoguksn values matches, the method returns even if the
                     ' code is absent. In that case the plan-not-drafted check below is never
                     ' reached for this service.
@@ -544,7 +543,6 @@ Partial Public Class PreservationServiceControl
                 ' A -1 here means none of the configured flags matched a code present in the
                 ' combo.
                 Return -1
-                'END 983
             End If
         End If
     End Function
@@ -627,7 +625,7 @@ Partial Public Class PreservationServiceControl
 
         ' The rate controls are reset before the new list is loaded, so values from the previously
         ' chosen service kind do not carry over.
-        Me.SetRateControl(False, 0)
+        Me.SetRateControl(False, RateControlID.MD)
 
         ' The contents are cleared before the selection is reset, so the reset applies to the
         ' rebuilt list and not the old one.

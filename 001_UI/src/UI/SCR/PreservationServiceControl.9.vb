@@ -64,7 +64,7 @@ Partial Public Class PreservationServiceControl
 
         '期間
         Dim pController As New ServiceMasterDataController()
-        Dim pFacility As IList = pController.GetKikanSettings()
+        Dim pKikanSettings As IList = pController.GetKikanSettings()
 
         Me.icmb_Kikan.Clear()
         Me.icmb_Kikan.SelectedIndex = -1
@@ -75,7 +75,7 @@ Partial Public Class PreservationServiceControl
         Me.icmb_Kikan.SubItems.Add(0, String.Empty)
 
         'コードマスタ一覧分繰り返し
-        For Each pEntry As CodeName In pFacility
+        For Each pEntry As CodeName In pKikanSettings
             Dim index As Integer = Me.icmb_Kikan.Items.Add(pEntry.GetName())
             Me.icmb_Kikan.SubItems.Add(index, pEntry.GetCode())
         Next
@@ -259,10 +259,10 @@ Partial Public Class PreservationServiceControl
         '期間が重なる場合
         If dateCheck Then
 
-            ' retFlg False means the overlapping entry has the same category. While the
+            ' isDistinct False means the overlapping entry has the same category. While the
             ' facility-type combo is enabled, its facility type must also match. Only then is it
             ' an error.
-            Dim retFlg As Boolean = True
+            Dim isDistinct As Boolean = True
 
             '更新対象介護保険サービスが特定の施設/事業所種別且つ利用可能な場合、
             '施設/事業所種別のチェックを許容する
@@ -270,17 +270,17 @@ Partial Public Class PreservationServiceControl
                 ' Requires a selected category and facility type, because SelectedIndex is used
                 ' directly as the SubItems key.
                 If (Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex).Equals(syoguKsnKbn) And Me.icmb_ShisetuRukei.SubItems(Me.icmb_ShisetuRukei.SelectedIndex).Equals(facilityType)) Then
-                    retFlg = False
+                    isDistinct = False
                 End If
             Else
                 If (Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex).Equals(syoguKsnKbn)) Then
-                    retFlg = False
+                    isDistinct = False
                 End If
             End If
 
             ' Highlights are set before the throw so the pink marking stays on screen while the
             ' caller shows WKN155.
-            If Not retFlg Then
+            If Not isDistinct Then
                 startDateBox.ComboColor = System.Drawing.Color.Pink
                 endDateBox.ComboColor = System.Drawing.Color.Pink
 
@@ -348,7 +348,6 @@ Partial Public Class PreservationServiceControl
     '''   特定サービスの期間開始年月を補正する
     ''' </summary>
     Private Sub setIdtKikanStart()
-        Dim main As Controller.Master.ServiceMasterController = New Controller.Master.ServiceMasterController()
         If Me.icmb_Code.SelectedIndex >= 0 AndAlso Not Me.ied_Code.Text.Equals(String.Empty) Then
             Dim pService As CareService = getSampleServiceEntity()
             ' This compares strings. A sample for item 6160 under kind 25 or 2B that starts before
@@ -437,7 +436,7 @@ Partial Public Class PreservationServiceControl
 
                 ' The start month only moves later, never earlier. Example: entered 202404 becomes
                 ' "20240401", and a sample starting "20240601" moves it to 202406.
-                If service.GetStartDate() > Me.idt_KikanStart.DominicalDate.ToString().Substring(0, 6) & "01" Then
+                If service.GetStartDate() > Me.idt_KikanStart.DominicalDate.Substring(0, 6) & "01" Then
                     Me.idt_KikanStart.DominicalDate = DateUtil.ToNumberDate(service.GetStartDate()).ToString().Substring(0, 6)
                 End If
                 ' SetSampleService enables the rate inputs. They are locked again here so the
@@ -471,7 +470,7 @@ Partial Public Class PreservationServiceControl
             service.GetSearchConfiguration().GetAreaivision().Equals("2") Then
             ' For kind 67 the rate controls and value are left untouched.
             If Not Me.GetSelectedServiceKind().GetServiceKindCode().Equals("67") Then
-                Me.SetRateControl(True, 0)
+                Me.SetRateControl(True, RateControlID.MD)
                 Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Value
                 ' Math.Abs shows a stored deduction as a positive number. This branch shows the
                 ' value without scaling.
@@ -483,7 +482,7 @@ Partial Public Class PreservationServiceControl
                 service.GetSearchConfiguration().GetTokuteiSyoguksn().Equals("2") OrElse
                 service.GetSearchConfiguration().GetTokuteiSyoguksn().Equals("3") OrElse
                 service.GetSearchConfiguration().GetBaseupSienKsn().Equals("2") Then
-            Me.SetRateControl(True, 2)
+            Me.SetRateControl(True, RateControlID.Shogu)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Rate1
             ' The stored value is in tenths of a percent. Example: -137 is shown as 13.7.
             Me.inm_Rate.Text = (Math.Abs(service.GetUnitage()) / 10).ToString()
@@ -507,14 +506,14 @@ Partial Public Class PreservationServiceControl
                 service.GetSearchConfiguration().GetSyoguksn().Equals("R") OrElse
                 service.GetSearchConfiguration().GetSyoguksn().Equals("S") OrElse
                 service.GetSearchConfiguration().GetSyoguksn().Equals("T") Then
-            Me.SetRateControl(True, 2)
+            Me.SetRateControl(True, RateControlID.Shogu)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Rate1
             Me.inm_Rate.Text = (Math.Abs(service.GetUnitage()) / 10).ToString()
         ElseIf service.GetSearchConfiguration().GetSyoguksn().Equals("3") OrElse
                 service.GetSearchConfiguration().GetSyoguksn().Equals("4") Then
             ' Mode 1 also shows the second rate field, which holds the separate improvement unit
             ' value unscaled.
-            Me.SetRateControl(True, 1)
+            Me.SetRateControl(True, RateControlID.Syogu)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Rate1
             Me.inm_Rate.Text = (Math.Abs(service.GetUnitage()) / 10).ToString()
             Me.inm_Rate2.Text = service.GetUnitageSyoguksn().ToString()
@@ -522,19 +521,19 @@ Partial Public Class PreservationServiceControl
                 service.GetSearchConfiguration().GetSmbldgsn().Equals("2") Then
             ' Mode 3 labels the value as a deduction rate, but the value itself is not divided by
             ' 10.
-            Me.SetRateControl(True, 3)
+            Me.SetRateControl(True, RateControlID.Sybsgsn)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Value
             Me.inm_Rate.Text = Math.Abs(service.GetUnitage()).ToString()
         ElseIf service.GetSearchConfiguration().GetKaigoKansenTokurei().Equals("2") Then
-            Me.SetRateControl(True, 0)
+            Me.SetRateControl(True, RateControlID.MD)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Rate1
             Me.inm_Rate.Text = (Math.Abs(service.GetUnitage()) / 10).ToString()
         ElseIf service.GetSearchConfiguration().GetSeikatuRiha().Equals("2") Then
-            Me.SetRateControl(True, 3)
+            Me.SetRateControl(True, RateControlID.Sybsgsn)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Value
             Me.inm_Rate.Text = Math.Abs(service.GetUnitage()).ToString()
         ElseIf service.GetSearchConfiguration().GetKaigoGyomuKeikakuMisakutei().Equals("2") Then
-            Me.SetRateControl(True, 3)
+            Me.SetRateControl(True, RateControlID.Sybsgsn)
             Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Value
             Me.inm_Rate.Text = Math.Abs(service.GetUnitage()).ToString()
         Else
@@ -561,7 +560,7 @@ Partial Public Class PreservationServiceControl
         Me.SetComboBoxBackColor(Color.White, Me.icmb_Kubun)
         ' This must stay after the SetRateControl calls above, because it overrides the visibility
         ' they set. The start is compared as a yyyyMM string.
-        If service.GetStartDate().ToString().Substring(0, 6).CompareTo("202606") >= 0 AndAlso service.GetSearchConfiguration().GetSyoguksn().Equals("2") AndAlso service.GetUnitageType().Equals("01") Then
+        If service.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 AndAlso service.GetSearchConfiguration().GetSyoguksn().Equals("2") AndAlso service.GetUnitageType().Equals("01") Then
             Me.lbl_Rate.Visible = False
             Me.lbl_Rate2.Visible = False
             Me.inm_Rate.Enabled = False
