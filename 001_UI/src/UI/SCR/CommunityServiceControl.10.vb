@@ -111,7 +111,7 @@ Partial Public Class CommunityServiceControl
     Friend Sub SetServiceKindData() Implements IServiceRegister.SetServiceKindData
         Dim master As New Controller.Master.ServiceMasterDataController
 
-        Dim serviceKinds As IList = master.GetServiceKinds(Business.Master.TO.ServiceType.Kyotakukanri)
+        Dim serviceKinds As IList = master.GetServiceKinds(Business.Master.TO.ServiceType.COMMUNITY)
 
         'プルダウンをクリア
         Me.icmb_Code.Clear()
@@ -219,7 +219,7 @@ Partial Public Class CommunityServiceControl
     End Sub
 
     ''' <summary>
-    ''' 所要時間でチェックを入れた場合パネルを表示する
+    ''' 旧措置入所者でチェックを入れた場合パネルを表示する
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
@@ -340,7 +340,7 @@ Partial Public Class CommunityServiceControl
             ' The master end date is cut to its first six digits, because the date box holds a
             ' month. Example: 20250331 becomes 202503.
             Me.idt_KikanEnd.DominicalDate = Util.DateUtil.ToNumberDate(sampleService.GetEndDate()).ToString().Substring(0, 6)
-            'マスタの開始日が編集中の終了日を超えていない場合開始日のセットを行う
+            'マスタの開始日が入力中の開始年月より後の場合、開始年月をマスタの開始日に合わせる
 
             If sampleService.GetStartDate() > Me.idt_KikanStart.DominicalDate.ToString().Substring(0, 6) & "01" Then
 

@@ -114,9 +114,9 @@ Namespace UI.SCR
                 Me.SetRateControl(False, 0)
             Else
                 ' The special-setting code picks the SetRateControl argument: 2 for 14, 17, 18,
-                ' 30, 31, 46 and 49–69; 1 for 15 and 16; 3 for 20, 25, 47 and 48; 0 for 01, 10,
-                ' 11, 41 and 42. Unlisted codes and "08", "09", "12" leave the rate controls
-                ' disabled.
+                ' 30, 31, 46, 49–63 and 65–69; 1 for 15 and 16; 3 for 20, 25, 47 and 48; 0 for
+                ' 01, 10, 11, 41 and 42. Unlisted codes and "08", "09", "12" leave the rate
+                ' controls disabled.
                 Select Case CType(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex), String)
 
                     Case "01", "10", "11", "14", "15", "16", "17", "18", "25", "30", "31", _
@@ -287,7 +287,7 @@ Namespace UI.SCR
         ''' This panel always registers community services.
         ''' </summary>
         Friend Function GetServiceType() As ServiceType Implements IServiceRegister.GetServiceType
-            Return (ServiceType.CommunityService)
+            Return (ServiceType.COMMUNITY)
         End Function
 
         ''' <summary>

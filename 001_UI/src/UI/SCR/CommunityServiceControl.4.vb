@@ -41,7 +41,7 @@ Partial Public Class CommunityServiceControl
             ' Passing False disables and unchecks chk_Abbreviate. SetEnabledAbbreviate makes its
             ' own IsImported call, so this branch and that call each query the controller.
             Call SetEnabledAbbreviate(False) ' 項目_略称
-            chk_Kyushochinyusyosya.Enabled = False  '急性増悪児入所者
+            chk_Kyushochinyusyosya.Enabled = False  '旧措置入所者
             icmb_Jyoken.Enabled = False             '適用条件
             icmb_Kubun.Enabled = False              '区分
             lbl_ServiceNissu.Enabled = True         '給付管理単位数
@@ -102,7 +102,7 @@ Partial Public Class CommunityServiceControl
             ied_Code.Enabled = False                '項目コード
             idt_KikanStart.Enabled = False          '年月期間
             Call SetEnabledAbbreviate(False) ' 項目_略称
-            chk_Kyushochinyusyosya.Enabled = False  '急性増悪児入所者
+            chk_Kyushochinyusyosya.Enabled = False  '旧措置入所者
             icmb_Jyoken.Enabled = False             '適用条件
             icmb_Kubun.Enabled = False              '区分
             lbl_Shikyugendogaku.Enabled = False     '支給限度額基準編入区分
@@ -247,7 +247,7 @@ Partial Public Class CommunityServiceControl
         chk_Kaigo3.Checked = False             '要介護状態区分による基準に該当する者
         chk_Kaigo4.Checked = False             '要介護状態区分による基準に該当する者
         chk_Kaigo5.Checked = False             '要介護状態区分による基準に該当する者
-        chk_Kyushochinyusyosya.Checked = False '医療的なケアを必要とする者が15.5%未満の施設に入所する者
+        chk_Kyushochinyusyosya.Checked = False '旧措置入所者
         icmb_Tani.SelectedIndex = -1        '算定単位
         icmb_Kikan.SelectedIndex = -1       '算定期間
         inm_Kaisu.Text = "0"                '初期算定回数
@@ -381,7 +381,7 @@ Partial Public Class CommunityServiceControl
             ' its group locked.
             Select Case GetSelectedServiceKind.GetServiceKindCode
                 Case "32", "37", "36"
-                    chk_Kyushochinyusyosya.Enabled = False '急性増悪児入所者
+                    chk_Kyushochinyusyosya.Enabled = False '旧措置入所者
                     lbl_Shikyugendogaku.Enabled = False   '支給限度額基準編入区分
                     grp_TaisyoTaisyogai2.Enabled = False     '対象対象外
                     rdo_Taisyogai2.Checked = True
@@ -390,7 +390,7 @@ Partial Public Class CommunityServiceControl
                 ' Only kind "54" enables chk_Kyushochinyusyosya. It is not unchecked in the other
                 ' cases, so a previous tick stays while disabled.
                 Case "54"
-                    chk_Kyushochinyusyosya.Enabled = True '急性増悪児入所者
+                    chk_Kyushochinyusyosya.Enabled = True '旧措置入所者
                     lbl_Shikyugendogaku.Enabled = False   '支給限度額基準編入区分
                     grp_TaisyoTaisyogai2.Enabled = False     '対象対象外
                     rdo_Taisyogai2.Checked = True
@@ -399,7 +399,7 @@ Partial Public Class CommunityServiceControl
                 ' "78" differs from Case Else only in disabling both chk_Shien boxes and in
                 ' leaving rdo_Taisyo1 as it is.
                 Case "78"
-                    chk_Kyushochinyusyosya.Enabled = False '急性増悪児入所者
+                    chk_Kyushochinyusyosya.Enabled = False '旧措置入所者
                     lbl_Shikyugendogaku.Enabled = True   '支給限度額基準編入区分
                     grp_TaisyoTaisyogai2.Enabled = True     '対象対象外
                     rdo_Taisyo2.Checked = True
@@ -408,7 +408,7 @@ Partial Public Class CommunityServiceControl
                     chk_Shien1.Enabled = False
                     chk_Shien2.Enabled = False
                 Case Else
-                    chk_Kyushochinyusyosya.Enabled = False '急性増悪児入所者
+                    chk_Kyushochinyusyosya.Enabled = False '旧措置入所者
                     lbl_Shikyugendogaku.Enabled = True   '支給限度額基準編入区分
                     grp_TaisyoTaisyogai2.Enabled = True     '対象対象外
                     rdo_Taisyo2.Checked = True

@@ -270,13 +270,13 @@ Namespace UI.SCR
                 grp_Touroku.Enabled = False
                 ' The labels get an RGB (192, 255, 255) background and a new font on each call in
                 ' reference mode.
-                lbl_Ryakusyo.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                lbl_Ryakusyo.BackColor = Color.FromArgb(192, 255, 255)
                 lbl_Ryakusyo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-                lbl_Tanisu.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                lbl_Tanisu.BackColor = Color.FromArgb(192, 255, 255)
                 lbl_Tanisu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-                lbl_NengetsuKikan.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                lbl_NengetsuKikan.BackColor = Color.FromArgb(192, 255, 255)
                 lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-                lbl_SanteiTani.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                lbl_SanteiTani.BackColor = Color.FromArgb(192, 255, 255)
                 lbl_SanteiTani.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                 lbl_Taisyousya.Visible = False
             End If

@@ -189,7 +189,7 @@ Partial Public Class CommunityServiceControl
             '   明細No
             serviceCode = dataModel.Rows(colCount).Cells(0).Value.ToString()
             'サービスコード
-            Dim sv_code = serviceCode.Substring(0, 2).ToString()
+            Dim sv_code = serviceCode.Substring(0, 2)
             '   開始年月
             start = DateUtil.ToDominicalDate(dataModel.Rows(colCount).Cells(1).Value.ToString(), True)
             '   終了年月
@@ -616,7 +616,6 @@ Partial Public Class CommunityServiceControl
                 Me.rdo_Taisyogai1.BackColor = Color.White
             End If
 
-            ' 2018.09.12 要望#10177 追加対応
         ElseIf Not String.IsNullOrEmpty(icmb_Kubun.SelectedItem) AndAlso _
                Me.icmb_Kubun.SubItems(icmb_Kubun.SelectedIndex).Equals("46") Then
             ' Kubun "46" is reported with WK0086.

@@ -15,15 +15,13 @@ Partial Public Class CommunityServiceControl
     ''' </summary>
     Private Sub CheckAndUpdateRepeatService(ByVal isNew As Boolean, ByVal isCopy As Boolean, ByVal dataModel As DataGridView)
         Dim ctrlServiceMaster As New Controller.Master.ServiceMasterController()
-        Dim cmpServiceCode As CustomControl.CustomTextBox
 
         ' Get selected Service Kind
         Dim serviceKind As ServiceKind = GetSelectedServiceKind()
         ' Create Confirm Message
-        cmpServiceCode = ied_Code
         ' Grid column 0 must hold the same "kind-code" format for the comparison below to find a
         ' match.
-        Dim serviceIsConfirm As String = serviceKind.GetServiceKindCode() + "-" + DirectCast(cmpServiceCode, TextBox).Text
+        Dim serviceIsConfirm As String = serviceKind.GetServiceKindCode() + "-" + ied_Code.Text
         'Check if add mode or copy mode
         If (isNew OrElse isCopy) Then
             ' Rows are scanned only in add or copy mode, so editing an existing service shows no

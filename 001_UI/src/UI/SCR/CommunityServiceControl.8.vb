@@ -50,7 +50,7 @@ Namespace UI.SCR
                 ' 単位数
                 .SetUnitage(Convert.ToInt32(Me.inm_Tani.Value))
                 ' サービス体系
-                .SetServiceType(Business.Master.TO.ServiceType.CommunicationBasedService)
+                .SetServiceType(Business.Master.TO.ServiceType.COMMUNITY)
 
                 ' 単位名区分
                 If chk_Abbreviate.Checked() = True Then
@@ -199,8 +199,8 @@ Namespace UI.SCR
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
                             ssTo.SetSmbldgsn("0")                   ' 小規模多機能型居宅介護事業所加算
 
-                            ' "13" sets the emergency calculation type to "2". All other
-                            ' categories write "0".
+                            ' "13" sets the emergency calculation type to "2" and "04" sets it
+                            ' to "1". All other categories write "0".
                             scTo.SetEmergencyCalcType("2")          ' 緊急時区分の算出区分
                             scTo.SetOvernightType("0")              ' 宿泊区分の算出区分
                             scTo.SetConsultationType("0")           ' 相談区分の算出区分

@@ -176,7 +176,7 @@ Partial Public Class CommunityServiceControl
             Next
             Return -1
         Else
-            ' Unlike the branches above, these four checks have no Return -1 on a miss: when the
+            ' Unlike the branches above, these five checks have no Return -1 on a miss: when the
             ' flag is set but its code is absent, evaluation carries on with the next check.
             If searchConf.GetTokuteiSyoguksn().Equals("2") Then
                 For count As Integer = 0 To combo.Items.Count - 1
@@ -518,25 +518,25 @@ Partial Public Class CommunityServiceControl
         '----- 初期化処理 -----
         Me.icmb_Jyoken.Clear()
         ' Clears any selection left from the previous service kind before the list is rebuilt.
-        CType(Me.icmb_Jyoken, System.Windows.Forms.ComboBox).SelectedIndex = -1
+        Me.icmb_Jyoken.SelectedIndex = -1
         '----- 最初に空行入れる -----
-        CType(Me.icmb_Jyoken, System.Windows.Forms.ComboBox).Items.Add(String.Empty)
+        Me.icmb_Jyoken.Items.Add(String.Empty)
         ' The blank row at index 0 with an empty code lets the user leave the condition unset, and
         ' keeps SubItems keys equal to Items indices for GetSelectedComboIndex. Dictionary.Add
         ' throws on a duplicate key, so SubItems must be empty at this point.
-        CType(Me.icmb_Jyoken.SubItems, Generic.Dictionary(Of Integer, Object)).Add(0, String.Empty)
+        Me.icmb_Jyoken.SubItems.Add(0, String.Empty)
         For Each codeName As Business.ControlMaster.TO.CodeName In list
             ' コンボボックス設定
-            Dim i As Integer = CType(Me.icmb_Jyoken, System.Windows.Forms.ComboBox).Items.Add(codeName.GetName())
+            Dim i As Integer = Me.icmb_Jyoken.Items.Add(codeName.GetName())
             ' The index returned by Items.Add is used as the key, keeping each name and its code
             ' at the same position. This holds only while the combo is unsorted; with Sorted set,
             ' Add returns the sorted position and earlier entries shift, so their keys would no
             ' longer match.
-            CType(Me.icmb_Jyoken.SubItems, Generic.Dictionary(Of Integer, Object)).Add(i, codeName.GetCode())
+            Me.icmb_Jyoken.SubItems.Add(i, codeName.GetCode())
         Next
         ' The blank row is always present, so Count > 1 means at least one real condition exists.
         ' An empty list leaves only the blank row and disables the combo.
-        If CType(Me.icmb_Jyoken, System.Windows.Forms.ComboBox).Items.Count > 1 Then
+        If Me.icmb_Jyoken.Items.Count > 1 Then
             Me.icmb_Jyoken.Enabled = True
         Else
             Me.icmb_Jyoken.Enabled = False
@@ -563,10 +563,10 @@ Partial Public Class CommunityServiceControl
         Me.idt_KikanEnd.ComboColor = color
 
 
-        'サービス種類
+        '算定単位
         SetComboBoxBackColor(color, Me.icmb_Tani)
 
-        '期間中の単位数
+        '算定期間
         SetComboBoxBackColor(color, Me.icmb_Kikan)
 
         '日数回数

@@ -88,7 +88,7 @@ Public Class CommunityServiceListForm
     ''' <remarks></remarks>
     Private Sub SetCommunityServiceList()
 
-        '00-10.事業所サービス種類画面にて選択した事業所のサービス一覧を取得
+        '事業所サービス種類画面にて選択した事業所のサービス一覧を取得
         Dim controller As New ServiceMasterController
 
         ' The flag is read only here, inside ShowDialog, so setSogojigyouFlag must be called
@@ -98,16 +98,15 @@ Public Class CommunityServiceListForm
             searchTarget.SetServiceKindCode(serviceKind.GetServiceKindCode)
             Me.serviceList = controller.GetEnterpriseServiceByType(searchTarget)
         Else
-            Me.serviceList = controller.GetImportedCommunityServices(ServiceType.CodeService, serviceKind.GetServiceKindCode)
+            Me.serviceList = controller.GetImportedCommunityServices(ServiceType.COMMUNITY, serviceKind.GetServiceKindCode)
         End If
 
-        '-30.サービス一覧領域にサービスコード、適用開始年月、サービス名称をセットする
+        'サービス一覧領域にサービスコード、適用開始年月、サービス名称をセットする
         SetList(getCapableServiceList())
 
     End Sub
 
-    '-40.選択したサービスコードまでスプレッドをスクロールする
-    ' Scroll Spread
+    '指定した行を選択状態にする
     Private Sub SelectCommunityServiceRow(ByVal rowIndex As Integer)
         Me.spr_ServiceList.ClearSelection()
 
@@ -133,9 +132,7 @@ Public Class CommunityServiceListForm
     ''' <param name="sender">イベントソース</param>
     ''' <param name="e">イベント</param>
     Private Sub chk_ShowAll_CheckedChanged(sender As Object, e As EventArgs) Handles chk_ShowAll.CheckedChanged
-        Dim Services As IList = getCapableServiceList()
-
-        SetList(Services)
+        SetList(getCapableServiceList())
     End Sub
 
     ''' <summary>
@@ -186,7 +183,7 @@ Public Class CommunityServiceListForm
         Return If(chk_ShowAll.Checked, serviceList, filterService(serviceList))
     End Function
 
-    '01-30. スプレッドのセルをクリックする
+    'スプレッドのセルをクリックする
     ''' <summary>
     ''' スプレッドのセルをクリックし選択状態にする
     ''' </summary>

@@ -21,7 +21,7 @@ Public Class MunicipalityServiceControl
     End Sub
 
 #Region " ボタンイベント等の実体部分 "
-    Private Sub CommunityServiceControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MunicipalityServiceControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The input group stays disabled until one of the mode methods enables it.
         grp_Touroku.Enabled = False
 
@@ -77,7 +77,7 @@ Public Class MunicipalityServiceControl
     ''' </summary>
     ''' <remarks>介護サービスマスタ登録・検索ウィンドウで使用します。</remarks>
     Friend Function GetServiceType() As Business.Master.TO.ServiceType Implements IServiceRegister.GetServiceType
-        Return Business.Master.TO.ServiceType.Service03
+        Return Business.Master.TO.ServiceType.MUNICIPALITY
     End Function
     ''' <summary>
     ''' 登録可能フラグを取得します。
@@ -252,7 +252,7 @@ Public Class MunicipalityServiceControl
         Dim controller As ServiceMasterDataController = New ServiceMasterDataController()
 
         '介護サービス種類一覧を取得
-        Dim serviceKinds As IList = controller.GetServiceKinds(ServiceType.KaigoService)
+        Dim serviceKinds As IList = controller.GetServiceKinds(ServiceType.CARE)
 
         'コンボクリアー
         Me.icmb_Code.Clear()
@@ -475,11 +475,11 @@ Public Class MunicipalityServiceControl
         UIDataValidator.CheckRequire(icmb_Tani)
 
         '日数計算区分
-        Dim nom As String = CType(icmb_Tani.SubItems.Item(icmb_Tani.SelectedIndex), String)
+        Dim calcUnitCode As String = CType(icmb_Tani.SubItems.Item(icmb_Tani.SelectedIndex), String)
         ' SelectedIndex is used directly as the SubItems key, so an unselected combo (-1) must not
         ' get this far. Any calculation unit other than "02" cannot be combined with 対象 for
         ' service days.
-        If nom.Equals("02") = False Then
+        If calcUnitCode.Equals("02") = False Then
             If rdo_Taisyo1.Checked = True Then
                 Throw New InvalidDataException("WK0049", rdo_Taisyo1)
             End If
@@ -548,8 +548,8 @@ Public Class MunicipalityServiceControl
     ''' <remarks></remarks>
     Friend Function AssembleCareService() As CareService Implements IServiceRegister.AssembleCareService
         Dim ret As CareService = New CareService()
-        Dim company As ServiceControlConfiguration = ret.GetControlConfiguration()
-        Dim scope As ServiceSearchConfiguration = ret.GetSearchConfiguration()
+        Dim controlConfig As ServiceControlConfiguration = ret.GetControlConfiguration()
+        Dim searchConfig As ServiceSearchConfiguration = ret.GetSearchConfiguration()
 
         ret.SetServiceKindCode(GetSelectedServiceKind.GetServiceKindCode())
 
@@ -563,9 +563,7 @@ Public Class MunicipalityServiceControl
 
         ret.SetUnitage(Convert.ToInt32(inm_Tani.Value))
 
-        ' Every record built here carries Service0319, while GetServiceType reports Service03.
-        Dim svcType As ServiceType = ServiceType.Service0319
-        ret.SetServiceType(svcType)
+        ret.SetServiceType(ServiceType.MUNICIPALITY)
 
         ' A missing unit is stored as an empty string. CheckData requires a unit, so this branch
         ' matters only when this method is called without CheckData.
@@ -578,8 +576,8 @@ Public Class MunicipalityServiceControl
 
         ret.SetLimitCount(Convert.ToInt32(inm_Kaisu.Value))
 
-        ' The flags from here on are fixed for every record built here. Only the service day type
-        ' depends on input.
+        ' The care-level flags come from the checkboxes and the service day type from the radio
+        ' buttons. The other flags set from here on are fixed for every record built here.
         ret.SetNonSupport("0")
 
         If chk_Shien1.Checked Then
@@ -623,21 +621,21 @@ Public Class MunicipalityServiceControl
 
         ' Must use the same "2"/"1" mapping that SetService reads back.
         If rdo_Taisyo1.Checked Then
-            company.SetServiceDayType("2")
+            controlConfig.SetServiceDayType("2")
         Else
-            company.SetServiceDayType("1")
+            controlConfig.SetServiceDayType("1")
         End If
-        company.SetSupplyLimitType("1")
+        controlConfig.SetSupplyLimitType("1")
 
-        scope.SetOverLossType("")
+        searchConfig.SetOverLossType("")
 
-        scope.SetSpecialAreaAdder("0")
+        searchConfig.SetSpecialAreaAdder("0")
 
-        company.SetEmergencyCalcType("0")
+        controlConfig.SetEmergencyCalcType("0")
 
-        company.SetOvernightType("0")
+        controlConfig.SetOvernightType("0")
 
-        company.SetConsultationType("0")
+        controlConfig.SetConsultationType("0")
 
         Return ret
     End Function
@@ -681,9 +679,9 @@ Public Class MunicipalityServiceControl
         Me.rdo_Taisyogai1.BackColor = backColor
     End Sub
     ''' <summary>
-    ''' サブアイテムを返します。
+    ''' サブアイテムが指定値と一致する項目のインデックスを返します。
     ''' </summary>
-    ''' <returns>サブアイテム</returns>
+    ''' <returns>項目のインデックス（該当なしは-1）</returns>
     ''' <remarks></remarks>
     Private Function GetSelectedComboIndex(ByVal combo As CustomControl.CustomComboBox, ByVal value As String) As Integer
         For i As Integer = 0 To combo.Items.Count - 1
@@ -695,9 +693,9 @@ Public Class MunicipalityServiceControl
     End Function
 
     ''' <summary>
-    ''' 選択されてサービスコードを返します。
+    ''' 選択されているサービス種類を返します。
     ''' </summary>
-    ''' <returns>サービスコード</returns>
+    ''' <returns>サービス種類（ServiceKind）</returns>
     ''' <remarks></remarks>
     Private Function GetSelectedServiceKind() As ServiceKind
         ' Needs a selection, because -1 is never added as a key. Callers run this only after the

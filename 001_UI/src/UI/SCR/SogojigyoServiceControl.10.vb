@@ -88,10 +88,10 @@ Partial Public Class SogojigyoServiceControl
 
         ' A tab value that matches no case leaves the layout and visibility as they were.
         Select Case sogojigyoTab
-            Case Business.Master.TO.EnterpriseServiceType.MINASIDOKODI
+            Case Business.Master.TO.EnterpriseServiceType.みなし
                 Me.btn_DispMaster.Visible = False
 
-                ' For MINASIDOKODI the three groups move up by 22 pixels and grp_Hihokensya
+                ' For the みなし tab the three groups move up by 22 pixels and grp_Hihokensya
                 ' shrinks from 101 to 82 pixels high, closing the gap left by the hidden
                 ' care-level boxes.
                 Me.grp_Kyufuritsu.Location = New System.Drawing.Point(7, 381)
@@ -103,7 +103,7 @@ Partial Public Class SogojigyoServiceControl
                 Me.chk_Kaigo3.visible = False
                 Me.chk_Kaigo4.visible = False
                 Me.chk_Kaigo5.visible = False
-            Case Business.Master.TO.EnterpriseServiceType.FU_SIHE
+            Case Business.Master.TO.EnterpriseServiceType.独自
                 Me.btn_DispMaster.Visible = True
 
                 Me.grp_Kyufuritsu.Location = New System.Drawing.Point(7, 403)
@@ -115,7 +115,7 @@ Partial Public Class SogojigyoServiceControl
                 Me.chk_Kaigo3.visible = True
                 Me.chk_Kaigo4.visible = True
                 Me.chk_Kaigo5.visible = True
-            Case Business.Master.TO.EnterpriseServiceType.HUMEI
+            Case Business.Master.TO.EnterpriseServiceType.定率定額
                 Me.btn_DispMaster.Visible = False
 
                 Me.grp_Kyufuritsu.Location = New System.Drawing.Point(7, 403)
@@ -140,18 +140,18 @@ Partial Public Class SogojigyoServiceControl
         ' If the tab matches no case, the caller gets an empty list.
         Dim list As Collections.IList = New Collections.ArrayList
         Select Case sogojigyoTab
-            Case Business.Master.TO.EnterpriseServiceType.MINASIDOKODI
+            Case Business.Master.TO.EnterpriseServiceType.みなし
                 ' Every element must be a ServiceKind, or CType throws. Each tab allows only its
                 ' own fixed set of kind codes.
                 list = serviceKinds.Cast(Of Object) _
                     .Where(Function(kind) CType(kind, ServiceKind).GetServiceKindCode() = "A1" Or _
                                           CType(kind, ServiceKind).GetServiceKindCode() = "A5").ToList()
-            Case Business.Master.TO.EnterpriseServiceType.FU_SIHE
+            Case Business.Master.TO.EnterpriseServiceType.独自
                 list = serviceKinds.Cast(Of Object) _
                 .Where(Function(kind) CType(kind, ServiceKind).GetServiceKindCode() = "A2" Or _
                                       CType(kind, ServiceKind).GetServiceKindCode() = "A6" Or _
                                       CType(kind, ServiceKind).GetServiceKindCode() = "AF").ToList()
-            Case Business.Master.TO.EnterpriseServiceType.HUMEI
+            Case Business.Master.TO.EnterpriseServiceType.定率定額
                 list = serviceKinds.Cast(Of Object) _
                     .Where(Function(kind) CType(kind, ServiceKind).GetServiceKindCode() = "A3" Or _
                                           CType(kind, ServiceKind).GetServiceKindCode() = "A4" Or _
@@ -186,8 +186,8 @@ Partial Public Class SogojigyoServiceControl
         Me.chk_Jigyotaisyousya.Enabled = flag
         Me.chk_Shien1.Enabled = flag
         Me.chk_Shien2.Enabled = flag
-        ' On the MINASIDOKODI tab these boxes are left untouched, because init hides them there.
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.FU_SIHE Then
+        ' On the みなし tab these boxes are left untouched, because init hides them there.
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
             If String.IsNullOrEmpty(Me.icmb_Code.Text) Then
                 Me.chk_Kaigo1.Enabled = False
                 Me.chk_Kaigo2.Enabled = False
@@ -214,7 +214,7 @@ Partial Public Class SogojigyoServiceControl
                 End Select
             End If
         End If
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.HUMEI Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
             If String.IsNullOrEmpty(Me.icmb_Code.Text) Then
                 Me.chk_Kaigo1.Enabled = False
                 Me.chk_Kaigo2.Enabled = False
@@ -344,9 +344,9 @@ Partial Public Class SogojigyoServiceControl
 #Region " サービスコンボからコードが選ばれ、かつサービスコード項目がフォーカスを失った時 "
     Private Sub ied_Code_Leave(sender As Object, e As EventArgs) Handles ied_Code.Leave
 
-        ' The HUMEI tab never prefills from sample services.
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.MINASIDOKODI OrElse _
-           Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.FU_SIHE Then
+        ' The 定率定額 tab never prefills from sample services.
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.みなし OrElse _
+           Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
             Me.findSampleService()
         End If
     End Sub
@@ -564,8 +564,8 @@ Partial Public Class SogojigyoServiceControl
 
         ' Columns 1, 4 and 7 are fixed positions in the grid. Value.ToString needs a non-Nothing
         ' cell value in each of them.
-        Dim dataStartArray As String = DateUtil.ToDominicalDate(dataModel.Rows(i).Cells(START_COLUMN).Value.ToString, True)
-        Dim dataEndArray As String = DateUtil.ToDominicalDate(dataModel.Rows(i).Cells(END_COLUMN).Value.ToString, False)
+        Dim dataStart As String = DateUtil.ToDominicalDate(dataModel.Rows(i).Cells(START_COLUMN).Value.ToString, True)
+        Dim dataEnd As String = DateUtil.ToDominicalDate(dataModel.Rows(i).Cells(END_COLUMN).Value.ToString, False)
         Dim dataInsuranceNo As String = dataModel.Rows(i).Cells(INSURANCE_NO).Value.ToString
 
         ' The key has the form kind code, "-", service code. For example, kind A2 with 1111 typed
@@ -573,10 +573,10 @@ Partial Public Class SogojigyoServiceControl
         If serviceKindItemCode.Equals(selectedServiceKind.GetServiceKindCode + "-" + Me.ied_Code.Text) Then
             ' Same overlap rule as CheckSyoguKsnKbnDpl. It compares the row's period with the
             ' entered start and end, and an end that equals the other start does not overlap.
-            If (dataEndArray.CompareTo(DateUtil.ToDominicalDate(Me.idt_KikanStart.JapaneseDate, True)) > 0 _
-                And dataEndArray.CompareTo(DateUtil.ToDominicalDate(Me.idt_KikanEnd.JapaneseDate, False)) <= 0) _
-            OrElse (DateUtil.ToDominicalDate(Me.idt_KikanEnd.JapaneseDate, False).CompareTo(dataStartArray) > 0 _
-                    And DateUtil.ToDominicalDate(Me.idt_KikanEnd.JapaneseDate, False).CompareTo(dataEndArray) <= 0) Then
+            If (dataEnd.CompareTo(DateUtil.ToDominicalDate(Me.idt_KikanStart.JapaneseDate, True)) > 0 _
+                And dataEnd.CompareTo(DateUtil.ToDominicalDate(Me.idt_KikanEnd.JapaneseDate, False)) <= 0) _
+            OrElse (DateUtil.ToDominicalDate(Me.idt_KikanEnd.JapaneseDate, False).CompareTo(dataStart) > 0 _
+                    And DateUtil.ToDominicalDate(Me.idt_KikanEnd.JapaneseDate, False).CompareTo(dataEnd) <= 0) Then
                 ' Only a matching key plus an overlapping period plus the same insurer number
                 ' counts as a duplicate. The insurer is never looked up separately.
                 If dataInsuranceNo.Equals(Me.insuranceNo) Then

@@ -9,7 +9,7 @@ Partial Public Class SogojigyoServiceControl
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub setRateEnable()
-        If sogojigyoTab = Business.Master.TO.EnterpriseServiceType.Preventive_enterprise_service Then
+        If sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
             ' This needs an item selected in icmb_Code, because SelectedIndex -1 is not a valid
             ' SubItems index. Type "1" means the rate is entered, so the amount is disabled and
             ' forced to 0. Otherwise the rate is disabled and forced to 0, so only one of the two
@@ -38,8 +38,7 @@ Partial Public Class SogojigyoServiceControl
             ' This call also writes a default end month into idt_KikanEnd when it is empty, so the
             ' screen can change here even though only the start date is read.
             selectedEntity = getSampleServiceEntity()
-            '[GLIS]2227、2228
-            If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.Preventive_enterprise_service AndAlso
+            If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 AndAlso
                 Not isCopy AndAlso
                 (selectedEntity.GetStartDate() < "20240401") Then
                 Me.chk_Kaigo1.Enabled = False
@@ -51,8 +50,8 @@ Partial Public Class SogojigyoServiceControl
             Else
                 ' This needs at least two characters in icmb_Code.Text. Kinds not listed below
                 ' leave the care-level boxes exactly as they were.
-                Dim serviceCode As String = Me.icmb_Code.Text.Substring(0, 2)
-                Select Case serviceCode
+                Dim serviceKindCode As String = Me.icmb_Code.Text.Substring(0, 2)
+                Select Case serviceKindCode
                     Case "A3", "A4", "A7", "A8"
                         Me.chk_Kaigo1.Enabled = True
                         Me.chk_Kaigo2.Enabled = True
@@ -98,8 +97,8 @@ Partial Public Class SogojigyoServiceControl
         ' other kind ends at the maximum month. This also shows the field takes a six-digit
         ' year-month.
         If Me.idt_KikanEnd.DominicalDate.Equals("") Then
-            Dim serviceCode As String = Me.icmb_Code.Text.Substring(0, 2)
-            If serviceCode = "A1" OrElse serviceCode = "A5" Then
+            Dim serviceKindCode As String = Me.icmb_Code.Text.Substring(0, 2)
+            If serviceKindCode = "A1" OrElse serviceKindCode = "A5" Then
                 Me.idt_KikanEnd.DominicalDate = "202103"
             Else
                 Me.idt_KikanEnd.DominicalDate = Util.DateUtil.GetMaxDominicalMonth()
@@ -122,9 +121,9 @@ Partial Public Class SogojigyoServiceControl
     ''' <remarks></remarks>
     Private Sub setTaisyoTaisyogai2Enable()
         Dim serviceKindCode As String = DirectCast(Me.icmb_Code.SubItems(Me.icmb_Code.SelectedIndex), Business.Master.TO.ServiceKind).GetServiceKindCode()
-        '[GLIS]サービス項目マスタがインポート済みの場合
+        'サービス項目マスタがインポート済みの場合
         Dim Servicebiz As Controller.Master.ServiceMasterController = New Controller.Master.ServiceMasterController
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.Preventive_enterprise_service Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
 
             '「認知機能低下予防活動A9」「介護予防短期集中予防サービスAA」
             '「住民主体による支援AB」「生活機能向上短期集中プログラムAC」
@@ -136,7 +135,7 @@ Partial Public Class SogojigyoServiceControl
                 OrElse serviceKindCode = "AD" _
                 OrElse serviceKindCode = "AE" Then
 
-                ' On the preventive tab, these kinds lock the group and force 対象外. All other kinds
+                ' On the 定率定額 tab, these kinds lock the group and force 対象外. All other kinds
                 ' unlock it and reset the choice to 対象.
                 Me.lbl_Shikyugendogaku.Enabled = False
                 Me.grp_TaisyoTaisyogai2.Enabled = False
@@ -147,9 +146,9 @@ Partial Public Class SogojigyoServiceControl
                 Me.grp_TaisyoTaisyogai2.Enabled = True
                 Me.rdo_Taisyo2.Checked = True
             End If
-        ElseIf Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.Comprehensive_support_business Then
+        ElseIf Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
 
-            ' On the comprehensive tab, AF always locks the group to 対象外.
+            ' On the 独自 tab, AF always locks the group to 対象外.
             If serviceKindCode.Equals("AF") Then
                 Me.lbl_Shikyugendogaku.Enabled = False
                 Me.grp_TaisyoTaisyogai2.Enabled = False
@@ -171,11 +170,11 @@ Partial Public Class SogojigyoServiceControl
     Private Sub setSogojigyoServiceAloneMode()
 
         Dim serviceKindCode As String = DirectCast(Me.icmb_Code.SubItems(Me.icmb_Code.SelectedIndex), Business.Master.TO.ServiceKind).GetServiceKindCode()
-        '[GLIS]サービス項目マスタがインポート済みの場合
+        'サービス項目マスタがインポート済みの場合
         '最小限のサービス項目マスタをインポートしておき、一緒に設定する項目を追加のみできる
         Dim Servicebiz As Controller.Master.ServiceMasterController = New Controller.Master.ServiceMasterController
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.Comprehensive_support_business Then
-            ' This only runs on the comprehensive tab when the service item master is imported and
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
+            ' This only runs on the 独自 tab when the service item master is imported and
             ' the kind is not AF. It clears every entry field so that only the kind selection is
             ' carried over.
             If Not serviceKindCode.Equals("AF") AndAlso
@@ -230,13 +229,13 @@ Partial Public Class SogojigyoServiceControl
     ''' 上限管理欄の背景色・文字フォントの設定
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub inm_Kaisu_ValueChanged(sender As Object, e As System.EventArgs) Handles inm_Kaisu.TextChanged
+    Private Sub inm_Kaisu_TextChanged(sender As Object, e As System.EventArgs) Handles inm_Kaisu.TextChanged
         Dim servicebiz As Controller.Master.ServiceMasterController = New Controller.Master.ServiceMasterController
         ' Val returns 0 for empty or non-numeric text, so those cases remove the highlight.
         If Val(Me.inm_Kaisu.Text) <> 0 Then
             '総合事業以外の場合
 
-            If Not Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.Comprehensive_support_business Then
+            If Not Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
                 Me.lbl_KaisuuLmtTrm.BackColor = Color.Lime
                 Me.lbl_KaisuuLmtTrm.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
                 '総合事業の場合
@@ -292,7 +291,7 @@ Partial Public Class SogojigyoServiceControl
         Dim servicebiz As Controller.Master.ServiceMasterController = New Controller.Master.ServiceMasterController
         Dim serviceKindCode As String
 
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.Comprehensive_support_business Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
 
             ' This needs a selection in icmb_Code. When the master is not imported, or for AF,
             ' every item field is required regardless of its enabled state.
@@ -400,18 +399,18 @@ Partial Public Class SogojigyoServiceControl
 
     Private Sub setIdtKikanStart()
 
-        Dim serviceCode As String = ""
+        Dim serviceKindCode As String = ""
         Dim flag As Boolean = False
         ' In Visual Basic, comparing a String to Nothing also rejects an empty string. With fewer
         ' than two characters the method returns without changing anything.
         If (Me.icmb_Code.Text <> Nothing AndAlso Me.icmb_Code.Text.Length >= 2) Then
-            serviceCode = Me.icmb_Code.Text.Substring(0, 2)
+            serviceKindCode = Me.icmb_Code.Text.Substring(0, 2)
         Else
             Exit Sub
         End If
 
 
-        Select Case serviceCode
+        Select Case serviceKindCode
             Case "A3", "A4", "A7", "A8"
                 flag = True
         End Select
@@ -434,9 +433,8 @@ Partial Public Class SogojigyoServiceControl
     ''' <remarks></remarks>
     Private Sub SettaisyousyaToolTip()
         '予防総合事業(区分支給限度基準額)
-        '000  $H6-4-$ カラム追加_START
-        If sogojigyoTab = Business.Master.TO.EnterpriseServiceType.Preventive_enterprise_service Then
-            ' The care-level hint label is shown only on the preventive tab, where the care-level
+        If sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
+            ' The care-level hint label is shown only on the 定率定額 tab, where the care-level
             ' boxes can be enabled.
             Ibl_Youkaigo.Visible = True
             lbl_YoukaigoHints.SetToolTip(Me.Ibl_Youkaigo,
@@ -447,7 +445,6 @@ Partial Public Class SogojigyoServiceControl
         Else
             Ibl_Youkaigo.Visible = False
         End If
-        '000  $H6-4-$ カラム追加_END
     End Sub
 End Class
 End Namespace

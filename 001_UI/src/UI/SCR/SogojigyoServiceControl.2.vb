@@ -42,7 +42,7 @@ Partial Public Class SogojigyoServiceControl
     ''' </summary>
     ''' <param name="sender">処理オブジェクト</param>
     ''' <param name="e">イベントハンドル情報</param>
-    Private Sub CommunityServiceControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SogojigyoServiceControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Load also fires when the control is hosted in the Visual Studio designer. Skipping the
         ' list and business calls there keeps the designer from touching the business layer.

@@ -63,9 +63,9 @@ Partial Public Class SogojigyoServiceControl
         Me.SetDispMasterButton()
 
         Dim controller As New Controller.Master.ServiceMasterController
-        ' On the withholding-discount tab, rate enabling is set before the fee-category list is
+        ' On the 定率定額 tab, rate enabling is set before the fee-category list is
         ' rebuilt.
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.SogoJigyoGensenwaribikiTab Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
             Me.setRateEnable()
         End If
 
@@ -112,9 +112,9 @@ Partial Public Class SogojigyoServiceControl
         End Select
 
 
-        ' On the support tab, AF defaults to a rate of 100 with "not subject 2". Any other code
+        ' On the 独自 tab, AF defaults to a rate of 100 with "not subject 2". Any other code
         ' defaults to 0 with "subject 2".
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.SogoJigyoShiencyouServiceTab Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
             If Me.icmb_Code.Text.Substring(0, 2).Equals("AF") Then
                 Me.inm_Kyufuritsu.Text = "100"
                 Me.rdo_Taisyogai2.Checked = True
@@ -135,12 +135,12 @@ Partial Public Class SogojigyoServiceControl
         ' This reads inm_Kyufuritsu.Enabled, so it must stay after the two enable calls above.
         ' Lime and bold mark the field to fill; pale cyan (192,255,255) with regular weight is the
         ' look SetDefaultMode gives labels not normally required.
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.SogoJigyoGensenwaribikiTab Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
             If Me.inm_Kyufuritsu.Enabled = True Then
                 Me.lbl_Kyufuritsu.BackColor = System.Drawing.Color.Lime
                 Me.lbl_Kyufuritsu.Font = New System.Drawing.Font("ＭＳ ゴシック", CType(9.75, Single), System.Drawing.FontStyle.Bold)
             Else
-                Me.lbl_Kyufuritsu.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_Kyufuritsu.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
                 Me.lbl_Kyufuritsu.Font = New System.Drawing.Font("ＭＳ ゴシック", CType(9.75, Single))
             End If
 
@@ -162,11 +162,11 @@ Partial Public Class SogojigyoServiceControl
             End Select
         End If
 
-        ' On the support tab with an import present, only AF allows manual entry. Any other code
+        ' On the 独自 tab with an import present, only AF allows manual entry. Any other code
         ' locks the fields, clears the care-level checks and leaves the master button as the way
         ' to fill them.
         If controller.IsImported(False) = True AndAlso
-           Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.SogoJigyoShiencyouServiceTab Then
+           Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
             '訪問介護員（総合事業）の読込がある場合
             If Me.icmb_Code.Text.Substring(0, 2).Equals("AF") Then
                 Me.grp_Santei.Enabled = True
@@ -281,9 +281,9 @@ Partial Public Class SogojigyoServiceControl
             Me.inm_Kaisu.Text = "1"
             Me.inm_Kaisu.Enabled = False
             Me.chk_Abbreviate.Checked = True
-            ' Outside the support tab, a day unit always highlights the limit-term label. On the
-            ' support tab it does so only when nothing is imported or the kind code is AF.
-            If Me.sogojigyoTab <> Business.Master.TO.EnterpriseServiceType.SogoJigyoShiencyouServiceTab Then
+            ' Outside the 独自 tab, a day unit always highlights the limit-term label. On the
+            ' 独自 tab it does so only when nothing is imported or the kind code is AF.
+            If Me.sogojigyoTab <> Business.Master.TO.EnterpriseServiceType.独自 Then
                 Me.lbl_KaisuuLmtTrm.BackColor = System.Drawing.Color.Lime
                 Me.lbl_KaisuuLmtTrm.Font = New System.Drawing.Font("ＭＳ ゴシック", CType(9.75, Single), System.Drawing.FontStyle.Bold)
             ElseIf Me.icmb_Code.SelectedIndex <> -1 Then
@@ -302,7 +302,7 @@ Partial Public Class SogojigyoServiceControl
             Me.inm_Kaisu.Text = "0"
             Me.inm_Kaisu.Enabled = True
             Me.chk_Abbreviate.Checked = False
-            Me.lbl_KaisuuLmtTrm.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            Me.lbl_KaisuuLmtTrm.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             Me.lbl_KaisuuLmtTrm.Font = New System.Drawing.Font("ＭＳ ゴシック", CType(9.75, Single))
         End If
 
@@ -311,10 +311,10 @@ Partial Public Class SogojigyoServiceControl
         AddHandler Me.chk_Abbreviate.CheckedChanged, AddressOf Me.chk_Abbreviate_CheckedChanged
 
 
-        ' This runs after the branch above. For a non-AF code on the support tab with an import,
+        ' This runs after the branch above. For a non-AF code on the 独自 tab with an import,
         ' it locks the count again even when a non-day unit enabled it.
         If Me.icmb_Code.SelectedIndex <> -1 Then
-            If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.SogoJigyoShiencyouServiceTab AndAlso _
+            If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 AndAlso _
                 Not Me.icmb_Code.Text.Substring(0, 2).Equals("AF") AndAlso _
                 controller.IsImported(False) = True Then
                 Me.inm_Kaisu.Enabled = False
@@ -348,11 +348,11 @@ Partial Public Class SogojigyoServiceControl
 
         ElseIf CStr(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex)).Equals("15") OrElse
                CStr(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex)).Equals("16") Then
-            '減額
+            '増額
             Call Me.SetRateControl(True, 1)
 
         ElseIf CStr(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex)).Equals("25") Then
-            '増額
+            '減額
             Call Me.SetRateControl(True, 3)
 
         ElseIf CStr(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex)).Equals("41") Then
@@ -392,13 +392,13 @@ Partial Public Class SogojigyoServiceControl
         End If
         ' The rate fields are disabled after SetRateControl has run, so this must stay below it or
         ' SetRateControl could re-enable them.
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.SogoJigyoShiencyouServiceTab AndAlso _
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 AndAlso _
             New Controller.Master.ServiceMasterController().IsImported(False) = True Then
             '訪問介護員（総合事業）の読込がある場合
             Me.inm_Rate.Enabled = False
             Me.inm_Rate2.Enabled = False
         End If
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.SogoJigyoGensenwaribikiTab Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
             Me.inm_Rate.Enabled = False
             Me.inm_Rate2.Enabled = False
         End If
@@ -490,26 +490,26 @@ Partial Public Class SogojigyoServiceControl
         SetAllControlBackColor(System.Drawing.Color.White)
         ' Radio buttons get the pale green (192,255,192), unlike the white used for the other
         ' controls.
-        Me.SetRadioButtonBackgroundColor(System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer)))
+        Me.SetRadioButtonBackgroundColor(System.Drawing.Color.FromArgb(192, 255, 192))
 
         '通常必須でないラベルの色を設定する。
-        Me.lbl_ShuruiCode.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_ShuruiCode.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
         Me.lbl_ShuruiCode.Font = New System.Drawing.Font("ＭＳ ゴシック", CType(9.75, Single))
-        Me.lbl_KomokuCode.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_KomokuCode.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
         Me.lbl_KomokuCode.Font = New System.Drawing.Font("ＭＳ ゴシック", CType(9.75, Single))
-        Me.lbl_Ryakusyo.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_Ryakusyo.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
         Me.lbl_Ryakusyo.Font = New System.Drawing.Font("ＭＳ ゴシック", CType(9.75, Single))
-        Me.lbl_NengetsuKikan.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_NengetsuKikan.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
         Me.lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", CType(9.75, Single))
-        Me.lbl_SanteiTani.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_SanteiTani.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
         Me.lbl_SanteiTani.Font = New System.Drawing.Font("ＭＳ ゴシック", CType(9.75, Single))
-        Me.lbl_KaisuuLmtTrm.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_KaisuuLmtTrm.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
         Me.lbl_KaisuuLmtTrm.Font = New System.Drawing.Font("ＭＳ ゴシック", CType(9.75, Single))
         ' The subject label is hidden in the default state.
         Me.lbl_Taisyousya.Visible = False
-        Me.lbl_Tanisu.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_Tanisu.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
         Me.lbl_Tanisu.Font = New System.Drawing.Font("ＭＳ ゴシック", CType(9.75, Single))
-        Me.lbl_Kyufuritsu.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lbl_Kyufuritsu.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
         Me.lbl_Kyufuritsu.Font = New System.Drawing.Font("ＭＳ ゴシック", CType(9.75, Single))
 
 

@@ -12,7 +12,7 @@ Partial Public Class SogojigyoServiceControl
 
     ''' <summary>
     ''' This sets up the entry group for adding a new service. The steps run in a fixed order: clear
-    ''' the values first, then set enabled states by category and import state, then style the
+    ''' the values first, then set enabled states by tab and import state, then style the
     ''' labels from those states, and last lower the copy flag.
     ''' </summary>
     Friend Sub SetInsertMode() Implements IServiceRegister.SetInsertMode
@@ -23,11 +23,11 @@ Partial Public Class SogojigyoServiceControl
         ' answer.
         Dim myController As New Controller.Master.ServiceMasterController
 
-        ' The option service always takes this first branch, whatever the import state. If the
-        ' data is imported and the category is neither option nor 総合事業, neither branch runs, so
+        ' The 定率定額 tab always takes this first branch, whatever the import state. If the
+        ' data is imported and the tab is neither 定率定額 nor 独自, neither branch runs, so
         ' enable states and colours are left as they were except for the settings further down.
         If myController.IsImported(False) = False OrElse _
-            Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_OptionService Then
+            Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
 
             ' Everything is enabled first, and the lines below then disable the specific
             ' exceptions. Reversing this order would re-enable those fields.
@@ -46,7 +46,7 @@ Partial Public Class SogojigyoServiceControl
 
             '略称対象チェックを使用可
             Me.SetEnabledAbbreviate(True)
-        ElseIf Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_sougouService Then
+        ElseIf Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
 
             'グループ「登録」を有効
             Me.grp_Touroku.Enabled = True
@@ -99,18 +99,18 @@ Partial Public Class SogojigyoServiceControl
         End If
 
         ' This block runs after the enable settings and overrides them. It also resets 給付率 to "0"
-        ' even in copy and insert paths that have just cleared it. For the option service it
+        ' even in copy and insert paths that have just cleared it. On the 定率定額 tab it
         ' disables fields that setEnable(True) turned on.
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_GunimasterService Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.みなし Then
             Me.inm_Kyufuritsu.Text = "0"
             Me.inm_Kyufuritsu.Enabled = False
             Me.inm_RiyosyaFtnGaku.Enabled = False
-        ElseIf Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_sougouService Then
+        ElseIf Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
             Me.inm_Kyufuritsu.Text = "0"
             Me.inm_Kyufuritsu.Enabled = False
             Me.inm_RiyosyaFtnGaku.Enabled = False
-        ElseIf Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_OptionService Then
-            ' Only the option service locks 保険費用 and both burden rates here. The other categories
+        ElseIf Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
+            ' Only the 定率定額 tab locks 保険費用 and both burden rates here. The other tabs
             ' leave them as the branch above set them.
             Me.icmb_Kubun.Enabled = False
             Me.inm_Rate.Enabled = False
@@ -124,11 +124,11 @@ Partial Public Class SogojigyoServiceControl
         Me.SetKubunData()
 
         '総合事業サービスの場合
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_sougouService Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
 
             ' The imported branch below reads the Enabled state of icmb_Code, idt_KikanStart and
             ' inm_Tani to decide which labels look required, so it must stay after the enable
-            ' settings above. For an imported 総合事業 service in insert mode, icmb_Code is enabled
+            ' settings above. For an imported 独自-tab service in insert mode, icmb_Code is enabled
             ' while idt_KikanStart and inm_Tani are not, so only lbl_ShuruiCode turns Lime and
             ' bold.
             If myController.IsImported(False) = False Then
@@ -146,7 +146,7 @@ Partial Public Class SogojigyoServiceControl
                 ' Color 192,255,255 with the regular-weight font is the style this control uses
                 ' for a label that is not required. Lime with bold marks a required one. The same
                 ' pair is used throughout these methods.
-                Me.lbl_KaisuuLmtTrm.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_KaisuuLmtTrm.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_KaisuuLmtTrm.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                 Me.lbl_Taisyousya.Visible = True
                 Me.lbl_Tanisu.BackColor = Color.Lime
@@ -158,33 +158,33 @@ Partial Public Class SogojigyoServiceControl
                     Me.lbl_ShuruiCode.BackColor = Color.Lime
                     Me.lbl_ShuruiCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
                 Else
-                    Me.lbl_ShuruiCode.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                    Me.lbl_ShuruiCode.BackColor = Color.FromArgb(192, 255, 255)
                     Me.lbl_ShuruiCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                 End If
 
-                Me.lbl_KomokuCode.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_KomokuCode.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_KomokuCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-                Me.lbl_Ryakusyo.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_Ryakusyo.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_Ryakusyo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                 If Me.idt_KikanStart.Enabled = True Then
                     Me.lbl_NengetsuKikan.BackColor = Color.Lime
                     Me.lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
                 Else
-                    Me.lbl_NengetsuKikan.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                    Me.lbl_NengetsuKikan.BackColor = Color.FromArgb(192, 255, 255)
                     Me.lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                 End If
-                Me.lbl_SanteiTani.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_SanteiTani.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_SanteiTani.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-                Me.lbl_KaisuuLmtTrm.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_KaisuuLmtTrm.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_KaisuuLmtTrm.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-                ' The 対象者 label is hidden only for an imported 総合事業 service. Every other path in
+                ' The 対象者 label is hidden only for an imported 独自-tab service. Every other path in
                 ' this method shows it.
                 Me.lbl_Taisyousya.Visible = False
                 If Me.inm_Tani.Enabled = True Then
                     Me.lbl_Tanisu.BackColor = Color.Lime
                     Me.lbl_Tanisu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
                 Else
-                    Me.lbl_Tanisu.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                    Me.lbl_Tanisu.BackColor = Color.FromArgb(192, 255, 255)
                     Me.lbl_Tanisu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                 End If
             End If
@@ -203,7 +203,7 @@ Partial Public Class SogojigyoServiceControl
             Me.lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
             Me.lbl_SanteiTani.BackColor = Color.Lime
             Me.lbl_SanteiTani.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
-            Me.lbl_KaisuuLmtTrm.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            Me.lbl_KaisuuLmtTrm.BackColor = Color.FromArgb(192, 255, 255)
             Me.lbl_KaisuuLmtTrm.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
             Me.lbl_Taisyousya.Visible = True
             Me.lbl_Tanisu.BackColor = Color.Lime
@@ -212,15 +212,15 @@ Partial Public Class SogojigyoServiceControl
         End If
 
         'オプションサービスの場合、給付率の入力可否に応じてラベルを設定
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_OptionService Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
 
-            ' For the option service, inm_Kyufuritsu was disabled in the first branch and nothing
+            ' On the 定率定額 tab, inm_Kyufuritsu was disabled in the first branch and nothing
             ' since has enabled it, so in insert mode the label always ends up in the plain style.
             If Me.inm_Kyufuritsu.Enabled = True Then
                 Me.lbl_Kyufuritsu.BackColor = Color.Lime
                 Me.lbl_Kyufuritsu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
             Else
-                Me.lbl_Kyufuritsu.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_Kyufuritsu.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_Kyufuritsu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
             End If
         End If
@@ -231,7 +231,7 @@ Partial Public Class SogojigyoServiceControl
     End Sub
 
     ''' <summary>
-    ''' This mirrors insert mode, with three differences for an imported 総合事業 service: the code is
+    ''' This mirrors insert mode, with three differences for an imported 独自-tab service: the code is
     ''' locked, the period and 単位数 are editable, and the マスタ表示 button is enabled. It ends with the
     ''' copy flag raised.
     ''' </summary>
@@ -241,10 +241,10 @@ Partial Public Class SogojigyoServiceControl
 
         Dim myController As New Controller.Master.ServiceMasterController
 
-        ' Same rule as insert mode: the option service always takes this branch, and an imported
-        ' category other than option or 総合事業 skips both branches.
+        ' Same rule as insert mode: the 定率定額 tab always takes this branch, and an imported
+        ' tab other than 定率定額 or 独自 skips both branches.
         If myController.IsImported(False) = False OrElse _
-            Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_OptionService Then
+            Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
 
             ' Enable everything first and then make the exceptions. The exceptions must stay after
             ' this call.
@@ -266,7 +266,7 @@ Partial Public Class SogojigyoServiceControl
             '略称対象チェックを使用可
             Me.SetEnabledAbbreviate(True)
 
-        ElseIf Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_sougouService Then
+        ElseIf Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
 
             'グループ「登録」を有効
             Me.grp_Touroku.Enabled = True
@@ -293,7 +293,7 @@ Partial Public Class SogojigyoServiceControl
             Me.ied_ServiceRyakusyo.Enabled = False
             Me.idt_KikanEnd.Enabled = True
             Me.idt_KikanStart.Enabled = True
-            ' In copy mode for an imported 総合事業 service the code cannot be changed, and the
+            ' In copy mode for an imported 独自-tab service the code cannot be changed, and the
             ' lbl_ShuruiCode styling further down depends on this.
             Me.icmb_Code.Enabled = False
             Me.ied_Code.Enabled = False
@@ -319,17 +319,17 @@ Partial Public Class SogojigyoServiceControl
             Me.ActiveControl = Me.icmb_Code
         End If
 
-        ' This overrides the enable settings above. For the option service it takes back the three
+        ' This overrides the enable settings above. On the 定率定額 tab it takes back the three
         ' fields that setEnable(True) enabled.
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_GunimasterService Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.みなし Then
             Me.inm_Kyufuritsu.Text = "0"
             Me.inm_Kyufuritsu.Enabled = False
             Me.inm_RiyosyaFtnGaku.Enabled = False
-        ElseIf Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_sougouService Then
+        ElseIf Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
             Me.inm_Kyufuritsu.Text = "0"
             Me.inm_Kyufuritsu.Enabled = False
             Me.inm_RiyosyaFtnGaku.Enabled = False
-        ElseIf Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_OptionService Then
+        ElseIf Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
             Me.icmb_Kubun.Enabled = False
             Me.inm_Rate.Enabled = False
             Me.inm_Rate2.Enabled = False
@@ -342,10 +342,10 @@ Partial Public Class SogojigyoServiceControl
         Me.SetKubunData()
 
         '総合事業サービスの場合
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_sougouService Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
 
             ' The imported branch reads Enabled states set above, so it must stay after them. In
-            ' copy mode for an imported 総合事業 service, icmb_Code is disabled while idt_KikanStart
+            ' copy mode for an imported 独自-tab service, icmb_Code is disabled while idt_KikanStart
             ' and inm_Tani are enabled, so lbl_NengetsuKikan and lbl_Tanisu turn Lime and bold and
             ' lbl_ShuruiCode stays plain. This is the reverse of insert mode.
             If myController.IsImported(False) = False Then
@@ -360,7 +360,7 @@ Partial Public Class SogojigyoServiceControl
                 Me.lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
                 Me.lbl_SanteiTani.BackColor = Color.Lime
                 Me.lbl_SanteiTani.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
-                Me.lbl_KaisuuLmtTrm.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_KaisuuLmtTrm.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_KaisuuLmtTrm.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                 Me.lbl_Taisyousya.Visible = True
                 Me.lbl_Tanisu.BackColor = Color.Lime
@@ -372,32 +372,32 @@ Partial Public Class SogojigyoServiceControl
                     Me.lbl_ShuruiCode.BackColor = Color.Lime
                     Me.lbl_ShuruiCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
                 Else
-                    Me.lbl_ShuruiCode.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                    Me.lbl_ShuruiCode.BackColor = Color.FromArgb(192, 255, 255)
                     Me.lbl_ShuruiCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                 End If
 
-                Me.lbl_KomokuCode.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_KomokuCode.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_KomokuCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-                Me.lbl_Ryakusyo.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_Ryakusyo.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_Ryakusyo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                 If Me.idt_KikanStart.Enabled = True Then
                     Me.lbl_NengetsuKikan.BackColor = Color.Lime
                     Me.lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
                 Else
-                    Me.lbl_NengetsuKikan.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                    Me.lbl_NengetsuKikan.BackColor = Color.FromArgb(192, 255, 255)
                     Me.lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                 End If
-                Me.lbl_SanteiTani.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_SanteiTani.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_SanteiTani.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-                Me.lbl_KaisuuLmtTrm.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_KaisuuLmtTrm.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_KaisuuLmtTrm.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-                ' As in insert mode, the 対象者 label is hidden only for an imported 総合事業 service.
+                ' As in insert mode, the 対象者 label is hidden only for an imported 独自-tab service.
                 Me.lbl_Taisyousya.Visible = False
                 If Me.inm_Tani.Enabled = True Then
                     Me.lbl_Tanisu.BackColor = Color.Lime
                     Me.lbl_Tanisu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
                 Else
-                    Me.lbl_Tanisu.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                    Me.lbl_Tanisu.BackColor = Color.FromArgb(192, 255, 255)
                     Me.lbl_Tanisu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                 End If
             End If
@@ -416,7 +416,7 @@ Partial Public Class SogojigyoServiceControl
             Me.lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
             Me.lbl_SanteiTani.BackColor = Color.Lime
             Me.lbl_SanteiTani.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
-            Me.lbl_KaisuuLmtTrm.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            Me.lbl_KaisuuLmtTrm.BackColor = Color.FromArgb(192, 255, 255)
             Me.lbl_KaisuuLmtTrm.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
             Me.lbl_Taisyousya.Visible = True
             Me.lbl_Tanisu.BackColor = Color.Lime
@@ -425,15 +425,15 @@ Partial Public Class SogojigyoServiceControl
         End If
 
         'オプションサービスの場合、給付率の入力可否に応じてラベルを設定
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_OptionService Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
 
-            ' As in insert mode, inm_Kyufuritsu is always disabled at this point for the option
-            ' service, so the label always gets the plain style.
+            ' As in insert mode, inm_Kyufuritsu is always disabled at this point on the 定率定額
+            ' tab, so the label always gets the plain style.
             If Me.inm_Kyufuritsu.Enabled = True Then
                 Me.lbl_Kyufuritsu.BackColor = Color.Lime
                 Me.lbl_Kyufuritsu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
             Else
-                Me.lbl_Kyufuritsu.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_Kyufuritsu.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_Kyufuritsu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
             End If
         End If
@@ -464,7 +464,7 @@ Partial Public Class SogojigyoServiceControl
         '略称は保険者ごとに変更可
         Me.ied_ServiceRyakusyo.Enabled = True
         '給付率、利用者負担額を使用不可
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_GunimasterService Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.みなし Then
             Me.inm_Kyufuritsu.Enabled = False
             Me.inm_RiyosyaFtnGaku.Enabled = False
         End If
@@ -472,7 +472,7 @@ Partial Public Class SogojigyoServiceControl
         Dim myController As New Controller.Master.ServiceMasterController
 
         '総合事業サービスの場合
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_sougouService Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
 
             'インポート済みの場合
             If myController.IsImported(False) = True Then
@@ -538,18 +538,18 @@ Partial Public Class SogojigyoServiceControl
 
 
         '総合事業サービスの場合
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_sougouService Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.独自 Then
 
 
             ' Unlike insert and copy mode, this step does not read any control's Enabled state.
-            ' The label style depends only on the import state and the category. The two code
+            ' The label style depends only on the import state and the tab. The two code
             ' labels are plain in every branch because the code is locked in update mode.
             If myController.IsImported(False) = False Then
 
                 'インポートされていない場合、以下を必須マークにする（背景色 → Lime、文字 → 太字）
-                Me.lbl_ShuruiCode.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_ShuruiCode.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_ShuruiCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-                Me.lbl_KomokuCode.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_KomokuCode.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_KomokuCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                 Me.lbl_Ryakusyo.BackColor = Color.Lime
                 Me.lbl_Ryakusyo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
@@ -563,17 +563,17 @@ Partial Public Class SogojigyoServiceControl
 
             Else    'インポート済みの場合
                 '以下を必須マークにする（背景色 → Lime、文字 → 太字）
-                Me.lbl_ShuruiCode.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_ShuruiCode.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_ShuruiCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-                Me.lbl_KomokuCode.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_KomokuCode.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_KomokuCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-                Me.lbl_Ryakusyo.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_Ryakusyo.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_Ryakusyo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                 Me.lbl_NengetsuKikan.BackColor = Color.Lime
                 Me.lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
-                Me.lbl_SanteiTani.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_SanteiTani.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_SanteiTani.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-                ' The 対象者 label is hidden only in this imported 総合事業 branch.
+                ' The 対象者 label is hidden only in this imported 独自-tab branch.
                 Me.lbl_Taisyousya.Visible = False
                 Me.lbl_Tanisu.BackColor = Color.Lime
                 Me.lbl_Tanisu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
@@ -583,9 +583,9 @@ Partial Public Class SogojigyoServiceControl
         Else    '総合事業サービス以外の場合
 
             '以下を必須マークにする（背景色 → Lime、文字 → 太字）
-            Me.lbl_ShuruiCode.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            Me.lbl_ShuruiCode.BackColor = Color.FromArgb(192, 255, 255)
             Me.lbl_ShuruiCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-            Me.lbl_KomokuCode.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            Me.lbl_KomokuCode.BackColor = Color.FromArgb(192, 255, 255)
             Me.lbl_KomokuCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
             Me.lbl_Ryakusyo.BackColor = Color.Lime
             Me.lbl_Ryakusyo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
@@ -600,22 +600,22 @@ Partial Public Class SogojigyoServiceControl
         End If
 
         'オプションサービスの場合、給付率の入力可否に応じてラベルを設定
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_OptionService Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
 
-            ' Update mode never sets inm_Kyufuritsu.Enabled for the option service, so this label
+            ' Update mode never sets inm_Kyufuritsu.Enabled on the 定率定額 tab, so this label
             ' follows whatever state the field had before the mode switch.
             If Me.inm_Kyufuritsu.Enabled = True Then
                 Me.lbl_Kyufuritsu.BackColor = Color.Lime
                 Me.lbl_Kyufuritsu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
             Else
-                Me.lbl_Kyufuritsu.BackColor = Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Me.lbl_Kyufuritsu.BackColor = Color.FromArgb(192, 255, 255)
                 Me.lbl_Kyufuritsu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
             End If
 
         End If
 
         'オプションサービスの場合、保険費用と被保険者負担費用を使用不可
-        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.c_OptionService Then
+        If Me.sogojigyoTab = Business.Master.TO.EnterpriseServiceType.定率定額 Then
             ' This runs after the label step, so it does not affect how lbl_Kyufuritsu is styled.
             Me.icmb_Kubun.Enabled = False
             Me.inm_Rate.Enabled = False
@@ -656,11 +656,11 @@ Partial Public Class SogojigyoServiceControl
         ' The start month is emptied, but its Gengou list is left with the entry at index 1
         ' selected, not with no selection.
         Me.idt_KikanStart.Gengou.SelectedIndex = 1
-        ' The default end month depends on the category. The c_GunimasterService category gets the
-        ' fixed value below, and every other category gets the maximum month from DateUtil.
+        ' The default end month depends on the tab. The みなし tab gets the
+        ' fixed value below, and every other tab gets the maximum month from DateUtil.
         Select Case Me.sogojigyoTab
-            Case Business.Master.TO.EnterpriseServiceType.c_GunimasterService
-                ' This fixed value applies only to this category. Any other category falls through
+            Case Business.Master.TO.EnterpriseServiceType.みなし
+                ' This fixed value applies only to this tab. Any other tab falls through
                 ' to the maximum month.
                 Me.idt_KikanEnd.DominicalDate = "202103"
             Case Else

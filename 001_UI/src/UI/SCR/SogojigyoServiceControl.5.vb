@@ -18,12 +18,12 @@ Partial Public Class SogojigyoServiceControl
             chk_Abbreviate.Checked = False
         End If
 
-        Dim ServiceMasterControl As New Controller.Master.ServiceMasterController
+        Dim masterController As New Controller.Master.ServiceMasterController
 
-        ' On the basic tab with the master imported, the checkbox is disabled even when allow is
+        ' On the 独自 tab with the master imported, the checkbox is disabled even when allow is
         ' True. Its checked state is only cleared when allow is False, so in this case an existing
         ' check is kept.
-        If sogojigyoTab = EnterpriseServiceType.kihon AndAlso ServiceMasterControl.IsImported(False) Then
+        If sogojigyoTab = EnterpriseServiceType.独自 AndAlso masterController.IsImported(False) Then
             chk_Abbreviate.Enabled = False
         End If
 
@@ -68,61 +68,62 @@ Partial Public Class SogojigyoServiceControl
         Else
             ' Light cyan with regular weight marks a field that is not required. Lime with bold
             ' marks a required field, and the rest of this control follows the same convention.
-            lbl_ShuruiCode.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            lbl_ShuruiCode.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             lbl_ShuruiCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
         End If
         '-----------------項目コード------------------
-        lbl_KomokuCode.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        lbl_KomokuCode.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
         lbl_KomokuCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
         '-----------------略称------------------------
-        lbl_Ryakusyo.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        lbl_Ryakusyo.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
         lbl_Ryakusyo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
         '------------------年月期間：開始---------------
         If idt_KikanStart.Enabled = True Then
             lbl_NengetsuKikan.BackColor = System.Drawing.Color.Lime
             lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
         Else
-            lbl_NengetsuKikan.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            lbl_NengetsuKikan.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
         End If
         '------------------算定単位-------------------
-        lbl_SanteiTani.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        lbl_SanteiTani.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
         lbl_SanteiTani.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
         '------------------回数上限期間---------------
-        lbl_KaisuuLmtTrm.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        lbl_KaisuuLmtTrm.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
         lbl_KaisuuLmtTrm.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
 
         '基本タブ
-        If sogojigyoTab = EnterpriseServiceType.kihon Then
-            ' The target label is hidden on the basic tab.
+        If sogojigyoTab = EnterpriseServiceType.独自 Then
+            ' The target label is hidden on the 独自 tab.
             lbl_Taisyousya.Visible = False
             '単位数（あってもなくても算定単位を持っているため）
             If inm_Tani.Enabled = True Then
                 lbl_Tanisu.BackColor = System.Drawing.Color.Lime
                 lbl_Tanisu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
             Else
-                lbl_Tanisu.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                lbl_Tanisu.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
                 lbl_Tanisu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
             End If
         Else
-            ' On tabs other than the basic one, the unit count is always marked as required and
+            ' On tabs other than the 独自 one, the unit count is always marked as required and
             ' the target label is shown.
             lbl_Taisyousya.Visible = True
             lbl_Tanisu.BackColor = System.Drawing.Color.Lime
             lbl_Tanisu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
         End If
         '特定入所のときだけ色がつく
-        If sogojigyoTab = EnterpriseServiceType.nyusyo Then
+        If sogojigyoTab = EnterpriseServiceType.定率定額 Then
             If inm_Kyufuritsu.Enabled = True Then
                 lbl_Kyufuritsu.BackColor = System.Drawing.Color.Lime
                 lbl_Kyufuritsu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
             Else
-                lbl_Kyufuritsu.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                lbl_Kyufuritsu.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
                 lbl_Kyufuritsu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
             End If
         End If
 
-        ' The kind combo gets a white background even though it is disabled above.
+        ' The kind combo is disabled above, so SetComboBoxBackColor gives it SystemColors.Control,
+        ' not white.
         SetComboBoxBackColor(System.Drawing.Color.White, icmb_Code)
     End Sub
 
@@ -131,12 +132,12 @@ Partial Public Class SogojigyoServiceControl
     '-------------------------------------------------------------------------------
     Private Sub SetDispMasterButton()
 
-        Dim ServiceMasterControl As New Controller.Master.ServiceMasterController
+        Dim masterController As New Controller.Master.ServiceMasterController
 
 
         ' The master button needs both an imported service master and a selected kind. Otherwise
         ' there is nothing to look up, so the button stays disabled.
-        If ServiceMasterControl.IsImported(False) = True AndAlso icmb_Code.SelectedItem IsNot Nothing Then
+        If masterController.IsImported(False) = True AndAlso icmb_Code.SelectedItem IsNot Nothing Then
             btn_DispMaster.Enabled = True
         Else
             btn_DispMaster.Enabled = False
@@ -161,18 +162,18 @@ Partial Public Class SogojigyoServiceControl
             grp_Touroku.Enabled = False
 
             ' 色設定
-            lbl_Ryakusyo.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            lbl_Ryakusyo.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             lbl_Ryakusyo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-            lbl_Tanisu.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            lbl_Tanisu.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             lbl_Tanisu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-            lbl_NengetsuKikan.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            lbl_NengetsuKikan.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-            lbl_SanteiTani.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            lbl_SanteiTani.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             lbl_SanteiTani.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
-            lbl_KaisuuLmtTrm.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            lbl_KaisuuLmtTrm.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             lbl_KaisuuLmtTrm.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
             lbl_Taisyousya.Visible = False
-            lbl_Kyufuritsu.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            lbl_Kyufuritsu.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             lbl_Kyufuritsu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
 
         End If
@@ -188,7 +189,6 @@ Partial Public Class SogojigyoServiceControl
     '-------------------------------------------------------------------------------
     Private Sub SetServiceDetail(ByVal service As EnterpriseService)
         'サービス種類コード振り分け
-        Dim keyIndex As Integer = 0
         For i As Integer = 0 To Me.icmb_Code.Items.Count - 1
 
             'サービス内容(service)の種類コード と同じ種類コードなら、選択する
@@ -198,26 +198,23 @@ Partial Public Class SogojigyoServiceControl
                 ' after. If no kind code matches, the loop ends without changing the current
                 ' selection.
                 RemoveHandler Me.icmb_Code.SelectedIndexChanged, AddressOf icmb_Code_SelectedIndexChanged
-                Me.icmb_Code.SelectedIndex = keyIndex
+                Me.icmb_Code.SelectedIndex = i
                 AddHandler Me.icmb_Code.SelectedIndexChanged, AddressOf icmb_Code_SelectedIndexChanged
                 Exit For
 
             End If
-            ' keyIndex always equals i here, because it starts at zero and is incremented once on
-            ' each pass that does not exit.
-            keyIndex = keyIndex + 1
 
         Next
 
 
         Dim sMasterChk As New Controller.Master.ServiceMasterController()
         ' Field values are loaded unless every condition here holds: the service master is
-        ' imported, the tab is the basic one, the load did not come from the master button, the
+        ' imported, the tab is the 独自 one, the load did not come from the master button, the
         ' screen was opened as a copy, and the kind code is not "AF". In that one case the fields
         ' keep their current contents, and the locked layout further down asks the user to pull
         ' the values in with the master button.
-        If Not (sMasterChk.IsImported(False) AndAlso sogojigyoTab = EnterpriseServiceType.kihon AndAlso _
-            sogojigyoTab = EnterpriseServiceType.kihon AndAlso Not dispMasterFlag AndAlso isCopy AndAlso _
+        If Not (sMasterChk.IsImported(False) AndAlso sogojigyoTab = EnterpriseServiceType.独自 AndAlso _
+            Not dispMasterFlag AndAlso isCopy AndAlso _
             service.GetServiceKindCode <> "AF") Then
 
             'サービス内容を表示する
@@ -377,9 +374,9 @@ Partial Public Class SogojigyoServiceControl
         '編集対象項目の設定
         icmb_Kubun.Enabled = False
 
-        ' The division combo is disabled for every tab and mode. Only the basic tab changes field
+        ' The division combo is disabled for every tab and mode. Only the 独自 tab changes field
         ' availability here, and other tabs keep the states they already had.
-        If sogojigyoTab = EnterpriseServiceType.kihon Then
+        If sogojigyoTab = EnterpriseServiceType.独自 Then
 
             ' This requires the kind combo text to have at least two characters, since
             ' Substring(0, 2) throws on a shorter string.
@@ -413,10 +410,10 @@ Partial Public Class SogojigyoServiceControl
                     icmb_KaisuuLmtTrm.Enabled = True
 
                     '-----------------種類コード------------------
-                    lbl_ShuruiCode.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                    lbl_ShuruiCode.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
                     lbl_ShuruiCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                     '-----------------項目コード------------------
-                    lbl_KomokuCode.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                    lbl_KomokuCode.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
                     lbl_KomokuCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                     '-----------------略称------------------------
                     lbl_Ryakusyo.BackColor = System.Drawing.Color.Lime
@@ -517,27 +514,27 @@ Partial Public Class SogojigyoServiceControl
                     lbl_ShuruiCode.BackColor = System.Drawing.Color.Lime
                     lbl_ShuruiCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!, System.Drawing.FontStyle.Bold)
                     '-----------------項目コード------------------
-                    lbl_KomokuCode.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                    lbl_KomokuCode.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
                     lbl_KomokuCode.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                     '-----------------略称------------------------
-                    lbl_Ryakusyo.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                    lbl_Ryakusyo.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
                     lbl_Ryakusyo.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                     '------------------年月期間：開始---------------
-                    lbl_NengetsuKikan.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                    lbl_NengetsuKikan.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
                     lbl_NengetsuKikan.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                     '------------------算定単位-------------------
-                    lbl_SanteiTani.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                    lbl_SanteiTani.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
                     lbl_SanteiTani.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
                     '------------------回数上限期間---------------
                     lbl_Taisyousya.Visible = False
                     '------------------単位数---------------------
-                    lbl_Tanisu.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                    lbl_Tanisu.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
                     lbl_Tanisu.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.75!)
 
                 ElseIf Not sMasterChk.IsImported(False) Then
                     '総合事業時、マスタ非導入の場合
                     chk_Kaigo1.Enabled = False
-                    ' When the master is not imported on the basic tab, the care-level checkboxes
+                    ' When the master is not imported on the 独自 tab, the care-level checkboxes
                     ' stay disabled. Every other field keeps its current state.
                     chk_Kaigo2.Enabled = False
                     chk_Kaigo3.Enabled = False

@@ -43,12 +43,12 @@ Partial Public Class SogojigyoServiceControl
         'ちゃんと選択されている場合（ソート状態で異なる場合があるため
         '               サービス種類
         If icmb_Kubun.SelectedIndex = -1 Then
-            ' With no kind selected, only presence of units is checked, because the per-kind rules
-            ' need a kind.
+            ' With no category selected, only presence of units is checked, because the
+            ' per-category rules need a category.
             UIDataValidator.CheckRequire(inm_Tani)
         Else
             ' A unit count of zero or a blank one is always accepted. Any other value is refused
-            ' for the listed kinds, each with its own message.
+            ' for the listed categories, each with its own message.
             If inm_Tani.Value <> 0 AndAlso inm_Tani.Text.Equals(String.Empty) = False Then
                 Select Case CType(icmb_Kubun.SubItems(icmb_Kubun.SelectedIndex), String)
                     Case "01"
@@ -83,7 +83,7 @@ Partial Public Class SogojigyoServiceControl
             End If
         End If
 
-        ' The range check runs whether or not a kind is selected. The allowed range is -9999 to
+        ' The range check runs whether or not a category is selected. The allowed range is -9999 to
         ' 99999.
         If inm_Tani.Value > 99999 Or inm_Tani.Value < -9999 Then
             inm_Tani.BackColor = Color.Pink
@@ -116,7 +116,7 @@ Partial Public Class SogojigyoServiceControl
                 UIDataValidator.CheckEndRange(idt_KikanEnd, "20210331")
         End Select
 
-        ' Kind 41 has its own latest end month and shares message WK0069 with its units and
+        ' Category 41 has its own latest end month and shares message WK0069 with its units and
         ' cost-target checks.
         If icmb_Kubun.SelectedIndex > -1 AndAlso icmb_Kubun.SubItems(icmb_Kubun.SelectedIndex).Equals("41") Then
             If Me.idt_KikanEnd.DateValue.CompareTo(ToDate("20210930")) > 0 Then
@@ -142,9 +142,9 @@ Partial Public Class SogojigyoServiceControl
         For rowIndex As Integer = 0 To dataModel.RowCount - 1
             'チェックロジックをメソッド化
             Dim serviceCode As String = dataModel.Rows(rowIndex).Cells(0).Value.ToString()
-            Dim toDateText As String = ToDominicalDate(dataModel.Rows(rowIndex).Cells(1).Value.ToString(), True)
-            Dim fromDate As String = ToDominicalDate(dataModel.Rows(rowIndex).Cells(4).Value.ToString(), False)
-            Dim selectInsuranceNo As String = DirectCast(dataModel.Rows(rowIndex).Cells(7).Value.ToString(), String)
+            Dim rowStartDate As String = ToDominicalDate(dataModel.Rows(rowIndex).Cells(1).Value.ToString(), True)
+            Dim rowEndDate As String = ToDominicalDate(dataModel.Rows(rowIndex).Cells(4).Value.ToString(), False)
+            Dim selectInsuranceNo As String = dataModel.Rows(rowIndex).Cells(7).Value.ToString()
             ' Only rows whose code matches the selected kind are compared. A new entry with an
             ' editable kind or start, and a copy that keeps the same kind-code and insurance
             ' number, use the copy-date check. Every other match goes through the overlap check
@@ -153,11 +153,11 @@ Partial Public Class SogojigyoServiceControl
                 '(未入力時をはじく)
                 If isNew AndAlso (Me.icmb_Code.Enabled OrElse Me.idt_KikanStart.Enabled) Then
                     UIDataValidator.CheckCopyServiceDate(idt_KikanStart, idt_KikanEnd, _
-                            toDateText, fromDate)
+                            rowStartDate, rowEndDate)
                     '新規複写の場合
                 ElseIf isCopy AndAlso serviceCode.Equals(selectedServiceKind.GetServiceKindCode() + "-" + Me.ied_Code.Text) AndAlso selectInsuranceNo.Equals(Me.insuranceNo) Then
                     UIDataValidator.CheckCopyServiceDate(idt_KikanStart, idt_KikanEnd, _
-                            toDateText, fromDate)
+                            rowStartDate, rowEndDate)
                 Else
                     '複数月単位
                     'すべて同じコードで選択されているものに
@@ -165,7 +165,7 @@ Partial Public Class SogojigyoServiceControl
                     If (dittoCount <> 0) Then
                         dittoCount = 0
                         UIDataValidator.CheckOverlapping(idt_KikanStart, idt_KikanEnd, _
-                                             toDateText, fromDate)
+                                             rowStartDate, rowEndDate)
                     End If
                 End If
                 ' The counter rises for matches in every branch, not only in the overlap branch.
@@ -177,7 +177,7 @@ Partial Public Class SogojigyoServiceControl
         'チェック対象かチェックを行います。
         Select Case Me.sogojigyoTab
             '総合事業型サービスの場合
-            Case EnterpriseServiceType.ENTERPRISE
+            Case EnterpriseServiceType.独自
                 '要支援のみ、要支援１と２のどちらかがチェックされている場合
                 Select Case Me.icmb_Code.Text.Substring(0, 2)
                     ' AF accepts any of the eight levels, but only when at least one of them is
@@ -265,7 +265,7 @@ Partial Public Class SogojigyoServiceControl
         End If
 
         '給付率
-        If Me.sogojigyoTab = EnterpriseServiceType.EXTRA Then
+        If Me.sogojigyoTab = EnterpriseServiceType.定率定額 Then
             '一定を選択していたらチェック
             If DirectCast(Me.icmb_Code.SubItems(Me.icmb_Code.SelectedIndex), ServiceKind).GetSogoRateGakuType().Equals("1") Then
                 If Me.inm_Kyufuritsu.Enabled Then

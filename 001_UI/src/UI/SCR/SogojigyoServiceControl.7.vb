@@ -1,4 +1,4 @@
-Imports Serviceman = Business.Master.TO.ServiceKind
+Imports ServiceKind = Business.Master.TO.ServiceKind
 Imports UI.Util
 
 Namespace UI.SCR
@@ -7,7 +7,7 @@ Partial Public Class SogojigyoServiceControl
     Implements IServiceRegister
 
 #Region "private property"
-    'コピー時にCheckAndという処理が実行されない様にする
+    '新規・コピー時のみCheckAndUpdateRepeatServiceで重複サービスを確認する
 
     ''' <summary>重複サービスがないか確認する</summary>
     ''' <remarks>
@@ -17,23 +17,23 @@ Partial Public Class SogojigyoServiceControl
                                             ByVal isCopy As Boolean, _
                                             ByVal dataModel As DataGridView)
         Dim cont As New Controller.Master.ServiceMasterController
-        Dim bs As Serviceman = Me.GetSelectedServiceKind
+        Dim selectedKind As ServiceKind = Me.GetSelectedServiceKind
         Dim serviceitemcode As String = Me.ied_Code.Text
-        Dim serviceCode As String = bs.GetServiceKindCode & "-" & serviceitemcode
+        Dim serviceCode As String = selectedKind.GetServiceKindCode & "-" & serviceitemcode
 
         '重複サービスがないか確認する
         If isNew OrElse isCopy Then
             ' Rows are checked only for a new or copied entry. An empty grid gives no warning, and
             ' every matching row shows its own dialog.
             For row As Integer = 0 To dataModel.RowCount - 1
-                Dim dtServiceKind As String = dataModel.Rows(row).Cells(0).Value.ToString
+                Dim dtServiceCode As String = dataModel.Rows(row).Cells(0).Value.ToString
                 Dim dtServiceStart As String = Util.DateUtil.ToDominicalDate(dataModel.Rows(row).Cells(1).Value.ToString, True)
                 Dim dtServiceEnd As String = Util.DateUtil.ToDominicalDate(dataModel.Rows(row).Cells(4).Value.ToString, False)
                 Dim dtInsuranceNo As String = dataModel.Rows(row).Cells(7).Value.ToString
 
                 ' A row warns only when the code and the insurer number match exactly and the date
                 ' check also returns True.
-                If dtServiceKind.Equals(serviceCode) AndAlso _
+                If dtServiceCode.Equals(serviceCode) AndAlso _
                         dtInsuranceNo.Equals(insuranceNo) AndAlso _
                     UIDataValidator.CheckServiceDateToMsg(Me.idt_KikanStart, Me.idt_KikanEnd, _
                         dtServiceStart, dtServiceEnd) Then

@@ -17,8 +17,8 @@ Partial Class SogojigyoServiceControl
         ' The order of steps matters: the change-type and usage-type lookups further down read
         ' values set earlier in this method, so new fields should be set before those blocks.
         Dim service As New Business.Master.TO.EnterpriseService
-        Dim controlConfig As Business.Master.TO.ServiceControlConfiguration = DirectCast(service, Business.Master.TO.CareService).GetControlConfiguration()
-        Dim searchConfig As Business.Master.TO.ServiceSearchConfiguration = DirectCast(service, Business.Master.TO.CareService).GetSearchConfiguration()
+        Dim controlConfig As Business.Master.TO.ServiceControlConfiguration = service.GetControlConfiguration()
+        Dim searchConfig As Business.Master.TO.ServiceSearchConfiguration = service.GetSearchConfiguration()
 
         'サービスKey情報
         service.SetInsuranceNo(insuranceNo)
@@ -391,15 +391,14 @@ Partial Class SogojigyoServiceControl
         ' A tab value outside these three cases leaves both the category type and the change type
         ' unset.
         Select Case sogojigyoTab
-            Case EnterpriseServiceType.Teikyo       '１．事業者指定
+            Case EnterpriseServiceType.みなし       '１．事業者指定
                 service.SetSogoServiceCategoryType("1")
                 service.SetSogoServiceChangeType("1")
-            Case EnterpriseServiceType.Jigyosya     '２．事業所単位
+            Case EnterpriseServiceType.独自     '２．事業所単位
                 service.SetSogoServiceCategoryType("2")
-                Dim svc As New Business.Master.TO.EnterpriseService
                 ' The lookup receives the record with its unitage type already set. An empty
                 ' service kind code in the result is treated as no existing record.
-                svc = mstcon.GetEnterpriseServiceForChangeType(service)
+                Dim svc As Business.Master.TO.EnterpriseService = mstcon.GetEnterpriseServiceForChangeType(service)
                 If svc.GetServiceKindCode.Equals(String.Empty) Then
                     '介護予防訪問看護（"01","10","11","25"）、介護予防訪問リハビリテーション計画書（"14","15","16","17","18"）
                     '介護予防居宅療養管理指導（"30","31"）
@@ -416,7 +415,7 @@ Partial Class SogojigyoServiceControl
                     ' An existing record's change type is reused instead of being derived again.
                     service.SetSogoServiceChangeType(svc.GetsogoServiceChangeType)
                 End If
-            Case EnterpriseServiceType.Zyugou       '３．従業者
+            Case EnterpriseServiceType.定率定額       '３．従業者
                 service.SetSogoServiceCategoryType(String.Empty)
                 service.SetSogoServiceChangeType("3")
         End Select

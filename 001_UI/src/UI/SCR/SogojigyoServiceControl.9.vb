@@ -28,7 +28,7 @@ Partial Public Class SogojigyoServiceControl
 
         'コンボボックスが利用可能な条件は抽出しておく
         Dim searchConf As Business.Master.TO.ServiceSearchConfiguration = service.GetSearchConfiguration()
-        ' Any of these settings makes the kind combo read-only, because the code is then chosen
+        ' Any of these settings disables the category combo, because the code is then chosen
         ' from the service's settings. GetScaledivision "2" disables the combo here, but no branch
         ' below selects a code for it.
         If searchConf.GetSpecialAreaAdder.Equals("2") OrElse _
@@ -519,7 +519,7 @@ Partial Public Class SogojigyoServiceControl
         Dim cntlr As New Controller.Master.ServiceMasterDataController
 
         'サービス種類の検索（すべてのサービス）
-        Dim services As IList = cntlr.GetServiceKinds(G_SV_TP_SOGOU)
+        Dim services As IList = cntlr.GetServiceKinds(SogoJigyoService)
         ' The filter runs before the combo is filled, so only the list as it stands after this
         ' call is shown.
         kindDataFilter(services)
@@ -556,7 +556,7 @@ Partial Public Class SogojigyoServiceControl
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks>
-    ''' サービス種類が未選択ならNothingを返却します
+    ''' サービス種類が未選択の場合は例外（KeyNotFoundException）が発生します
     ''' </remarks>
     Private Function GetSelectedServiceKind() As Business.Master.TO.ServiceKind
         Return DirectCast(Me.icmb_Code.SubItems.Item(Me.icmb_Code.SelectedIndex), Business.Master.TO.ServiceKind)
