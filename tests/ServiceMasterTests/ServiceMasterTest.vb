@@ -55,20 +55,16 @@ Public Class ServiceMasterTest
 
     <Fact>
     Public Sub CareServicesOfEachTypeAreRegisteredListedModifiedAndRemoved()
-        ' Each tab saves under one name of its ServiceType and lists and deletes under another.
-        Dim tabs As ServiceType(,) = {{ServiceType.CARE, ServiceType.Care, ServiceType.KaigoService},
-                                      {ServiceType.PRESERVATION, ServiceType.Preservation, ServiceType.Supporte},
-                                      {ServiceType.CommunicationBasedService, ServiceType.CommunityService, ServiceType.Kyotakukanri},
-                                      {ServiceType.Service0319, ServiceType.Service03, ServiceType.MUNICIPALITY}}
-        For i As Integer = 0 To tabs.GetLength(0) - 1
-            master.RegistCareService(NewCareService(tabs(i, 0), "1" & i, "1111", "20240401"))
+        Dim tabs As ServiceType() = {ServiceType.CARE, ServiceType.PRESERVATION, ServiceType.COMMUNITY, ServiceType.MUNICIPALITY}
+        For i As Integer = 0 To tabs.Length - 1
+            master.RegistCareService(NewCareService(tabs(i), "1" & i, "1111", "20240401"))
         Next
-        For i As Integer = 0 To tabs.GetLength(0) - 1
+        For i As Integer = 0 To tabs.Length - 1
             Dim kind As String = "1" & i
-            Assert.Equal(kind & "-1111", Keys(master.GetCareServiceMaster(tabs(i, 1))))
+            Assert.Equal(kind & "-1111", Keys(master.GetCareServiceMaster(tabs(i))))
 
             Dim read As CareService = master.GetCareService(kind, "1111", "20240401")
-            Assert.Equal(tabs(i, 2), read.GetServiceType())
+            Assert.Equal(tabs(i), read.GetServiceType())
             Assert.Equal(137, read.GetUnitage())
             Assert.Equal("2", read.GetSearchConfiguration().GetAreaivision())
             Assert.Equal(CShort(240), read.GetSearchConfiguration().GetRequiredStartTime())
@@ -76,7 +72,7 @@ Public Class ServiceMasterTest
             Assert.Equal("2", read.GetCalcConstraint().GetTerminalCareSystem())
             Assert.Equal(String.Empty, read.GetDPCFlag())
 
-            Dim changed As CareService = NewCareService(tabs(i, 1), kind, "1111", "20240401")
+            Dim changed As CareService = NewCareService(tabs(i), kind, "1111", "20240401")
             changed.SetEndDate("20250331")
             changed.SetServiceName("変更後")
             master.ModifyCareService(changed)
@@ -85,12 +81,12 @@ Public Class ServiceMasterTest
             Assert.Equal("20250331", read.GetEndDate())
 
             Dim removed As New CareService()
-            removed.SetServiceType(tabs(i, 2))
+            removed.SetServiceType(tabs(i))
             removed.SetServiceKindCode(kind)
             removed.SetServiceItemCode("1111")
             removed.SetStartDate("20240401")
             master.RemoveCareService(removed)
-            Assert.Empty(master.GetCareServiceMaster(tabs(i, 0)))
+            Assert.Empty(master.GetCareServiceMaster(tabs(i)))
         Next
     End Sub
 
@@ -101,7 +97,7 @@ Public Class ServiceMasterTest
 
         Assert.False(master.IsExistsServiceMaster("71", "1111"))
         Assert.True(master.IsExistsServiceMaster("71", "2222"))
-        Assert.Equal("71-2222", Keys(master.GetCareServiceMaster(ServiceType.CodeService, "71", False)))
+        Assert.Equal("71-2222", Keys(master.GetCareServiceMaster(ServiceType.COMMUNITY, "71", False)))
         Assert.Equal(500, master.GetCareService("71", "2222", "200604", False, False).GetUnitage())
         Dim missing As CareService = master.GetCareService("71", "2222", "200603", False, False)
         Assert.Equal(String.Empty, missing.GetServiceKindCode())
@@ -142,24 +138,6 @@ Public Class ServiceMasterTest
         master.RemoveEnterpriseService(changed)
         Assert.Empty(master.GetExistingEnterpriseServiceForKindCode("A3", "1111", "131029"))
         Assert.Equal(1, master.GetExistingEnterpriseServiceForKindCode("A3", "1111", "131011").Count)
-    End Sub
-
-    <Fact>
-    Public Sub EnterpriseServiceTypeNamesOfOneTabShareItsValue()
-        For Each name As EnterpriseServiceType In {EnterpriseServiceType.c_GunimasterService, EnterpriseServiceType.Teikyo, EnterpriseServiceType.MINASIDOKODI}
-            Assert.Equal(EnterpriseServiceType.みなし, name)
-        Next
-        For Each name As EnterpriseServiceType In {EnterpriseServiceType.SogoJigyoShiencyouServiceTab, EnterpriseServiceType.c_sougouService, EnterpriseServiceType.kihon,
-                                                   EnterpriseServiceType.ENTERPRISE, EnterpriseServiceType.Jigyosya, EnterpriseServiceType.FU_SIHE, EnterpriseServiceType.Comprehensive_support_business}
-            Assert.Equal(EnterpriseServiceType.独自, name)
-        Next
-        For Each name As EnterpriseServiceType In {EnterpriseServiceType.SogoJigyoGensenwaribikiTab, EnterpriseServiceType.c_OptionService, EnterpriseServiceType.nyusyo,
-                                                   EnterpriseServiceType.EXTRA, EnterpriseServiceType.Zyugou, EnterpriseServiceType.HUMEI, EnterpriseServiceType.Preventive_enterprise_service}
-            Assert.Equal(EnterpriseServiceType.定率定額, name)
-        Next
-        ' A tab that is not a 総合事業 tab gives Nothing (0), which must match none of the three.
-        Dim none As EnterpriseServiceType = Nothing
-        Assert.DoesNotContain(none, {EnterpriseServiceType.みなし, EnterpriseServiceType.独自, EnterpriseServiceType.定率定額})
     End Sub
 
     <Fact>

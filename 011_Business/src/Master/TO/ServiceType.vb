@@ -2,31 +2,20 @@ Namespace Master.TO
 
     ''' <summary>
     ''' サービス提供種別（サービス種類マスタの DB_SVS_KBN の値）。
-    ''' 同じ値の別名は、画面ごとに付けられた同じ種別の名前です。
     ''' </summary>
     Public Enum ServiceType
         ''' <summary>なし（総合事業のタブ）</summary>
         NULL = 0
         ''' <summary>介護</summary>
         CARE = 1
-        KaigoService = 1
         ''' <summary>介護予防</summary>
         PRESERVATION = 2
-        Supporte = 2
         ''' <summary>地域密着型</summary>
         COMMUNITY = 3
-        CommunityService = 3
-        CommunicationBasedService = 3
-        Kyotakukanri = 3
-        CodeService = 3
-        Common = 3
         ''' <summary>市町村特別給付</summary>
         MUNICIPALITY = 4
-        Service03 = 4
-        Service0319 = 4
         ''' <summary>総合事業</summary>
         SogoJigyoService = 5
-        G_SV_TP_SOGOU = 5
     End Enum
 
 End Namespace

@@ -274,7 +274,7 @@ Namespace Ledger.MInsurance.TO
                 'この処理は雑。
                 Dim Code25Amount As Integer = limitBase.GetDivisionPayLimit(ServiceKindCode25)
 
-                ' This is the master's code. The Common branch below switches on the constructor
+                ' This is the master's code. The COMMUNITY branch below switches on the constructor
                 ' argument instead.
                 Dim kindCode As String = currentServiceKind.GetServiceKindCode()
                 ' These four are tested before the service type, so they always get care-level
@@ -297,7 +297,7 @@ Namespace Ledger.MInsurance.TO
                 Else
                     'それ以外であれば
                     Dim kindServiceType As ServiceType = currentServiceKind.GetServiceType()
-                    ' Only Care, Supporte and Common are handled. Any other type leaves all
+                    ' Only CARE, PRESERVATION and COMMUNITY are handled. Any other type leaves all
                     ' amounts at their initial 0.
                     Select Case kindServiceType
                         Case ServiceType.Care
@@ -313,7 +313,7 @@ Namespace Ledger.MInsurance.TO
 
                         ' Preventive kinds get support-level amounts only. Every care level is
                         ' zeroed, so GetLimitAmount returns 0 for care keys on these services.
-                        Case ServiceType.Supporte
+                        Case ServiceType.PRESERVATION
                             '種類コードが分類別「介護予防(2x)」の場合
                             kindPayLimitBase.SetNeedOfSupportAmount(0)
                             kindPayLimitBase.SetNeedOfSupport1Amount(Code12Amount) '要支援１の団体限度額
@@ -324,9 +324,9 @@ Namespace Ledger.MInsurance.TO
                             kindPayLimitBase.SetNeedOfCare4Amount(0)
                             kindPayLimitBase.SetNeedOfCare5Amount(0)
 
-                        ' Common kinds are split by the constructor argument, not by the master's
-                        ' code. A Common kind listed in neither case keeps all amounts at 0.
-                        Case ServiceType.Common
+                        ' COMMUNITY kinds are split by the constructor argument, not by the master's
+                        ' code. A COMMUNITY kind listed in neither case keeps all amounts at 0.
+                        Case ServiceType.COMMUNITY
                             Select Case serviceKindCode
                                 ' These shared kinds take the care-level amounts, as in the Care
                                 ' branch.
@@ -345,7 +345,7 @@ Namespace Ledger.MInsurance.TO
                                     kindPayLimitBase.SetNeedOfCare5Amount(Code25Amount) '要介護５の団体限度額
 
                                 ' These shared kinds take the support-level amounts, as in the
-                                ' Supporte branch.
+                                ' PRESERVATION branch.
                                 Case ServiceKindCode39, _
                                     ServiceKindCode74
                                     '種類コードが分類別「共用(3B,7D)」の場合
