@@ -336,8 +336,8 @@ Public Class ServiceMasterController
 
         ' AndAlso binds tighter than OrElse, so a sample matches when the condition's start or its
         ' end falls within the sample's period, both ends inclusive. A condition that begins
-        ' before a sample and ends after it passes neither test and is not returned.
-        Return getAllSampleServiceList.Cast(Of Object).Where(Function(sample) CType(sample, CareService).GetServiceKindCode() = condition.GetServiceKindCode() AndAlso CType(sample, CareService).GetServiceItemCode() = condition.GetServiceItemCode() AndAlso (CType(sample, CareService).GetStartDate() <= condition.GetStartDate() AndAlso condition.GetStartDate <= CType(sample, CareService).GetEndDate() OrElse CType(sample, CareService).GetStartDate() <= condition.GetEndDate() AndAlso condition.GetEndDate <= CType(sample, CareService).GetEndDate())).ToList()
+        ' before a sample and ends after it also matches, as it contains the sample's period.
+        Return getAllSampleServiceList.Cast(Of Object).Where(Function(sample) CType(sample, CareService).GetServiceKindCode() = condition.GetServiceKindCode() AndAlso CType(sample, CareService).GetServiceItemCode() = condition.GetServiceItemCode() AndAlso (CType(sample, CareService).GetStartDate() <= condition.GetStartDate() AndAlso condition.GetStartDate <= CType(sample, CareService).GetEndDate() OrElse CType(sample, CareService).GetStartDate() <= condition.GetEndDate() AndAlso condition.GetEndDate <= CType(sample, CareService).GetEndDate() OrElse condition.GetStartDate() <= CType(sample, CareService).GetStartDate() AndAlso CType(sample, CareService).GetEndDate() <= condition.GetEndDate())).ToList()
 
     End Function
 
