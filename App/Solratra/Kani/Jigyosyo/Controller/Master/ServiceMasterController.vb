@@ -304,7 +304,7 @@ Namespace Solratra.Kani.Jigyosyo.Controller.Master
         Friend Function getSampleServicesByCodeAndStartWithOr(condition As CareService) As IList
             ' Both ends of the condition are tested inclusively against each sample period. A
             ' sample lying wholly inside the condition's period, starting after its start and
-            ' ending before its end, matches neither test and is not returned.
+            ' ending before its end, is matched by a third inclusive test.
             Dim allService As IList = getAllSampleServiceList()
             '種類項目が同じで、開始日が検索条件内に含まれるか終了日が検索条件内に含まれるもの
             Dim result As IList = ( _
@@ -319,6 +319,10 @@ Namespace Solratra.Kani.Jigyosyo.Controller.Master
                     OrElse ( _
                         sample.GetStartDate() <= condition.GetEndDate() _
                         AndAlso condition.GetEndDate() <= sample.GetEndDate() _
+                        ) _
+                    OrElse ( _
+                        condition.GetStartDate() <= sample.GetStartDate() _
+                        AndAlso sample.GetEndDate() <= condition.GetEndDate() _
                         ) _
                     ) _
                 ).ToList()
