@@ -117,7 +117,7 @@ Partial Public Class CommunityServiceControl
             new_endDayText.CompareTo(endDate2) <= 0) Then
             ' Only an overlap within the same category is an error. Any other overlap clears the
             ' highlight.
-            If icmb_Kubun.SelectedItem.SubItems(1).Value.Equals(syoguKsnKbn) Then
+            If icmb_Kubun.SelectedItem IsNot Nothing AndAlso icmb_Kubun.SelectedItem.SubItems(1).Value.Equals(syoguKsnKbn) Then
                 startDateBox.BackColor = Color.Pink
                 endDateBox.BackColor = Color.Pink
                 cmbKubun.BackColor = Color.Pink
