@@ -109,7 +109,10 @@ Public Class CommunityServiceListForm
         ' there.
         If sogojigyouFlag Then
 
-            Dim entService As EnterpriseService = New EnterpriseService()
+            Dim entService As EnterpriseService = searchCondition
+            If entService Is Nothing Then
+                entService = New EnterpriseService()
+            End If
             entService.SetServiceKindCode(serviceKind.GetServiceKindCode())
             services = controller.GetEnterpriseServiceByType(entService)
         Else
