@@ -273,7 +273,7 @@ Public Class MunicipalityServiceControl
         Dim serviceKinds As IList
 
         'データを取得する
-        serviceKinds = controller.GetServiceKinds(ServiceType.Disability)
+        serviceKinds = controller.GetServiceKinds(ServiceType.Municipality)
 
         'データをコンボボックスに設定する
         Me.icmb_Code.Items.Clear()
