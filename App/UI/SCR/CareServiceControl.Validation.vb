@@ -677,7 +677,7 @@ Partial Public Class CareServiceControl
                         If CType(inm_Tani.Value, Integer) = 0 Then
                             inm_Tani.BackColor = Color.White
                         End If
-                        Throw New InvalidDataException("WK0071", rdo_Taisyogai2)
+                        Throw New InvalidDataException("WK0071", rdo_Taisyo2)
                     End If
                 End If
                 inm_Tani.BackColor = Color.White
