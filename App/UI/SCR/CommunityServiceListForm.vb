@@ -94,7 +94,7 @@ Public Class CommunityServiceListForm
         ' The flag is read only here, inside ShowDialog, so setSogojigyouFlag must be called
         ' before ShowDialog.
         If Me.sogojigyouFlag Then
-            Dim searchTarget As New EnterpriseService
+            Dim searchTarget As EnterpriseService = If(Me.searchCondition, New EnterpriseService)
             searchTarget.SetServiceKindCode(serviceKind.GetServiceKindCode)
             Me.serviceList = controller.GetEnterpriseServiceByType(searchTarget)
         Else
