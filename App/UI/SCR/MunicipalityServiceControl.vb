@@ -403,6 +403,8 @@ Public Class MunicipalityServiceControl
                          , ByVal isCopy As Boolean _
                          , ByVal dataModel As DataGridView) Implements IServiceRegister.CheckData
 
+        regist = False
+
         'サービス期間の期間を計算するため、初期化が必要です。
         Me.SetAllControlBackColor(Color.White)
 
