@@ -85,6 +85,25 @@ Public Class RegisterServiceTest
     End Sub
 
     <Fact>
+    Public Sub PreservationCategory44RefusesUnitsAlsoWithServiceDaysTarget()
+        SetOffice(Nothing)
+        database.Exec("INSERT INTO T0SVC02 (DB_SVSSYU_COD, DB_SVSKMK_COD, DB_TKYSTA_YMD, DB_TKYEND_YMD, DB_SERVICENAME, DB_UNITAGE, DB_SEIKATURIHA) " &
+             "VALUES ('63', '4444', '20240401', '99999999', '生活機能向上連携加算', 0, '2')")
+        Dim screen = Open()
+        Dim preservation = SelectTab(screen, "PreservationService")
+        NewService(screen, preservation, "63", "4444", "生活機能向上連携", "202404", "chk_Shien1")
+        ' Leaving the item code applies the sample that kind, item and start month find, with its category.
+        GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Find(Of CustomTextBox)(preservation, "ied_Code"), New Object() {EventArgs.Empty})
+        Dim kubun As CustomComboBox = Find(Of CustomComboBox)(preservation, "icmb_Kubun")
+        Assert.Equal("44", CStr(kubun.SubItems(kubun.SelectedIndex)))
+        Find(Of CustomNumber)(preservation, "inm_Tani").Text = "100"
+        Pick(preservation, "icmb_Tani", "02")
+        Find(Of RadioButton)(preservation, "rdo_Taisyo1").Checked = True
+        Assert.StartsWith("[WK0072]", Assert.Single(Save(screen)))
+        Assert.Empty(Rows(screen))
+    End Sub
+
+    <Fact>
     Public Sub MinashiNewCopyEditAndDelete()
         Dim screen = Open()
         Dim minashi = SelectTab(screen, "SogojigyoServiceMinashi")

@@ -513,12 +513,12 @@ Partial Public Class PreservationServiceControl
                                                     rdo_Taisyogai1.BackColor = Color.White
                                                     rdo_Taisyo2.BackColor = Color.White
                                                     rdo_Taisyogai2.BackColor = Color.White
-                                                    If selectedKind.GetServiceKindCode().Equals("34") _
-                                                        OrElse selectedKind.GetServiceKindCode().Equals("35") Then
-                                                        Throw New InvalidDataException("WK0079", inm_Tani)
-                                                    Else
-                                                        Throw New InvalidDataException("WK0074", inm_Tani)
-                                                    End If
+                                                End If
+                                                If selectedKind.GetServiceKindCode().Equals("34") _
+                                                    OrElse selectedKind.GetServiceKindCode().Equals("35") Then
+                                                    Throw New InvalidDataException("WK0079", inm_Tani)
+                                                Else
+                                                    Throw New InvalidDataException("WK0074", inm_Tani)
                                                 End If
                                             ElseIf rdo_Taisyo1.Checked Then
                                                 rdo_Taisyo1.BackColor = Color.Pink
@@ -559,8 +559,8 @@ Partial Public Class PreservationServiceControl
                                                             rdo_Taisyogai1.BackColor = Color.White
                                                             rdo_Taisyo2.BackColor = Color.White
                                                             rdo_Taisyogai2.BackColor = Color.White
-                                                            Throw New InvalidDataException("WK0072", inm_Tani)
                                                         End If
+                                                        Throw New InvalidDataException("WK0072", inm_Tani)
                                                     ElseIf rdo_Taisyo1.Checked Then
                                                         rdo_Taisyo1.BackColor = Color.Pink
                                                         rdo_Taisyogai1.BackColor = Color.Pink
