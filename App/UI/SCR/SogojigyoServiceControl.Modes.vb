@@ -509,7 +509,7 @@ Partial Public Class SogojigyoServiceControl
                 Me.lbl_Shikyugendogaku.Enabled = False
                 'グループ単位数を使用不可
                 Me.grp_TaisyoTaisyogai2.Enabled = False
-                Me.rdo_Taisyo2.Checked = False
+                Me.rdo_Taisyo2.Checked = True
                 Me.lbl_Shikyugendogaku.Enabled = False
                 Me.grp_TaisyoTaisyogai2.Enabled = False
             End If
