@@ -345,7 +345,7 @@ Partial Class SogojigyoServiceControl
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202606") >= 0 Then
                         searchConfig.SetSyoguksn("8")
                     End If
                 Case "69" 'リハビリテーション提供体制加算(V)ロ
