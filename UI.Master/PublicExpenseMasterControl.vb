@@ -250,9 +250,11 @@ Partial Public Class PublicExpenseMasterControl
             Me.SetAllPublicExpenseList()
         End If
 
-        ' After a delete there is no entry to find, so the first row is selected.
+        ' After a delete there is no entry to find, so the first row, if any, is selected.
         If publicExpense Is Nothing Then
-            Me.SelectRow(0)
+            If Me.spr_PublicExpenseList.RowCount > 0 Then
+                Me.SelectRow(0)
+            End If
             Exit Sub
         End If
 

@@ -273,6 +273,18 @@ Public Class PublicExpenseMasterTest
     End Sub
 
     <Fact>
+    Public Sub DeletingTheOnlyEntryLeavesAnEmptyList()
+        db.Exec("DELETE FROM T0KHI02")
+        db.Exec("DELETE FROM T0KHI01")
+        Open()
+        SaveNew()
+        Pick(Grid(), "99", 1)
+        Toolbar(4)
+        Assert.Equal("QKC003", shown.Last())
+        Assert.Equal(0, Grid().RowCount)
+    End Sub
+
+    <Fact>
     Public Sub ChangingTheRowWhileEditingAsksFirst()
         Open()
         Pick(Grid(), "21", 1)
