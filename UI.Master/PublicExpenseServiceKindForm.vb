@@ -299,6 +299,7 @@ Public Class PublicExpenseServiceKindForm
             Dim expenseService As PublicExpenseService = CType(publicExpenseServices(i), PublicExpenseService)
             'セルに値を設定
             spr_SelectionList.Rows(i).Cells(Column4.Index).Value = expenseService.GetServiceKindCode()
+            spr_SelectionList.Rows(i).Cells(Column5.Index).Value = String.Empty
 
             ' The name is looked up from the left grid, so SetServiceKind must have filled it
             ' first.
