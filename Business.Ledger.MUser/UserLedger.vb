@@ -76,10 +76,10 @@ Public Class UserLedger
         Catch ex As Global.DAO.DAOException
             ' Undo the partial write before the error reaches the caller. The DAO's own
             ' exception is rethrown as is, so callers see the DAO error type.
-            trn.Rollback()
+            If Not trn Is Nothing Then trn.Rollback()
             Throw ex
         Catch ex As Exception
-            trn.Rollback()
+            If Not trn Is Nothing Then trn.Rollback()
             ' Only non-DAO errors are logged here. A DAOException is passed on without
             ' logging.
             LogUtil.WriteLog(ex, Nothing)
@@ -109,10 +109,10 @@ Public Class UserLedger
 
             trn.Commit()
         Catch ex As Global.DAO.DAOException
-            trn.Rollback()
+            If Not trn Is Nothing Then trn.Rollback()
             Throw ex
         Catch ex As Exception
-            trn.Rollback()
+            If Not trn Is Nothing Then trn.Rollback()
             LogUtil.WriteLog(ex, Nothing)
             Throw New BusinessException(UIMessageResource.GetInstance().GetUIMessage("EKB001").GetMessage(), ex)
         Finally
@@ -139,10 +139,10 @@ Public Class UserLedger
 
             trn.Commit()
         Catch ex As Global.DAO.DAOException
-            trn.Rollback()
+            If Not trn Is Nothing Then trn.Rollback()
             Throw ex
         Catch ex As Exception
-            trn.Rollback()
+            If Not trn Is Nothing Then trn.Rollback()
             LogUtil.WriteLog(ex, Nothing)
             Throw New BusinessException(UIMessageResource.GetInstance().GetUIMessage("EKB001").GetMessage(), ex)
         Finally
