@@ -146,7 +146,7 @@ Public Class IdentificationNo
     ''' <param name="obj">オブジェクト</param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Overloads Function Equals(obj As Object) As Boolean
+    Public Overrides Function Equals(obj As Object) As Boolean
 
         ' Nothing or an object of any other type returns False.
         If TypeOf obj Is IdentificationNo Then
@@ -166,7 +166,7 @@ Public Class IdentificationNo
 
     End Function
 
-    Public Overloads Function GetHashCode() As Integer
+    Public Overrides Function GetHashCode() As Integer
         ' Uses the same two fields as Equals, so equal objects hash alike. Xor is symmetric:
         ' "A"/"B" and "B"/"A" hash the same, and two equal strings give 0. Throws if either field
         ' is Nothing.
