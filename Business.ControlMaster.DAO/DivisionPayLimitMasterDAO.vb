@@ -58,22 +58,24 @@ Public Class DivisionPayLimitMasterDAO
         Dim sql As String = CreateFindByStartMonthSql()
 
         Try
-            Dim command As IDbCommand = con.CreateCommand()
-            command.CommandText = sql
-            command.Connection = con
-            ' Binds startMonth to both placeholders, which selects the rows whose period
-            ' covers that month.
-            SetFindByStartMonthParameters(command, startMonth)
+            Using command As IDbCommand = con.CreateCommand()
+                command.CommandText = sql
+                command.Connection = con
+                ' Binds startMonth to both placeholders, which selects the rows whose period
+                ' covers that month.
+                SetFindByStartMonthParameters(command, startMonth)
 
-            Dim dataReader As IDataReader = command.ExecuteReader()
-            Dim list As IList = New ArrayList
+                Using dataReader As IDataReader = command.ExecuteReader()
+                    Dim list As IList = New ArrayList
 
-            While dataReader.Read()
-                list.Add(AssembleDivisionPayLimitTO(dataReader))
-            End While
-            dataReader.Close()
+                    While dataReader.Read()
+                        list.Add(AssembleDivisionPayLimitTO(dataReader))
+                    End While
+                    dataReader.Close()
 
-            Return list
+                    Return list
+                End Using
+            End Using
         Catch ex As OleDbException
             ' The start month is logged with the SQL so a failing query can be repeated.
             LogUtil.WriteLog(ex, sql, startMonth)
