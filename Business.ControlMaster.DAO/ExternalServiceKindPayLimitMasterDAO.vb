@@ -62,14 +62,17 @@ Public Class ExternalServiceKindPayLimitMasterDAO
             command.Connection = con
 
             Dim dataReader As IDataReader = command.ExecuteReader()
-            Dim list As IList = New ArrayList
+            Try
+                Dim list As IList = New ArrayList
 
-            While dataReader.Read()
-                list.Add(AssembleExternalServiceKindPayLimitTO(dataReader))
-            End While
-            dataReader.Close()
+                While dataReader.Read()
+                    list.Add(AssembleExternalServiceKindPayLimitTO(dataReader))
+                End While
 
-            Return list
+                Return list
+            Finally
+                dataReader.Close()
+            End Try
         Catch ex As OleDbException
             ' No parameters are logged because this query has none.
             LogUtil.WriteLog(ex, sql, Nothing)
