@@ -60,20 +60,22 @@ Public Class IdentificationNoMasterDAO
         Dim identificationNo As IdentificationNo = Nothing
 
         Try
-            Dim command As IDbCommand = con.CreateCommand()
-            command.CommandText = sql
-            command.Connection = con
+            Using command As IDbCommand = con.CreateCommand()
+                command.CommandText = sql
+                command.Connection = con
 
-            Dim list As IList = New ArrayList
-            Dim dataReader As IDataReader = command.ExecuteReader()
+                Dim list As IList = New ArrayList
+                Using dataReader As IDataReader = command.ExecuteReader()
 
-            While dataReader.Read()
-                identificationNo = AssembleIdentificationNo(dataReader)
-                list.Add(identificationNo)
-            End While
-            dataReader.Close()
+                    While dataReader.Read()
+                        identificationNo = AssembleIdentificationNo(dataReader)
+                        list.Add(identificationNo)
+                    End While
+                    dataReader.Close()
+                End Using
 
-            Return list
+                Return list
+            End Using
         Catch ex As OleDbException
             ' No parameters are logged because this query has none.
             LogUtil.WriteLog(ex, sql, Nothing)
