@@ -71,16 +71,17 @@ Public Class ServiceCodeSearchTypeMasterDAO
             ' validity check.
             SetFindByTypeParameters(command, codeKindNo, groupingCodeKindNo, groupingCode, startDate)
 
-            Dim dataReader As IDataReader = command.ExecuteReader()
-            Dim list As IList = New ArrayList
+            Using dataReader As IDataReader = command.ExecuteReader()
+                Dim list As IList = New ArrayList
 
-            While dataReader.Read()
-                searchType = AssembleServiceCodeSearchType(dataReader)
-                list.Add(searchType)
-            End While
-            dataReader.Close()
+                While dataReader.Read()
+                    searchType = AssembleServiceCodeSearchType(dataReader)
+                    list.Add(searchType)
+                End While
+                dataReader.Close()
 
-            Return list
+                Return list
+            End Using
         Catch ex As OleDbException
             ' All four inputs are logged with the SQL; startDate appears once even though it
             ' is bound twice.
