@@ -66,16 +66,17 @@ Public Class ServiceUnitPriceMasterDAO
             ' month.
             SetFindByServiceMonthParameters(command, serviceYmm)
 
-            Dim dataReader As IDataReader = command.ExecuteReader()
-            Dim list As IList = New ArrayList
+            Using dataReader As IDataReader = command.ExecuteReader()
+                Dim list As IList = New ArrayList
 
-            While dataReader.Read()
-                unitPrice = AssembleServiceUnitPrice(dataReader)
-                list.Add(unitPrice)
-            End While
-            dataReader.Close()
+                While dataReader.Read()
+                    unitPrice = AssembleServiceUnitPrice(dataReader)
+                    list.Add(unitPrice)
+                End While
+                dataReader.Close()
 
-            Return list
+                Return list
+            End Using
         Catch ex As OleDbException
             ' The service month is logged with the SQL so a failing query can be repeated.
             LogUtil.WriteLog(ex, sql, New String() {serviceYmm})
