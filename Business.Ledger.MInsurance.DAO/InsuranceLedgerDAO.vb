@@ -41,11 +41,11 @@ Public Class InsuranceLedgerDAO
         ' ⌏ҁyѓɕtSwbhbZ[WANAWB[vbgAbvgւдRAڍׂȂǂnbh_~[IuWFNgɂۑ폜
         DeleteAllInsurances(tx)
         DeleteAllInsuranceServices(tx)
+        DeleteAllInsuranceAreaPrices(tx)
 
-        ' Every row of T2HKN01 and T2HKN02 has been deleted by this point, so the loop
-        ' rebuilds both tables from the list. T2HKN03 is not emptied here, while
-        ' InsertInsurance still adds area-price rows for each record. An empty list leaves
-        ' both tables empty.
+        ' Every row of T2HKN01, T2HKN02 and T2HKN03 has been deleted by this point, so the
+        ' loop rebuilds all three tables from the list, and InsertInsurance adds area-price
+        ' rows for each record. An empty list leaves all three tables empty.
         Dim iInsurance As Insurance
         For Each iInsurance In insurances
             ' ⌏҂o^
@@ -476,8 +476,9 @@ Public Class InsuranceLedgerDAO
     ''' <returns>̈敪eIuWFNgXg</returns>
     Public Function FindInsuranceMaxAreaPrice(ByRef con As System.Data.IDbConnection, ByVal chiikiKubun As String, ByVal startYM As String) As System.Collections.IList Implements IInsuranceLedgerDAO.FindInsuranceMaxAreaPrice
         Dim strSql As String = CreateFindInsuranceMaxAreaPriceSql()
+        Dim cmd As IDbCommand = Nothing
+        Dim iDataReader As IDataReader = Nothing
         Try
-            Dim cmd As IDbCommand
             Dim iOutList As IList = New ArrayList()
             cmd = con.CreateCommand()
             cmd.Connection = con
@@ -490,7 +491,6 @@ Public Class InsuranceLedgerDAO
             ' than by position.
             SetFindInsuranceMaxAreaPrice(cmd, chiikiKubun, "A042", startYM)
             Dim iDistrictCosts As InsuranceDistrictCost
-            Dim iDataReader As IDataReader
             iDataReader = cmd.ExecuteReader(CommandBehavior.SingleResult)
             While iDataReader.Read()
                 ' One payroll type code can serve several service kinds. The row read here
@@ -513,6 +513,7 @@ Public Class InsuranceLedgerDAO
                 iOutList.Add(iDistrictCosts)
             End While
             iDataReader.Dispose()
+            cmd.Dispose()
 
             cmd = con.CreateCommand()
             cmd.Connection = con
@@ -528,6 +529,7 @@ Public Class InsuranceLedgerDAO
                 iOutList.Add(iDistrictCosts)
             End While
             iDataReader.Dispose()
+            cmd.Dispose()
 
             cmd = con.CreateCommand()
             cmd.Connection = con
@@ -543,6 +545,7 @@ Public Class InsuranceLedgerDAO
                 iOutList.Add(iDistrictCosts)
             End While
             iDataReader.Dispose()
+            cmd.Dispose()
 
             cmd = con.CreateCommand()
             cmd.Connection = con
@@ -564,6 +567,7 @@ Public Class InsuranceLedgerDAO
                 iOutList.Add(iDistrictCosts)
             End While
             iDataReader.Dispose()
+            cmd.Dispose()
 
             cmd = con.CreateCommand()
             cmd.Connection = con
@@ -581,6 +585,9 @@ Public Class InsuranceLedgerDAO
         Catch oleEx As OleDbException
             LogUtil.WriteLog(oleEx, strSql, "地域区分：" + chiikiKubun)
             Throw New DAOException(UIMessageResource.GetInstance().GetUIMessage("EKD002").GetMessage(), oleEx)
+        Finally
+            If Not (iDataReader Is Nothing) Then iDataReader.Dispose()
+            If Not (cmd Is Nothing) Then cmd.Dispose()
         End Try
     End Function
 
@@ -797,6 +804,22 @@ Public Class InsuranceLedgerDAO
             Throw New DAOException(UIMessageResource.GetInstance().GetUIMessage("EKD002").GetMessage(), oleEx)
         End Try
     End Function
+
+    Private Sub DeleteAllInsuranceAreaPrices(ByRef tx As IDbTransaction)
+        ' There is no WHERE clause, so every area-price row in T2HKN03 is removed within tx.
+        Dim strSql As String = "DELETE FROM T2HKN03"
+
+        Try
+            Dim command As IDbCommand = tx.Connection.CreateCommand()
+            command.CommandText = strSql
+            command.Transaction = tx
+
+            command.ExecuteNonQuery()
+        Catch oleEx As OleDbException
+            LogUtil.WriteLog(oleEx, strSql, Nothing)
+            Throw New DAOException(UIMessageResource.GetInstance().GetUIMessage("EKD002").GetMessage(), oleEx)
+        End Try
+    End Sub
 
     ''' <summary>
     ''' Removes every area-price row with this number and exact start month, whatever its

@@ -180,6 +180,21 @@ public class InsuranceLedgerTest : IDisposable
     }
 
     [Fact]
+    public void SavingTheWholeListAgainKeepsOneAreaPricePerInsurer()
+    {
+        IList insurances = new ArrayList { NewInsurance("131045", "201804", "新宿区", "1") };
+        for (int i = 0; i < 2; i++)
+        {
+            IDbConnection con = ConnectionFactory.GetOpenConnection();
+            IDbTransaction tx = con.BeginTransaction();
+            Business.Ledger.MInsurance.DAO.InsuranceLedgerDAOFactory.GetInsuranceLedgerDAO().InsertInsurances(ref tx, insurances);
+            tx.Commit();
+            con.Close();
+        }
+        Assert.Single(ledger.GetInsurance("131045", "201804").GetInsuranceAreaPriceList());
+    }
+
+    [Fact]
     public void MissingInsurerGivesTheNotFoundMessage()
     {
         BusinessException ex = Assert.Throws<BusinessException>(() => ledger.GetInsurance("131045", "202404"));
