@@ -457,7 +457,7 @@ Namespace Ledger.MInsurance.TO
 		''' </summary>
 		''' <param name="obj">比較する相手のオブジェクト</param>
 		''' <returns>同一なら「true」。そうでなければ「false」。</returns>
-		Public Overloads Function Equals(ByVal obj As Object) As Boolean
+		Public Overrides Function Equals(ByVal obj As Object) As Boolean
 			' Nothing or an object of another type returns False. Only the kind code decides
 			' equality; the rate and the limit amounts are ignored.
 			If (Not (TypeOf obj Is InsuranceService)) Then
@@ -475,7 +475,7 @@ Namespace Ledger.MInsurance.TO
 		''' ハッシュコードを返します。
 		''' </summary>
 		''' <returns>このインスタンスのハッシュ コード。</returns>
-		Public Overloads Function GetHashCode() As Integer
+		Public Overrides Function GetHashCode() As Integer
 			' Hashes the same kind code that Equals compares, so equal services share a hash code.
 			Return Me.currentServiceKind.GetServiceKindCode().GetHashCode()
 		End Function
