@@ -216,12 +216,12 @@ namespace Business.Ledger.MInsurance {
             {
                 // A DAO error is already in its final form, so it is rethrown without logging
                 // after the rollback.
-                tx.Rollback();
+                if (tx != null) tx.Rollback();
                 throw e;
             }
             catch (Exception ex)
             {
-                tx.Rollback();
+                if (tx != null) tx.Rollback();
                 // Unexpected errors are logged with the insurer that was being written, then
                 // wrapped in a business message.
                 LogUtil.WriteLog(ex, insurance);
@@ -291,12 +291,12 @@ namespace Business.Ledger.MInsurance {
             }
             catch (DAOException e)
             {
-                tx.Rollback();
+                if (tx != null) tx.Rollback();
                 throw e;
             }
             catch (Exception ex)
             {
-                tx.Rollback();
+                if (tx != null) tx.Rollback();
                 LogUtil.WriteLog(ex, insurance);
                 throw new BusinessException(UIMessageResource.GetInstance().GetUIMessage(ResourceHandler.SysMessage.E_KB.MODIFY_INSURANCE).GetMessage(), ex);
             }
@@ -366,12 +366,12 @@ namespace Business.Ledger.MInsurance {
             }
             catch (DAOException e)
             {
-                tx.Rollback();
+                if (tx != null) tx.Rollback();
                 throw e;
             }
             catch (Exception ex)
             {
-                tx.Rollback();
+                if (tx != null) tx.Rollback();
                 LogUtil.WriteLog(ex, insurance);
                 // Failures of a removal report the modification message.
                 throw new BusinessException(UIMessageResource.GetInstance().GetUIMessage(ResourceHandler.SysMessage.E_KB.MODIFY_INSURANCE).GetMessage(), ex);

@@ -104,10 +104,10 @@ Namespace Master
                 action(tx)
                 tx.Commit()
             Catch ex As Global.DAO.DAOException
-                tx.Rollback()
+                If tx IsNot Nothing Then tx.Rollback()
                 Throw New BusinessException(ex.Message, ex)
             Catch ex As Exception
-                tx.Rollback()
+                If tx IsNot Nothing Then tx.Rollback()
                 LogUtil.WriteLog(ex, publicExpense)
                 Throw New BusinessException(UIMessageResource.GetInstance().GetUIMessage("EKB301").GetMessage(), ex)
             Finally
