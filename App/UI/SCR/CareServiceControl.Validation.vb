@@ -22,6 +22,7 @@ Partial Public Class CareServiceControl
         ' and throws InvalidDataException with a message ID, so only the first failure is
         ' reported. regist is set to True only on the kind 43 path and on the final success case.
         SetAllControlBackColor(Color.White)
+        regist = False
 
         ' The service code is required only while its combo is enabled.
         If icmb_Code.Enabled Then

@@ -27,6 +27,7 @@ Partial Public Class PreservationServiceControl
         ' Clears all highlights from the previous attempt first. Later checks only turn controls
         ' pink on failure, so without this, old pink fields would stay marked.
         SetAllControlBackColor(Color.White)
+        regist = False
 
         ' When the combo is disabled, its value is not required.
         If icmb_Code.Enabled Then
