@@ -71,12 +71,12 @@ Public Class CodeNameMasterDAO
             Next
 
             Dim list As IList = New ArrayList
-            Dim dataReader As IDataReader = command.ExecuteReader()
-            While dataReader.Read()
-                list.Add(New CodeName(DBUtil.ToStr(dataReader("DB_COD1XX_COD")), DBUtil.ToStr(dataReader("DB_CODNAM_KNJ")),
-                                      DBUtil.ToStr(dataReader("DB_TKYSTA_YMM")), DBUtil.ToStr(dataReader("DB_TKYEND_YMM"))))
-            End While
-            dataReader.Close()
+            Using dataReader As IDataReader = command.ExecuteReader()
+                While dataReader.Read()
+                    list.Add(New CodeName(DBUtil.ToStr(dataReader("DB_COD1XX_COD")), DBUtil.ToStr(dataReader("DB_CODNAM_KNJ")),
+                                          DBUtil.ToStr(dataReader("DB_TKYSTA_YMM")), DBUtil.ToStr(dataReader("DB_TKYEND_YMM"))))
+                End While
+            End Using
             command.Dispose()
 
             Return list

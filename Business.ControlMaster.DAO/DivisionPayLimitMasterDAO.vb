@@ -98,19 +98,21 @@ Public Class DivisionPayLimitMasterDAO
         Dim sql As String = CreateFindRecentKindPayLimitSql()
 
         Try
-            Dim command As IDbCommand = con.CreateCommand()
-            command.CommandText = sql
-            command.Connection = con
+            Using command As IDbCommand = con.CreateCommand()
+                command.CommandText = sql
+                command.Connection = con
 
-            Dim dataReader As IDataReader = command.ExecuteReader()
-            Dim list As IList = New ArrayList
+                Using dataReader As IDataReader = command.ExecuteReader()
+                    Dim list As IList = New ArrayList
 
-            While dataReader.Read()
-                list.Add(AssembleDivisionPayLimitTO(dataReader))
-            End While
-            dataReader.Close()
+                    While dataReader.Read()
+                        list.Add(AssembleDivisionPayLimitTO(dataReader))
+                    End While
+                    dataReader.Close()
 
-            Return list
+                    Return list
+                End Using
+            End Using
         Catch ex As OleDbException
             LogUtil.WriteLog(ex, sql, Nothing)
             Throw New DAOException(UIMessageResource.GetInstance.GetUIMessage("EKD002").GetMessage(), ex)
@@ -132,19 +134,21 @@ Public Class DivisionPayLimitMasterDAO
         Dim sql As String = CreateFindRecentStartMonthSql()
 
         Try
-            Dim command As IDbCommand = con.CreateCommand()
-            command.CommandText = sql
-            command.Connection = con
+            Using command As IDbCommand = con.CreateCommand()
+                command.CommandText = sql
+                command.Connection = con
 
-            Dim dataReader As IDataReader = command.ExecuteReader()
-            Dim list As IList = New ArrayList
+                Using dataReader As IDataReader = command.ExecuteReader()
+                    Dim list As IList = New ArrayList
 
-            While dataReader.Read()
-                list.Add(AssembleDivisionPayLimitTO(dataReader))
-            End While
-            dataReader.Close()
+                    While dataReader.Read()
+                        list.Add(AssembleDivisionPayLimitTO(dataReader))
+                    End While
+                    dataReader.Close()
 
-            Return list
+                    Return list
+                End Using
+            End Using
         Catch ex As OleDbException
             LogUtil.WriteLog(ex, sql, Nothing)
             Throw New DAOException(UIMessageResource.GetInstance.GetUIMessage("EKD002").GetMessage(), ex)

@@ -52,24 +52,25 @@ Public Class VersionManageMasterDAO
             SetSelectParameters(command, objectID, objectType)
             ' Only the first row is read. If a second row had the same key, it would be
             ' ignored.
-            Dim reader As IDataReader = command.ExecuteReader(CommandBehavior.SingleResult)
-            If reader.Read() Then
-                Dim result As New Version
-                ' The key fields are copied from the arguments rather than read from the row,
-                ' unlike AssembleVersion.
-                result.SetObjectID(objectID)
-                result.SetObjectType(objectType)
-                result.SetVersionNo(Global.DAO.DBUtil.ToStr(reader("DB_VER_BAN")))
-                result.SetVersionDate(Global.DAO.DBUtil.ToStr(reader("DB_VER_YMD")))
-                result.SetDataDate(Global.DAO.DBUtil.ToStr(reader("DB_DAT_YMD")))
-                reader.Close()
-                Return result
-            Else
-                reader.Close()
-                ' A missing record raises EntityNotFoundException rather than returning
-                ' Nothing. The reader is closed on both branches before leaving.
-                Throw New EntityNotFoundException(UIMessageResource.GetInstance().GetUIMessage("EKD010").GetMessage())
-            End If
+            Using reader As IDataReader = command.ExecuteReader(CommandBehavior.SingleResult)
+                If reader.Read() Then
+                    Dim result As New Version
+                    ' The key fields are copied from the arguments rather than read from the row,
+                    ' unlike AssembleVersion.
+                    result.SetObjectID(objectID)
+                    result.SetObjectType(objectType)
+                    result.SetVersionNo(Global.DAO.DBUtil.ToStr(reader("DB_VER_BAN")))
+                    result.SetVersionDate(Global.DAO.DBUtil.ToStr(reader("DB_VER_YMD")))
+                    result.SetDataDate(Global.DAO.DBUtil.ToStr(reader("DB_DAT_YMD")))
+                    reader.Close()
+                    Return result
+                Else
+                    reader.Close()
+                    ' A missing record raises EntityNotFoundException rather than returning
+                    ' Nothing. The reader is closed on both branches before leaving.
+                    Throw New EntityNotFoundException(UIMessageResource.GetInstance().GetUIMessage("EKD010").GetMessage())
+                End If
+            End Using
         Catch e As EntityNotFoundException
             ' Logged with the key values and rethrown unwrapped, so callers can tell a missing
             ' record from a database failure.
@@ -104,17 +105,18 @@ Public Class VersionManageMasterDAO
             ' transaction unless the command is enlisted in that transaction.
             command.Transaction = tx
             SetSelectParameters(command, objectID, objectType)
-            Dim reader As IDataReader = command.ExecuteReader(CommandBehavior.SingleResult)
-            If reader.Read() Then
-                ' Unlike FindByPrimaryKey, the key fields here come from the row itself.
-                Dim Version As Version = AssembleVersion(reader)
-                reader.Close()
-                Return Version
+            Using reader As IDataReader = command.ExecuteReader(CommandBehavior.SingleResult)
+                If reader.Read() Then
+                    ' Unlike FindByPrimaryKey, the key fields here come from the row itself.
+                    Dim Version As Version = AssembleVersion(reader)
+                    reader.Close()
+                    Return Version
 
-            Else
-                reader.Close()
-                Throw New EntityNotFoundException(UIMessageResource.GetInstance().GetUIMessage("EKD010").GetMessage())
-            End If
+                Else
+                    reader.Close()
+                    Throw New EntityNotFoundException(UIMessageResource.GetInstance().GetUIMessage("EKD010").GetMessage())
+                End If
+            End Using
         Catch e As EntityNotFoundException
             WriteLog(e, "オブジェクトID:" & objectID & ", オブジェクト区分:" & objectType)
             Throw e
