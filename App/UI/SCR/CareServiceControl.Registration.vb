@@ -163,8 +163,8 @@ Namespace UI.SCR
                 ' Condition "01" also sets a required time window of 240 to 9999 on the search
                 ' configuration. Both values fit in Short, whose maximum is 32767.
                 If CStr(Me.icmb_Jyoken.SubItems.Item(Me.icmb_Jyoken.SelectedIndex)).Equals("01") = True Then
-                    sscServiceSearchConfiguration.SetRequiredStartTime(CType(240, Short))
-                    sscServiceSearchConfiguration.SetRequiredEndTime(CType(9999, Short))
+                    sscServiceSearchConfiguration.SetRequiredStartTime(240)
+                    sscServiceSearchConfiguration.SetRequiredEndTime(9999)
                 End If
             Else
                 proCareService.SetRemarksCondition(String.Empty)
