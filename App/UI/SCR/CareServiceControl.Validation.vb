@@ -855,7 +855,7 @@ Partial Public Class CareServiceControl
         ' when no unit is selected. With unit 02 the limit is inclusive: a count of 30 passes and
         ' 31 is rejected.
         If CType(icmb_Tani.SubItems(icmb_Tani.SelectedIndex), String).Equals("02") AndAlso CType(inm_Kaisu.Value, Integer) >= 31 Then
-            '単位が[月]で回数が[31]を超える場合のエラーチェック
+            '単位が[日]で回数が[30]を超える場合のエラーチェック
 
             inm_Kaisu.BackColor = Color.Pink
             Throw New InvalidDataException("WKN115", inm_Kaisu)

@@ -29,8 +29,7 @@ Namespace UI.SCR
         ''' <returns>登録可能であればTrueそうでなければFalse</returns>
         ''' <remarks></remarks>
         Friend Function CanRegist() As Boolean Implements IServiceRegister.CanRegist
-            ' Returns the regist field as it currently stands. Nothing in this panel recalculates
-            ' it.
+            ' Returns the regist field as CheckData last left it; this call does not check again.
             Return regist
         End Function
         ''' <summary>
