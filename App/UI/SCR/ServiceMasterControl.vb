@@ -1589,12 +1589,12 @@ Partial Public Class ServiceMasterControl
         UpdateServiceList(registService)
     End Sub
 
-    Private Sub setHokenshaList(ByVal serviesList As IList)
+    Private Sub setHokenshaList(ByVal services As IList)
 
 
         Dim insuranceNos As New ArrayList
-        For index As Integer = 0 To serviesList.Count - 1 Step 1
-            Dim serviceEntity As EnterpriseService = serviesList(index)
+        For index As Integer = 0 To services.Count - 1 Step 1
+            Dim serviceEntity As EnterpriseService = services(index)
             '保険者　コード専用地域保険者の場合
             If (Not (insuranceNos.Contains(serviceEntity.GetInsuranceNo()))) AndAlso (Not serviceEntity.GetInsuranceNo.Equals("000000")) Then
                 insuranceNos.Add(serviceEntity.GetInsuranceNo())
