@@ -325,7 +325,7 @@ Partial Public Class CareServiceControl
             service.GetSearchConfiguration().GetOfficedivision().Equals("2") OrElse _
             service.GetSearchConfiguration().GetAreaivision().Equals("2")) Then
             If GetSelectedServiceKind().GetServiceKindCode().Equals("17") Then
-                '#810 必須項目にしながら、実質的に何もしない
+                '必須項目にしながら、実質的に何もしない
             Else
                 '   割引・割増率
                 SetRateControl(True)
