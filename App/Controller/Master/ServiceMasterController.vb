@@ -310,10 +310,10 @@ Public Class ServiceMasterController
     ''' </summary>
     ''' <returns>該当sampleservice</returns>
     ''' <remarks></remarks>
-    Friend Function getSampleServicesByCode(ByVal conition As CareService) As IList
+    Friend Function getSampleServicesByCode(ByVal condition As CareService) As IList
         ' Every element is cast to CareService, so a list holding any other type throws
         ' InvalidCastException here.
-        Return getAllSampleServiceList.Cast(Of Object).Where(Function(sample) CType(sample, CareService).GetServiceKindCode() = conition.GetServiceKindCode() AndAlso CType(sample, CareService).GetServiceItemCode() = conition.GetServiceItemCode()).ToList()
+        Return getAllSampleServiceList.Cast(Of Object).Where(Function(sample) CType(sample, CareService).GetServiceKindCode() = condition.GetServiceKindCode() AndAlso CType(sample, CareService).GetServiceItemCode() = condition.GetServiceItemCode()).ToList()
     End Function
 
 

@@ -27,8 +27,8 @@ Partial Public Class ServiceMasterControl
     ''' <summary>オブザーバー（通知先）</summary>
     Private observable As UIObservable = New UIObservable
 
-    ''' <summary>画面の初期状態をロード中に設定するためのフラグ</summary>
-    Private loading As Boolean = False
+    ''' <summary>True once the tabs are built. Tab events are skipped until then.</summary>
+    Private loaded As Boolean = False
 
     ''' <summary>
     ''' Set from IsImported when the tabs are built. While it is True, the care, prevention,
@@ -66,8 +66,8 @@ Partial Public Class ServiceMasterControl
     Private insuranceEntityList As IList
     Private serviceList As IList
 
-    Private strCommInfo As CommonInfo
-    Private strIsRef As Boolean = False
+    Private screenCommonInfo As CommonInfo
+    Private isReference As Boolean = False
 
     ''' <summary>選択されていたタブ</summary>
     Private oldSelectedTab As String = String.Empty
@@ -92,15 +92,15 @@ Partial Public Class ServiceMasterControl
     Public Overloads Sub Show(ByVal observer As IUIObserver, ByVal commInfo As CommonInfo, ByVal form As System.Windows.Forms.Form)
         '親FORM自動クリア時に、クリア出来るように参照渡し
         observable.AddObserver(observer)
-        strCommInfo = commInfo
+        screenCommonInfo = commInfo
         perForm = form
 
         ' Reference mode applies only when commInfo is given and marks it. Otherwise the screen
         ' opens in edit mode.
         If (Not (IsNothing(commInfo))) AndAlso commInfo.IsReference Then
-            strIsRef = commInfo.IsReference
+            isReference = commInfo.IsReference
         Else
-            strIsRef = False
+            isReference = False
         End If
         ' デフォルト用メソッドをコールし、オーバーライドされたShowメソッドを呼び出す
         MyBase.Show()
@@ -156,12 +156,12 @@ Partial Public Class ServiceMasterControl
                                                                                 SelectRow(row)
                                                                                 tlb_btn_Delete.Enabled = False
                                                                             End Sub)
-        strCommInfo.GamenName = FormName.FormName_SCR
-        strCommInfo.IsReference = strIsRef
-        Me.Text = SetFormTitle.SetTitle(strCommInfo)
+        screenCommonInfo.GamenName = FormName.FormName_SCR
+        screenCommonInfo.IsReference = isReference
+        Me.Text = SetFormTitle.SetTitle(screenCommonInfo)
         SetFormHelp.SetFormHelp(Me, Me.ToolStripMenuItem)
 
-        If strIsRef Then
+        If isReference Then
             btn_Right.Text = "参照"
             btn_Left.Visible = False
             lbl_TitleSansyou.Visible = True
@@ -186,13 +186,13 @@ Partial Public Class ServiceMasterControl
         End If
 
         RemoveHandler tab_Service.Selecting, AddressOf tab_Service_Selecting
-        RemoveHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SlectedIndexChanged
+        RemoveHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SelectedIndexChanged
         ' Removes every designer tab so that SetDisplayServiceTab can add back only the tabs that
         ' suit the login office. The handlers are detached during the clear so that removing tabs
         ' does not run the tab events.
         tab_Service.Controls.Clear()
         AddHandler tab_Service.Selecting, AddressOf tab_Service_Selecting
-        AddHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SlectedIndexChanged
+        AddHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SelectedIndexChanged
 
         SetDisplayServiceTab()
 
@@ -210,7 +210,7 @@ Partial Public Class ServiceMasterControl
         Me.SuspendLayout()
         If (editting) Then
             ' In reference mode nothing can be lost, so switching rows skips the discard prompt.
-            If strIsRef Then
+            If isReference Then
                 SetUpdateMode()
             Else
                 If MessageBoxViewer.ShowDialog("QKC002") <> Windows.Forms.DialogResult.Yes Then
@@ -228,7 +228,7 @@ Partial Public Class ServiceMasterControl
             End If
         Else
 
-            If Not strIsRef Then
+            If Not isReference Then
                 Dim no As String = GetHasUntransmission("WKW096")
                 If "3".Equals(no) Then
                     Exit Sub
@@ -237,8 +237,8 @@ Partial Public Class ServiceMasterControl
 
             SetUpdateMode()
         End If
-        Dim regsiter As IServiceRegister = GetServiceRegister()
-        regsiter.SetServiceKindData()
+        Dim register As IServiceRegister = GetServiceRegister()
+        register.SetServiceKindData()
         ' Needs a selected row. The button is disabled whenever the list is empty.
         Dim selectedRowIndex As Integer = spr_List.SelectedRows(0).Index
         Dim selectedKindItemCode As String = spr_List.Rows(selectedRowIndex).Cells(0).Value.ToString()
@@ -271,7 +271,7 @@ Partial Public Class ServiceMasterControl
             Else
                 targetService = masterController.GetCareService(serviceKindCode, serviceItemCode, startDate)
             End If
-            regsiter.SetService(targetService, strIsRef, False)
+            register.SetService(targetService, isReference, False)
         Catch ex As BusinessException
             MessageBoxViewer.ShowErrorDialog(ex)
         End Try
@@ -360,7 +360,7 @@ Partial Public Class ServiceMasterControl
             End If
 
             If editting Then
-                If strIsRef OrElse MessageBoxViewer.ShowDialog("QKC002") = Windows.Forms.DialogResult.Yes Then
+                If isReference OrElse MessageBoxViewer.ShowDialog("QKC002") = Windows.Forms.DialogResult.Yes Then
 
                     ' For the insurer tabs, setEnterpriseDecide keeps the confirmed insurer locked
                     ' and brings back the edit, new and copy buttons after the reset.
@@ -415,7 +415,7 @@ Partial Public Class ServiceMasterControl
     ''' <remarks></remarks>
     Private Sub tab_Service_Selecting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TabControlCancelEventArgs) Handles tab_Service.Selecting
         ' 画面ロード中は、Selecting 処理は無視。
-        If (Not loading) Then
+        If (Not loaded) Then
             Return
         End If
 
@@ -440,7 +440,7 @@ Partial Public Class ServiceMasterControl
 
         If editting Then
             ' Reference mode has nothing to lose, so it leaves the editing state without asking.
-            If strIsRef Then
+            If isReference Then
                 e.Cancel = False
                 SetDefaultMode()
                 Exit Sub
@@ -464,9 +464,9 @@ Partial Public Class ServiceMasterControl
     ''' <param name="sender">参照イベント</param>
     ''' <param name="e">イベント</param>
     ''' <remarks>タブの値を選択済み状態にする</remarks>
-    Private Sub tab_Service_SlectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tab_Service.SelectedIndexChanged
+    Private Sub tab_Service_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tab_Service.SelectedIndexChanged
 
-        If (Not loading) Then
+        If (Not loaded) Then
             Return
         End If
 
@@ -476,7 +476,7 @@ Partial Public Class ServiceMasterControl
 
         ' Detached while the list is reloaded so that changes made here do not re-enter this
         ' handler. It is attached again in Finally, even when loading fails.
-        RemoveHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SlectedIndexChanged
+        RemoveHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SelectedIndexChanged
         Me.Cursor = Cursors.WaitCursor
         Me.SuspendLayout()
         Try
@@ -495,7 +495,7 @@ Partial Public Class ServiceMasterControl
         Finally
             Me.Cursor = Cursors.Default
             Me.ResumeLayout()
-            AddHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SlectedIndexChanged
+            AddHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SelectedIndexChanged
         End Try
 
 
@@ -773,7 +773,7 @@ Partial Public Class ServiceMasterControl
         spr_List.TabStop = False
         tlb_btn_Delete.Enabled = False
         Me.ActiveControl = tab_Service
-        If Not strIsRef Then
+        If Not isReference Then
             GetServiceRegister().SetUpdateMode()
         End If
         btn_Left.Enabled = True
@@ -831,10 +831,10 @@ Partial Public Class ServiceMasterControl
             tab_Service.Controls.Add(tab_SogojigyoServiceAlone)
             tab_Service.Controls.Add(tab_SogojigyoServiceFixed)
             ' Setting -1 first makes the next real index always raise the change events, even if
-            ' the index was already 0. loading is set only after this, so the -1 change itself is
+            ' the index was already 0. loaded is set only after this, so the -1 change itself is
             ' ignored.
             tab_Service.SelectedIndex = -1
-            loading = True
+            loaded = True
             If imported Then
                 ' Index 5 is tab_SogojigyoServiceAlone in this seven-tab order. While imported is
                 ' set, the Selecting handler blocks the care, prevention, community and Minashi
@@ -857,7 +857,7 @@ Partial Public Class ServiceMasterControl
                 tab_Service.Controls.Add(tab_SogojigyoServiceAlone)
                 tab_Service.Controls.Add(tab_SogojigyoServiceFixed)
                 tab_Service.SelectedIndex = -1
-                loading = True
+                loaded = True
                 tab_Service.SelectedIndex = 0
                 tab_MunicipalityService.ForeColor = Color.Black
             Else
@@ -878,7 +878,7 @@ Partial Public Class ServiceMasterControl
                 tab_Service.TabPages.Add(tab_SogojigyoServiceAlone)
                 tab_Service.TabPages.Add(tab_SogojigyoServiceFixed)
                 tab_Service.SelectedIndex = -1
-                loading = True
+                loaded = True
             End If
 
             If imported Then
@@ -888,10 +888,10 @@ Partial Public Class ServiceMasterControl
                 ' Handlers are detached only around the reset to -1. Setting 0 afterwards then
                 ' raises Selecting and SelectedIndexChanged once, and that loads the first list.
                 RemoveHandler tab_Service.Selecting, AddressOf tab_Service_Selecting
-                RemoveHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SlectedIndexChanged
+                RemoveHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SelectedIndexChanged
                 tab_Service.SelectedIndex = -1
                 AddHandler tab_Service.Selecting, AddressOf tab_Service_Selecting
-                AddHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SlectedIndexChanged
+                AddHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SelectedIndexChanged
                 tab_Service.SelectedIndex = 0
             End If
         End If
@@ -983,7 +983,7 @@ Partial Public Class ServiceMasterControl
     ''' <remarks></remarks>
     Private Sub DoReturn()
         ' Reference mode closes without notifying the menu and brings the opening form back.
-        If (strIsRef) Then
+        If (isReference) Then
             '親がいるなら前に戻す
             Me.Dispose()
 
@@ -1103,7 +1103,7 @@ Partial Public Class ServiceMasterControl
                 ' Copy mode is set before the data is loaded, so SetService gets the copy flag on
                 ' a form that is already in copy state.
                 SetCopyMode()
-                register.SetService(targetService, strIsRef, True)
+                register.SetService(targetService, isReference, True)
             Catch ex As BusinessException
                 MessageBoxViewer.ShowErrorDialog(ex)
             End Try
@@ -1288,7 +1288,7 @@ Partial Public Class ServiceMasterControl
                 tlb_btn_Fukusya.Enabled = False
             End If
         Else
-            Call clearnList()
+            Call clearList()
         End If
         If tab_Service.SelectedTab.Tag.Equals("SogojigyoServiceAlone") OrElse _
         tab_Service.SelectedTab.Tag.Equals("SogojigyoServiceFixed") Then
@@ -1669,7 +1669,7 @@ Partial Public Class ServiceMasterControl
         End If
         icmb_InsNo.Text = ""
         ied_InsName.Text = ""
-        clearnList()
+        clearList()
         setEnterpriseDefault()
         editting = False
     End Sub
@@ -1853,7 +1853,7 @@ Partial Public Class ServiceMasterControl
         tlb_btn_Fukusya.Enabled = True
     End Sub
 
-    Private Sub clearnList()
+    Private Sub clearList()
         spr_List.RowCount = 0
     End Sub
 
@@ -1868,7 +1868,7 @@ Partial Public Class ServiceMasterControl
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub DoReturn(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        If (strIsRef) Then
+        If (isReference) Then
             '親がいるなら前に戻す
             Me.Dispose()
 

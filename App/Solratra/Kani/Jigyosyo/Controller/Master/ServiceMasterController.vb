@@ -263,16 +263,16 @@ Namespace Solratra.Kani.Jigyosyo.Controller.Master
         ''' <summary>
         ''' 与えられた条件にマッチするサンプルサービスの一覧を返す
         ''' </summary>  
-        ''' <param name="conition">検索条件</param>
+        ''' <param name="condition">検索条件</param>
         ''' <returns>検索結果</returns>
-        Friend Function getSampleServicesByCode(conition As CareService) As IList
+        Friend Function getSampleServicesByCode(condition As CareService) As IList
             Dim allService As IList = getAllSampleServiceList()
             ' The list is untyped, so sample is late bound; every element must expose the kind and
             ' item code getters, or the query throws when it is enumerated.
             Dim result As IList = ( _
                 From sample In allService _
-                Where sample.GetServiceKindCode() = conition.GetServiceKindCode() _
-                AndAlso sample.GetServiceItemCode() = conition.GetServiceItemCode() _
+                Where sample.GetServiceKindCode() = condition.GetServiceKindCode() _
+                AndAlso sample.GetServiceItemCode() = condition.GetServiceItemCode() _
                     ).ToList()
             Return result
         End Function

@@ -457,12 +457,12 @@ ServiceEnd:
 
         If controller.IsImported(False) Then
 
-            Dim serviceKinkd As String = sType.GetServiceKindCode
+            Dim serviceKindCode As String = sType.GetServiceKindCode
             Dim serCode As String = Me.ied_Code.Text
 
             Dim oldService As CareService
 
-            oldService = controller.GetCareService(serviceKinkd, serCode, "200604", False)
+            oldService = controller.GetCareService(serviceKindCode, serCode, "200604", False)
 
             ' A unit above the 2006-04 entry of the same kind and code needs confirmation. On No,
             ' focus moves to the unit field without throwing, so regist keeps its prior value and

@@ -413,11 +413,11 @@ Partial Public Class PreservationServiceControl
             ' Categories "15" and "16" also require the second rate to be between 1 and 100.
             UIDataValidator.CheckRange(Me.inm_Rate2, 1, 100, "N157")
         End If
-		Dim servicemstcontroler As New Solratra.Kani.Jigyosyo.Controller.Master.ServiceMasterController
+		Dim serviceMasterController As New Solratra.Kani.Jigyosyo.Controller.Master.ServiceMasterController
 		Dim retKey As String = String.Empty
 		' The controller check runs last. retKey receives a value that goes into the exception for
 		' the message. Any code not listed below lets registration proceed.
-		Dim strErrCode As String = servicemstcontroler.sampleServiceCheck(getSampleServiceEntity(), retKey)
+		Dim strErrCode As String = serviceMasterController.sampleServiceCheck(getSampleServiceEntity(), retKey)
 		Select Case strErrCode
 			Case "N177"
 				'期間（開始）の制約（2009年4月以降しか入力不可）

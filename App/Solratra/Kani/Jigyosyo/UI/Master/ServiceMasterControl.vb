@@ -15,7 +15,7 @@ Public Class ServiceMasterControl
 #Region " Windows フォーム デザイナで生成されたコード "
 
     Private observable As New UIObservable
-    Private loading As Boolean = False
+    Private loaded As Boolean = False
     Private imported As Boolean = False
 
     ''' <summary>
@@ -127,10 +127,10 @@ Public Class ServiceMasterControl
         ' the removal raises nothing into this class. Because the Handles clauses already
         ' subscribe once, removing and then adding leaves exactly one subscription each.
         RemoveHandler tab_Service.Selecting, AddressOf tab_Service_Selecting
-        RemoveHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SlectedIndexChanged
+        RemoveHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SelectedIndexChanged
         Me.tab_Service.Controls.Clear()
         AddHandler tab_Service.Selecting, AddressOf tab_Service_Selecting
-        AddHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SlectedIndexChanged
+        AddHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SelectedIndexChanged
 
         SetDisplayServiceTab()
 
@@ -163,8 +163,8 @@ Public Class ServiceMasterControl
             SetUpdateMode()
         End If
 
-        Dim resisterer As IServiceRegister = Me.GetServiceRegister
-        resisterer.SetServiceKindData()
+        Dim register As IServiceRegister = Me.GetServiceRegister
+        register.SetServiceKindData()
 
         ' ActiveRowIndex is -1 when the list is empty. btn_Right is disabled in that case by every
         ' list loader.
@@ -208,7 +208,7 @@ Public Class ServiceMasterControl
             End If
 
 
-            resisterer.SetService(service)
+            register.SetService(service)
 
 
         Catch ex As Solratra.Kani.Jigyosyo.Business.BusinessException
@@ -226,17 +226,17 @@ Public Class ServiceMasterControl
         Try
 
             '全ての項目の背景色を元に戻す
-            Dim resisterer As IServiceRegister = Me.GetServiceRegister
+            Dim register As IServiceRegister = Me.GetServiceRegister
             ' Highlights left by an earlier failed check are cleared before CheckData and
             ' checkHokenNo mark fields again.
-            resisterer.SetAllControlBackColor(Color.White)
+            register.SetAllControlBackColor(Color.White)
             '事業者サービスの場合　保険者番号の入力チェック
             checkHokenNo()
 
-            resisterer.CheckData(isNew, editting, spr_List_Sheet1.Models.Data)
+            register.CheckData(isNew, editting, spr_List_Sheet1.Models.Data)
 
 
-            If resisterer.CanRegist() Then
+            If register.CanRegist() Then
                 If isSelectedEnterpriseService() Then
                     ' The number must be stored on the SogojigyoServiceControl before registering,
                     ' because RegistEnterpriseService reads it back from insuranceNo.
@@ -329,9 +329,9 @@ Public Class ServiceMasterControl
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub tab_Service_Selecting(ByVal sender As System.Object, ByVal e As GrapeCity.Win.Containers.TabControlCancelEventArgs) Handles tab_Service.Selecting
-        ' Both tab handlers ignore events until SetDisplayServiceTab sets loading. The
+        ' Both tab handlers ignore events until SetDisplayServiceTab sets loaded. The
         ' SelectedIndex = -1 reset done before that point therefore loads no list.
-        If (Not loading) Then
+        If (Not loaded) Then
             Return
         End If
         ' Only the four main tags map to a ServiceType. The Sogojigyo tabs return NONE, so the
@@ -369,14 +369,14 @@ Public Class ServiceMasterControl
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub tab_Service_SlectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tab_Service.SelectedIndexChanged
-        If (Not loading) Then
+    Private Sub tab_Service_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tab_Service.SelectedIndexChanged
+        If (Not loaded) Then
             Return
         End If
         ' The handler detaches itself while it rebuilds the list and layout, so changes made here
         ' cannot re-enter it. The Finally block reattaches it even when a BusinessException was
         ' shown.
-        RemoveHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SlectedIndexChanged
+        RemoveHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SelectedIndexChanged
 
         Me.Cursor = Cursors.WaitCursor
         Me.SuspendLayout()
@@ -401,7 +401,7 @@ Public Class ServiceMasterControl
         Finally
             Me.Cursor = Cursors.Default
             Me.ResumeLayout()
-            AddHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SlectedIndexChanged
+            AddHandler tab_Service.SelectedIndexChanged, AddressOf tab_Service_SelectedIndexChanged
 
         End Try
 
@@ -541,9 +541,9 @@ Public Class ServiceMasterControl
             'タブが移動する前にタブを既定の場所には移動する
             Me.tab_Service.SelectedIndex = -1
 
-            ' Setting loading only after the -1 reset means the SelectedIndex assignment that
+            ' Setting loaded only after the -1 reset means the SelectedIndex assignment that
             ' follows is the first one that loads a list and guide.
-            loading = True
+            loaded = True
 
             If (imported) Then
                 ' サービスなし
@@ -590,7 +590,7 @@ Public Class ServiceMasterControl
 
                 Me.tab_Service.SelectedIndex = -1
 
-                loading = True
+                loaded = True
 
                 'xtab_Serviceはタブの位置を固定化しているので
                 '上記のSelectedIndex = -1はxtab_Serviceを緩和する為に必要な処理
@@ -611,7 +611,7 @@ Public Class ServiceMasterControl
                 'タブが移動する前にタブを既定の場所には移動する
                 Me.tab_Service.SelectedIndex = -1
 
-                loading = True
+                loaded = True
 
                 'タブコントロールはタブの位置を固定化しているので
                 '上記のSelectedIndex = -1はタブコントロールを緩和する為に必要な処理
@@ -857,7 +857,7 @@ Public Class ServiceMasterControl
                 tlb_btn_Delete.Enabled = False
             End If
         Else
-            Me.clearnList()
+            Me.clearList()
         End If
 
 
@@ -1244,7 +1244,7 @@ Public Class ServiceMasterControl
         icmb_InsNo.Text = ""
         ied_InsName.Text = ""
 
-        Me.clearnList()
+        Me.clearList()
 
         setEnterpriseDefault()
 
@@ -1399,8 +1399,8 @@ Public Class ServiceMasterControl
         Me.btn_Left.Enabled = False
         Me.tlb_Menu.Buttons(2).Enabled = False      '新規で登録
         Me.tlb_Menu.Buttons(3).Enabled = False      '削除
-        Dim rester As IServiceRegister = GetServiceRegister()
-        rester.ClearGrpTouroku()
+        Dim register As IServiceRegister = GetServiceRegister()
+        register.ClearGrpTouroku()
     End Sub
 
     ''' <summary>
@@ -1444,7 +1444,7 @@ Public Class ServiceMasterControl
     ''' 行政2/共同内にある表が持つリストを空にする
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub clearnList()
+    Private Sub clearList()
         Me.spr_List_Sheet1.Models.Data.RowCount = 0
 
     End Sub

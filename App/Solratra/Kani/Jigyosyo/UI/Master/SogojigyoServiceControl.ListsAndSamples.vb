@@ -495,7 +495,7 @@ Partial Public Class SogojigyoServiceControl
         ' Spread columns 1, 4 and 7 hold the row's start, end and insurance number.
         Dim startV As String = DateUtil.ToDominicalDate(dataModel.GetValue(i, 1).ToString(), True)
         Dim endV As String = DateUtil.ToDominicalDate(dataModel.GetValue(i, 4).ToString(), False)
-        Dim inslight As String = dataModel.GetValue(i, 7).ToString()
+        Dim rowInsuranceNo As String = dataModel.GetValue(i, 7).ToString()
         ' Rows are matched on the "kind-code" text, so kind A1 with code 0001 only matches a row
         ' showing A1-0001. It returns True only when the key matches, the periods overlap and the
         ' row's insurance number equals insuranceNo.
@@ -506,7 +506,7 @@ Partial Public Class SogojigyoServiceControl
                 endV.CompareTo(DateUtil.ToDominicalDate(Me.idt_KikanEnd.Text(), False)) <= 0) OrElse _
                (DateUtil.ToDominicalDate(Me.idt_KikanEnd.Text(), False).CompareTo(startV) > 0 And _
                 DateUtil.ToDominicalDate(Me.idt_KikanEnd.Text(), False).CompareTo(endV) <= 0) Then
-                If inslight.Equals(insuranceNo) Then
+                If rowInsuranceNo.Equals(insuranceNo) Then
                     Return True
                 End If
 
