@@ -240,7 +240,7 @@ Partial Public Class CommunityServiceControl
                 Next
                 Return -1
                 ' 地域支援事業に移行したもの
-            ElseIf service.GetStartDate().ToString().Substring(0, 6).CompareTo("202606") < 0 Then
+            ElseIf service.GetStartDate().Substring(0, 6).CompareTo("202606") < 0 Then
 
                 ' This group runs only when the first six characters of the start date string sort
                 ' before "202606". That assumes the string starts with year and month, e.g.
@@ -575,8 +575,9 @@ Partial Public Class CommunityServiceControl
         '摘要条件
         SetComboBoxBackColor(color, Me.icmb_Jyoken)
 
-        ' Like icmb_Jyoken above, these are coloured even while disabled, so the whole panel
-        ' changes together.
+        ' Like icmb_Jyoken above, icmb_Kubun goes through SetComboBoxBackColor, so it takes the
+        ' colour only while enabled and gets SystemColors.Control while disabled. inm_Rate and
+        ' inm_Rate2 are given the colour directly, whatever their Enabled state.
         SetComboBoxBackColor(color, Me.icmb_Kubun)
         Me.inm_Rate.BackColor = color
         Me.inm_Rate2.BackColor = color

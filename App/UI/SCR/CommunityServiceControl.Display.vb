@@ -41,7 +41,7 @@ Namespace UI.SCR
             ' and Syoguksn is "3", the whole-number branch runs and inm_Rate2 is never filled.
             If service.GetSearchConfiguration.GetSpecialAreaAdder.Equals("2") OrElse service.GetSearchConfiguration.GetOfficedivision.Equals("2") _
                         OrElse service.GetSearchConfiguration.GetAreaivision.Equals("2") Then
-                SetRateControl(True, 0)
+                SetRateControl(True, RateControlID.MD)
                 inm_Rate.TextFormat = CustomNumber.DataFormat.Number0
                 ' This is a whole-number rate with the sign dropped, so a unitage of -50 is shown
                 ' as "50".
@@ -52,7 +52,7 @@ Namespace UI.SCR
                         OrElse service.GetSearchConfiguration.GetTokuteiSyoguksn.Equals("2") _
                         OrElse service.GetSearchConfiguration.GetTokuteiSyoguksn.Equals("3") _
                         OrElse service.GetSearchConfiguration.GetBaseupSienKsn.Equals("2") Then
-                SetRateControl(True, 2)
+                SetRateControl(True, RateControlID.Shogu)
                 inm_Rate.TextFormat = CustomNumber.DataFormat.Number1
                 ' The rate is shown in tenths with the sign dropped. A unitage of -125 is shown as
                 ' "12.5".
@@ -77,12 +77,12 @@ Namespace UI.SCR
                         OrElse service.GetSearchConfiguration.GetSyoguksn.Equals("R") _
                         OrElse service.GetSearchConfiguration.GetSyoguksn.Equals("S") _
                         OrElse service.GetSearchConfiguration.GetSyoguksn.Equals("T") Then
-                SetRateControl(True, 2)
+                SetRateControl(True, RateControlID.Shogu)
                 inm_Rate.TextFormat = CustomNumber.DataFormat.Number1
                 inm_Rate.Text = (Math.Abs(service.GetUnitage) / 10).ToString
             ElseIf service.GetSearchConfiguration.GetSyoguksn.Equals("3") _
                         OrElse service.GetSearchConfiguration.GetSyoguksn.Equals("4") Then
-                SetRateControl(True, 1)
+                SetRateControl(True, RateControlID.Syogu)
                 inm_Rate.TextFormat = CustomNumber.DataFormat.Number1 '単位
                 inm_Rate.Text = (Math.Abs(service.GetUnitage) / 10).ToString
                 ' Only Syoguksn "3" or "4" fills the second rate field. Every other branch leaves
@@ -92,16 +92,16 @@ Namespace UI.SCR
                 service.GetSearchConfiguration.GetSmbldgsn.Equals("2") OrElse _
                 service.GetSearchConfiguration.GetKaigoKsyouService.Equals("2") OrElse _
                 service.GetSearchConfiguration.GetKaigoSatelliteTaisei.Equals("2") Then
-                SetRateControl(True, 3)
+                SetRateControl(True, RateControlID.Sybsgsn)
                 inm_Rate.TextFormat = CustomNumber.DataFormat.Number0
                 inm_Rate.Text = Math.Abs(service.GetUnitage).ToString
             ElseIf service.GetSearchConfiguration.GetKaigoKansenTokurei.Equals("2") Then
-                SetRateControl(True, 0)
+                SetRateControl(True, RateControlID.MD)
                 inm_Rate.TextFormat = CustomNumber.DataFormat.Number1
                 inm_Rate.Text = (Math.Abs(service.GetUnitage) / 10).ToString
             ElseIf service.GetSearchConfiguration.GetKansenTiaou.Equals("2") Then
                 inm_Rate.TextFormat = CustomNumber.DataFormat.Number0
-                SetRateControl(True, 0)
+                SetRateControl(True, RateControlID.MD)
                 inm_Rate.Text = Math.Abs(service.GetUnitage).ToString
             Else
                 ' When no rate flag applies, the unitage keeps its sign, goes to inm_Tani instead
@@ -200,7 +200,7 @@ Namespace UI.SCR
             Me.icmb_Kubun.SelectedIndex = GetSelectedSpecialSettingsComboIndex(icmb_Kubun, service)
             AddHandler Me.icmb_Kubun.SelectedIndexChanged, AddressOf Me.icmb_Kubun_SelectedIndexChanged
 
-            '区分が設定されていない場合、区分コンボボックスを無効にする
+            '区分が設定されている場合、区分コンボボックスを無効にする
             If scfg.GetSpecialAreaAdder.Equals("2") OrElse _
                 scfg.GetOfficedivision.Equals("2") OrElse _
                 scfg.GetScaledivision.Equals("2") OrElse _
@@ -216,7 +216,7 @@ Namespace UI.SCR
                 ' Any of them locks Kubun.
                 Me.icmb_Kubun.Enabled = False
             Else
-                '区分が設定されている場合、区分が複数存在するならば、ロックをかけない
+                '区分が設定されていない場合、区分が複数存在するならば、ロックをかけない
                 If Me.icmb_Kubun.Items.Count > 1 Then
                     Me.icmb_Kubun.Enabled = True
                 Else

@@ -111,11 +111,11 @@ Namespace UI.SCR
 
         Private Sub icmb_Kubun_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles icmb_Kubun.SelectedIndexChanged
             If Me.icmb_Kubun.SelectedItem Is Nothing Then
-                Me.SetRateControl(False, 0)
+                Me.SetRateControl(False, RateControlID.MD)
             Else
-                ' The special-setting code picks the SetRateControl argument: 2 for 14, 17, 18,
-                ' 30, 31, 46, 49–63 and 65–69; 1 for 15 and 16; 3 for 20, 25, 47 and 48; 0 for
-                ' 01, 10, 11, 41 and 42. Unlisted codes and "08", "09", "12" leave the rate
+                ' The special-setting code picks the SetRateControl argument: Shogu for 14, 17,
+                ' 18, 30, 31, 46, 49–63 and 65–69; Syogu for 15 and 16; Sybsgsn for 20, 25, 47 and
+                ' 48; MD for 01, 10, 11, 41 and 42. Unlisted codes and "08", "09", "12" leave the rate
                 ' controls disabled.
                 Select Case CType(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex), String)
 
@@ -133,14 +133,14 @@ Namespace UI.SCR
                            CType(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex), String).Equals("30") OrElse _
                            CType(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex), String).Equals("31") OrElse _
                            CType(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex), String).Equals("46") Then
-                            Me.SetRateControl(True, 2)
+                            Me.SetRateControl(True, RateControlID.Shogu)
                         ElseIf CType(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex), String).Equals("15") OrElse _
                            CType(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex), String).Equals("16") Then
-                            Me.SetRateControl(True, 1)
+                            Me.SetRateControl(True, RateControlID.Syogu)
                         ElseIf CType(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex), String).Equals("25") Then
-                            Me.SetRateControl(True, 3)
+                            Me.SetRateControl(True, RateControlID.Sybsgsn)
                         Else
-                            Me.SetRateControl(True, 0)
+                            Me.SetRateControl(True, RateControlID.MD)
                         End If
 
                     Case "49", "50", "51", "52", "53", "54", "55", "56", "57", "58", "59", "60", "61", "62", "63"
@@ -150,7 +150,7 @@ Namespace UI.SCR
                         Me.inm_Tani.Text = "0"
                         Me.rdo_Taisyogai1.Checked = True
                         Me.rdo_Taisyogai2.Checked = True
-                        Me.SetRateControl(True, 2)
+                        Me.SetRateControl(True, RateControlID.Shogu)
 
                     Case "65", "66", "67", "68", "69"
 
@@ -159,7 +159,7 @@ Namespace UI.SCR
                         Me.inm_Tani.Text = "0"
                         Me.rdo_Taisyogai1.Checked = True
                         Me.rdo_Taisyogai2.Checked = True
-                        Me.SetRateControl(True, 2)
+                        Me.SetRateControl(True, RateControlID.Shogu)
 
                     Case "20"
 
@@ -168,7 +168,7 @@ Namespace UI.SCR
                         Me.inm_Tani.Text = "0"
                         Me.rdo_Taisyogai1.Checked = True
                         Me.rdo_Taisyo2.Checked = True
-                        Me.SetRateControl(True, 3)
+                        Me.SetRateControl(True, RateControlID.Sybsgsn)
 
                     ' "08", "09" and "12" leave inm_Tani and the second eligibility group as they
                     ' were. Only the first group is reset.
@@ -177,7 +177,7 @@ Namespace UI.SCR
                         Me.rdo_Taisyogai1.Checked = True
                         Me.lbl_ServiceNissu.Enabled = True
                         Me.grp_TaisyoTaisyogai1.Enabled = True
-                        Me.SetRateControl(False, 0)
+                        Me.SetRateControl(False, RateControlID.MD)
 
                     ' "12" is the only code that disables lbl_ServiceNissu and
                     ' grp_TaisyoTaisyogai1. Every other branch, and the Delete key, turn them back
@@ -187,7 +187,7 @@ Namespace UI.SCR
                         Me.rdo_Taisyogai1.Checked = True
                         Me.lbl_ServiceNissu.Enabled = False
                         Me.grp_TaisyoTaisyogai1.Enabled = False
-                        Me.SetRateControl(False, 0)
+                        Me.SetRateControl(False, RateControlID.MD)
 
                     Case "41"
 
@@ -196,8 +196,8 @@ Namespace UI.SCR
                         Me.inm_Tani.Text = "0"
                         Me.rdo_Taisyogai1.Checked = True
                         Me.rdo_Taisyo2.Checked = True
-                        Me.SetRateControl(True, 0)
-                        ' SetRateControl(True, 0) enables the rate controls first, then this
+                        Me.SetRateControl(True, RateControlID.MD)
+                        ' SetRateControl enables the rate controls first, then this
                         ' disables inm_Rate alone. Swapping the two lines would leave inm_Rate
                         ' enabled.
                         Me.inm_Rate.Enabled = False
@@ -209,7 +209,7 @@ Namespace UI.SCR
                         Me.inm_Tani.Text = "0"
                         Me.rdo_Taisyogai1.Checked = True
                         Me.rdo_Taisyogai2.Checked = True
-                        Me.SetRateControl(True, 0)
+                        Me.SetRateControl(True, RateControlID.MD)
 
 
                     Case "47", "48"
@@ -219,12 +219,12 @@ Namespace UI.SCR
                         Me.inm_Tani.Text = "0"
                         Me.rdo_Taisyogai1.Checked = True
                         Me.rdo_Taisyo2.Checked = True
-                        Me.SetRateControl(True, 3)
+                        Me.SetRateControl(True, RateControlID.Sybsgsn)
 
                     Case Else
                         Me.lbl_ServiceNissu.Enabled = True
                         Me.grp_TaisyoTaisyogai1.Enabled = True
-                        Me.SetRateControl(False, 0)
+                        Me.SetRateControl(False, RateControlID.MD)
                 End Select
                 ' Runs after the special-setting Select so it overrides it: for service kind codes
                 ' 32, 36, 37 and 54, rdo_Taisyogai2 always ends up checked, even for special
@@ -265,7 +265,7 @@ Namespace UI.SCR
                 Me.icmb_Kubun.SelectedIndex = -1
                 ' Clearing the special setting restores the same state as an unlisted code. This
                 ' includes re-enabling the two controls that "12" disables.
-                Me.SetRateControl(False, 0)
+                Me.SetRateControl(False, RateControlID.MD)
                 Me.lbl_ServiceNissu.Enabled = True
                 Me.grp_TaisyoTaisyogai1.Enabled = True
             End If

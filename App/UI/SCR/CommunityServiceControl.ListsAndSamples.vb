@@ -342,7 +342,7 @@ Partial Public Class CommunityServiceControl
             Me.idt_KikanEnd.DominicalDate = Util.DateUtil.ToNumberDate(sampleService.GetEndDate()).ToString().Substring(0, 6)
             'マスタの開始日が入力中の開始年月より後の場合、開始年月をマスタの開始日に合わせる
 
-            If sampleService.GetStartDate() > Me.idt_KikanStart.DominicalDate.ToString().Substring(0, 6) & "01" Then
+            If sampleService.GetStartDate() > Me.idt_KikanStart.DominicalDate.Substring(0, 6) & "01" Then
 
                 Me.idt_KikanStart.DominicalDate = Util.DateUtil.ToNumberDate(sampleService.GetStartDate()).ToString().Substring(0, 6)
 
@@ -378,14 +378,14 @@ Partial Public Class CommunityServiceControl
         OrElse service.GetSearchConfiguration.GetOfficedivision.Equals("2") _
         OrElse service.GetSearchConfiguration.GetAreaivision.Equals("2") Then
             Call SetRateControl(True)
-            Me.inm_Rate.TextFormat = 0
+            Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Number0
             Me.inm_Rate.Text = service.GetUnitage.ToString
             ' 区分が食事提供加算(Ⅱ)(Ⅲ)の場合、単位数加算
         ElseIf service.GetSearchConfiguration.GetSyoguksn.Equals("2") OrElse service.GetSearchConfiguration.GetSyoguksn.Equals("5") OrElse service.GetSearchConfiguration.GetSyoguksn.Equals("6") _
         OrElse service.GetSearchConfiguration.GetTokuteiSyoguksn.Equals("2") OrElse service.GetSearchConfiguration.GetTokuteiSyoguksn.Equals("3") _
         OrElse service.GetSearchConfiguration.GetBaseupSienKsn.Equals("2") Then
-            Call SetRateControl(True, 2)
-            Me.inm_Rate.TextFormat = 1
+            Call SetRateControl(True, RateControlID.Shogu)
+            Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Number1
 
             ' Percentage kinds store the rate in tenths, shown with one decimal. Example: stored
             ' 125 shows 12.5. Abs drops the sign so reductions display as positive.
@@ -412,14 +412,14 @@ Partial Public Class CommunityServiceControl
             OrElse service.GetSearchConfiguration.GetSyoguksn.Equals("R") _
             OrElse service.GetSearchConfiguration.GetSyoguksn.Equals("S") _
             OrElse service.GetSearchConfiguration.GetSyoguksn.Equals("T") Then
-            Call SetRateControl(True, 2) '2007.4.1追加項目
-            Me.inm_Rate.TextFormat = 1
+            Call SetRateControl(True, RateControlID.Shogu) '2007.4.1追加項目
+            Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Number1
             Me.inm_Rate.Text = (Math.Abs(service.GetUnitage) / 10).ToString
 
             ' 区分が夜勤職員(Ｉ)(Ⅱ)の場合、単位数加算
         ElseIf service.GetSearchConfiguration.GetSyoguksn.Equals("3") OrElse service.GetSearchConfiguration.GetSyoguksn.Equals("4") Then
-            Call SetRateControl(True, 1) '2007.4.1追加項目
-            Me.inm_Rate.TextFormat = 1
+            Call SetRateControl(True, RateControlID.Syogu) '2007.4.1追加項目
+            Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Number1
             Me.inm_Rate.Text = (Math.Abs(service.GetUnitage) / 10).ToString
             Me.inm_Rate2.Text = service.GetUnitageSyoguksn.ToString
             ' 入浴介助(Ｉ)～(Ⅲ)への対応等の場合、単位加算を追加
@@ -427,18 +427,18 @@ Partial Public Class CommunityServiceControl
             ' 介護職員処遇加算の場合、単位減算を追加
         ElseIf service.GetSearchConfiguration.GetSybsgsn.Equals("2") OrElse service.GetSearchConfiguration.GetSmbldgsn.Equals("2") OrElse service.GetSearchConfiguration.GetKaigoKsyouService.Equals("2") _
             OrElse service.GetSearchConfiguration.GetKaigoSatelliteTaisei.Equals("2") Then
-            Call SetRateControl(True, 3) '2007.4.1追加項目
-            Me.inm_Rate.TextFormat = 0
+            Call SetRateControl(True, RateControlID.Sybsgsn) '2007.4.1追加項目
+            Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Number0
             Me.inm_Rate.Text = Math.Abs(service.GetUnitage).ToString
             ' 看取り介護加算(Ｉ)の場合、割合加算を追加
         ElseIf service.GetSearchConfiguration.GetKaigoKansenTokurei.Equals("2") Then
-            Call SetRateControl(True, 0) '2007.4.1追加項目
-            Me.inm_Rate.TextFormat = 1
+            Call SetRateControl(True, RateControlID.MD) '2007.4.1追加項目
+            Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Number1
             Me.inm_Rate.Text = (Math.Abs(service.GetUnitage) / 10).ToString
             ' 感染対策指導管理(Ｉ)の場合、金額加算を追加
         ElseIf service.GetSearchConfiguration.GetKansenTiaou.Equals("2") Then
-            Call SetRateControl(True, 0)
-            Me.inm_Rate.TextFormat = 0
+            Call SetRateControl(True, RateControlID.MD)
+            Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Number0
             Me.inm_Rate.Text = Math.Abs(service.GetUnitage).ToString
         Else
             ' The unit count is filled only when no rate rule matches. Rate-based services leave

@@ -260,7 +260,7 @@ Partial Public Class CommunityServiceControl
         icmb_Kubun.Clear()                   '区分
         regist = False
         ' SetRateControl runs last, after every other field has been reset.
-        SetRateControl(False, 0)
+        SetRateControl(False, RateControlID.MD)
 
     End Sub
 

@@ -307,10 +307,10 @@ Namespace UI.SCR
                             ' 20240601 gives "202406" and code "9". A string shorter than six
                             ' characters makes Substring throw. The date is read back from the
                             ' record, so SetStartDate above must keep running before this block.
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202405") <= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202405") <= 0 Then
                                 ssTo.SetSyoguksn("2")
                             Else
-                                If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                                If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                     ssTo.SetSyoguksn("9")
                                 End If
                             End If
@@ -379,10 +379,10 @@ Namespace UI.SCR
                             ssTo.SetAreadivision("0")               ' 地域区分
                             ' The same date split as for "14": "5" for a start up to 202405 and
                             ' "8" from 202406 on.
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202405") <= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202405") <= 0 Then
                                 ssTo.SetSyoguksn("5")
                             Else
-                                If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                                If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                     ssTo.SetSyoguksn("8")
                                 End If
                             End If
@@ -405,10 +405,10 @@ Namespace UI.SCR
                             ssTo.SetAreadivision("0")               ' 地域区分
                             ' The same date split as for "14": "6" for a start up to 202405 and
                             ' "7" from 202406 on.
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202405") <= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202405") <= 0 Then
                                 ssTo.SetSyoguksn("6")
                             Else
-                                If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                                If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                     ssTo.SetSyoguksn("7")
                                 End If
                             End If
@@ -626,7 +626,7 @@ Namespace UI.SCR
                             ' only when the start month is 202406 or later. An earlier start
                             ' leaves it unset here rather than giving it a fallback. Each category
                             ' writes its own letter, so check the letter when a branch is copied.
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("A")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -647,7 +647,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("B")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -668,7 +668,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("C")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -688,7 +688,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("D")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -709,7 +709,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("E")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -730,7 +730,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("F")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -750,7 +750,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("G")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -770,7 +770,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("H")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -790,7 +790,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("J")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -810,7 +810,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("K")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -830,7 +830,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("L")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -850,7 +850,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("M")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -870,7 +870,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("N")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -890,7 +890,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("P")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -910,7 +910,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("R")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -933,7 +933,7 @@ Namespace UI.SCR
                             ' Here, and for "66", "67" and "69", the threshold month is "202606",
                             ' not the "202406" used by the neighbouring categories. A start before
                             ' that month leaves the code unset.
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202606") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                                 ssTo.SetSyoguksn("2")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -953,7 +953,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202606") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                                 ssTo.SetSyoguksn("7")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -973,7 +973,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202606") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                                 ssTo.SetSyoguksn("S")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -996,7 +996,7 @@ Namespace UI.SCR
                             ssTo.SetAreadivision("0")               ' 地域区分
                             ' "68" compares with "202406" even though it sits among the "202606"
                             ' categories.
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202406") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                                 ssTo.SetSyoguksn("8")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算
@@ -1016,7 +1016,7 @@ Namespace UI.SCR
                             ssTo.SetSpecialAreaAdder("0")           ' 特別地域加算
                             ssTo.SetOfficedivision("0")             ' 事業所区分
                             ssTo.SetAreadivision("0")               ' 地域区分
-                            If .GetStartDate().ToString().Substring(0, 6).CompareTo("202606") >= 0 Then
+                            If .GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                                 ssTo.SetSyoguksn("T")
                             End If
                             ssTo.SetSybsgsn("0")                    ' 小規模事業所加算

@@ -14,14 +14,12 @@ Partial Public Class CommunityServiceControl
     ''' Check and Update Repeat Service
     ''' </summary>
     Private Sub CheckAndUpdateRepeatService(ByVal isNew As Boolean, ByVal isCopy As Boolean, ByVal dataModel As DataGridView)
-        Dim ctrlServiceMaster As New Controller.Master.ServiceMasterController()
-
         ' Get selected Service Kind
         Dim serviceKind As ServiceKind = GetSelectedServiceKind()
         ' Create Confirm Message
         ' Grid column 0 must hold the same "kind-code" format for the comparison below to find a
         ' match.
-        Dim serviceIsConfirm As String = serviceKind.GetServiceKindCode() + "-" + ied_Code.Text
+        Dim serviceKey As String = serviceKind.GetServiceKindCode() + "-" + ied_Code.Text
         'Check if add mode or copy mode
         If (isNew OrElse isCopy) Then
             ' Rows are scanned only in add or copy mode, so editing an existing service shows no
@@ -36,7 +34,7 @@ Partial Public Class CommunityServiceControl
                 ' End Date
                 Dim sEndDateConv As String = Util.DateUtil.ToDominicalDate(dataModel.Rows(i).Cells(4).Value.ToString, False)
                 ' Compare Data
-                If serviceCode.Equals(serviceIsConfirm) Then
+                If serviceCode.Equals(serviceKey) Then
                     ' Each matching row that passes this check shows its own dialog.
                     If UIDataValidator.CheckServiceDateToMsg(idt_KikanStart, idt_KikanEnd, sStartDateConv, sEndDateConv) Then
                         'close the previous service at the month before the new start
@@ -48,7 +46,7 @@ Partial Public Class CommunityServiceControl
                         Dim strJpPrevEndDateConv As String = Util.DateUtil.ToJapaneseMonth(datePrev.ToString("yyyyMMdd"))
                         ' The order must stay as is: {0} is the closing month and {1} is the
                         ' service key.
-                        Dim arrsDateNew() As String = {strJpPrevEndDateConv, serviceIsConfirm, Util.DateUtil.ToJapaneseMonth(sStartDateConv)}
+                        Dim arrsDateNew() As String = {strJpPrevEndDateConv, serviceKey, Util.DateUtil.ToJapaneseMonth(sStartDateConv)}
                         ' IK0007 = {0}までで、{1}を打ち切ります。
                         ' IK0007=Finished {1} in {0}.
                         MessageBoxViewer.ShowDialog("IK0007", arrsDateNew)

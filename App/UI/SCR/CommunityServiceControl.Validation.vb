@@ -181,9 +181,10 @@ Partial Public Class CommunityServiceControl
         Dim aProcEnd As String
 
         ' Each pass reads one existing grid row. Cell 0 holds the kind-code key, cell 1 the start,
-        ' cell 4 the end and cell 5 the era digit. The row start is converted with True and the
-        ' row end with False, the same flags used for the entered period, so both sides reach the
-        ' checks in one form.
+        ' cell 4 the end and cell 5 the syoguksn code (ServiceMasterControl writes it there, see
+        ' SERVICE_SYOGUKSN_COLUMN_INDEX). The row start is converted with True and the row end
+        ' with False, the same flags used for the entered period, so both sides reach the checks
+        ' in one form.
         For colCount As Integer = 0 To dataModel.RowCount - 1
             ''''''対象データ'''''
             '   明細No
@@ -194,7 +195,7 @@ Partial Public Class CommunityServiceControl
             start = DateUtil.ToDominicalDate(dataModel.Rows(colCount).Cells(1).Value.ToString(), True)
             '   終了年月
             end_date = DateUtil.ToDominicalDate(dataModel.Rows(colCount).Cells(4).Value.ToString(), False)
-            '   開始年月（和暦）
+            '   処遇改善加算区分（syoguksn）
             aYears = dataModel.Rows(colCount).Cells(5).Value.ToString()
 
             If (aYears <> "2" AndAlso _
@@ -798,11 +799,11 @@ Partial Public Class CommunityServiceControl
         '-----------------------------
         '運用マスタチェック
         '---------------------------
-        Dim errorcode As String = String.Empty
+        Dim periodText As String = String.Empty
         ' Only the four result codes below stop registration; any other result falls through to
-        ' CheckAndUpdateRepeatService. errorcode is passed as the second argument of the exception
+        ' CheckAndUpdateRepeatService. periodText is passed as the second argument of the exception
         ' for every listed code except WKN177.
-        Dim ResultCode As String = mngr.sampleServiceCheck(getSampleServiceEntity(), errorcode)
+        Dim ResultCode As String = mngr.sampleServiceCheck(getSampleServiceEntity(), periodText)
         Select Case ResultCode
             Case "WKN177"
                 '事業所存在エラー
@@ -822,7 +823,7 @@ Partial Public Class CommunityServiceControl
                 Me.idt_KikanStart.ComboColor = Color.Pink
                 ' Only the start field is painted for this result.
                 MyClass.regist = False
-                Throw New InvalidDataException("WKN178", errorcode)
+                Throw New InvalidDataException("WKN178", periodText)
 
 
             Case "WKN110"
@@ -833,13 +834,13 @@ Partial Public Class CommunityServiceControl
                 ' Only the end field is painted for this result, and the same holds for WKN179
                 ' below.
                 MyClass.regist = False
-                Throw New InvalidDataException("WKN110", errorcode)
+                Throw New InvalidDataException("WKN110", periodText)
 
             Case "WKN179"
                 '⑤(サービス種類エンドユーザー指定日警告）
                 Me.idt_KikanEnd.ComboColor = Color.Pink
                 MyClass.regist = False
-                Throw New InvalidDataException("WKN179", errorcode)
+                Throw New InvalidDataException("WKN179", periodText)
 
         End Select
         ' Reached only when every check above passed and the confirmation dialog was not
