@@ -195,7 +195,7 @@ Partial Public Class SogojigyoServiceControl
             Next
             Return -1
 
-        ElseIf service.GetStartDate.ToString.Substring(0, 6).CompareTo("202606") < 0 Then
+        ElseIf service.GetStartDate.Substring(0, 6).CompareTo("202606") < 0 Then
 
 
             'マスタの予定日付がR8年6月以前の場合は下記ロジックを通る※旧サービスコード

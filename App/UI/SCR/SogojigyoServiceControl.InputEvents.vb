@@ -277,11 +277,11 @@ Partial Public Class SogojigyoServiceControl
 
         ' Sub-code "03" fixes the count at 1, locks it and checks the abbreviation box.
         If CStr(Me.icmb_Tani.SubItems(Me.icmb_Tani.SelectedIndex)).Equals("03") Then
-            '単位が「日」の場合
+            '単位が「月」の場合
             Me.inm_Kaisu.Text = "1"
             Me.inm_Kaisu.Enabled = False
             Me.chk_Abbreviate.Checked = True
-            ' Outside the 独自 tab, a day unit always highlights the limit-term label. On the
+            ' Outside the 独自 tab, a month unit always highlights the limit-term label. On the
             ' 独自 tab it does so only when nothing is imported or the kind code is AF.
             If Me.sogojigyoTab <> Business.Master.TO.EnterpriseServiceType.独自 Then
                 Me.lbl_KaisuuLmtTrm.BackColor = System.Drawing.Color.Lime
@@ -332,7 +332,7 @@ Partial Public Class SogojigyoServiceControl
 
         ' With no fee category chosen, the rate controls are switched off.
         If Me.icmb_Kubun.SelectedItem Is Nothing Then
-            Call Me.SetRateControl(False, 0)
+            Call Me.SetRateControl(False, RateControlID.MD)
             Exit Sub
         End If
 
@@ -344,26 +344,26 @@ Partial Public Class SogojigyoServiceControl
            CStr(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex)).Equals("30") OrElse
            CStr(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex)).Equals("31") OrElse
            CStr(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex)).Equals("46") Then
-            Call Me.SetRateControl(True, 2)
+            Call Me.SetRateControl(True, RateControlID.Shogu)
 
         ElseIf CStr(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex)).Equals("15") OrElse
                CStr(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex)).Equals("16") Then
             '増額
-            Call Me.SetRateControl(True, 1)
+            Call Me.SetRateControl(True, RateControlID.Syogu)
 
         ElseIf CStr(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex)).Equals("25") Then
             '減額
-            Call Me.SetRateControl(True, 3)
+            Call Me.SetRateControl(True, RateControlID.Sybsgsn)
 
         ElseIf CStr(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex)).Equals("41") Then
             '介護型
-            Call Me.SetRateControl(True, 0)
+            Call Me.SetRateControl(True, RateControlID.MD)
             ' For "41", the rate controls are switched on and then only inm_Rate is turned off
             ' again.
             Me.inm_Rate.Enabled = False
 
         Else
-            Call Me.SetRateControl(True, 0)
+            Call Me.SetRateControl(True, RateControlID.MD)
 
         End If
 
@@ -388,7 +388,7 @@ Partial Public Class SogojigyoServiceControl
            CStr(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex)).Equals("67") OrElse
            CStr(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex)).Equals("68") OrElse
            CStr(Me.icmb_Kubun.SubItems(Me.icmb_Kubun.SelectedIndex)).Equals("69") Then
-            Call Me.SetRateControl(True, 2)
+            Call Me.SetRateControl(True, RateControlID.Shogu)
         End If
         ' The rate fields are disabled after SetRateControl has run, so this must stay below it or
         ' SetRateControl could re-enable them.
@@ -441,7 +441,7 @@ Partial Public Class SogojigyoServiceControl
         ' Delete clears the fee category and switches the rate controls off.
         If e.KeyCode = Keys.Delete Then
             Me.icmb_Kubun.SelectedIndex = -1
-            Call Me.SetRateControl(False, 0)
+            Call Me.SetRateControl(False, RateControlID.MD)
         End If
 
     End Sub

@@ -35,23 +35,23 @@ Partial Public Class SogojigyoServiceControl
 
                 cmbKubun.BackColor = Color.Pink
 
-                Dim costVal(0) As String
+                Dim messageParams(0) As String
                 Select Case syoguKsnKbn
                     Case "14"
-                        costVal(0) = "Ⅲ"
+                        messageParams(0) = "Ⅲ"
                     Case "15"
-                        costVal(0) = "Ⅳ"
+                        messageParams(0) = "Ⅳ"
                     Case "16"
-                        costVal(0) = "Ⅴ"
+                        messageParams(0) = "Ⅴ"
                     Case "17"
-                        costVal(0) = "Ⅱ"
+                        messageParams(0) = "Ⅱ"
                     Case "18"
-                        costVal(0) = "Ⅰ"
+                        messageParams(0) = "Ⅰ"
                 End Select
 
                 ' The exception carries the Roman numeral as the message parameter. A code other
-                ' than 14 to 18 leaves costVal(0) as Nothing.
-                Throw New InvalidDataException("WKN155", costVal, cmbKubun)
+                ' than 14 to 18 leaves messageParams(0) as Nothing.
+                Throw New InvalidDataException("WKN155", messageParams, cmbKubun)
             Else
                 startDateBox.ComboColor = Color.White
                 endDateBox.ComboColor = Color.White
@@ -402,7 +402,7 @@ Partial Public Class SogojigyoServiceControl
                 Me.idt_KikanEnd.DominicalDate = DateUtil.ToNumberDate(CType(servicelist.Item(0), CareService).GetEndDate).ToString.Substring(0, 6)
 
                 '開始はサンプルサービスの日付よりも後の場合、変更
-                If CType(servicelist.Item(0), CareService).GetStartDate > Me.idt_KikanStart.DominicalDate.ToString.Substring(0, 6) & "01" Then
+                If CType(servicelist.Item(0), CareService).GetStartDate > Me.idt_KikanStart.DominicalDate.Substring(0, 6) & "01" Then
                     Me.idt_KikanStart.DominicalDate = DateUtil.ToNumberDate(CType(servicelist.Item(0), CareService).GetStartDate).ToString.Substring(0, 6)
                 End If
 
@@ -462,7 +462,7 @@ Partial Public Class SogojigyoServiceControl
                 service.GetSearchConfiguration.GetKaigoKansenTokurei.Equals("2")) Then
             ' TextFormat 1 shows one decimal place. The stored unitage is in tenths, so for
             ' example 137 is shown as 13.7.
-            Me.inm_Rate.TextFormat = 1
+            Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Percent
             Me.inm_Rate.Text = (service.GetUnitage / 10).ToString
         ElseIf (service.GetSearchConfiguration.GetSyoguksn.Equals("7") OrElse
                 service.GetSearchConfiguration.GetSyoguksn.Equals("8") OrElse
@@ -486,7 +486,7 @@ Partial Public Class SogojigyoServiceControl
                 service.GetSearchConfiguration.GetSyoguksn.Equals("T")) Then
 
             ' This branch does the same as the one above, just for another set of Syoguksn codes.
-            Me.inm_Rate.TextFormat = 1
+            Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Percent
             Me.inm_Rate.Text = (service.GetUnitage / 10).ToString
         ElseIf service.GetSearchConfiguration.GetSpecialAreaAdder.Equals("2") OrElse _
                service.GetSearchConfiguration.GetOfficedivision.Equals("2") OrElse _
@@ -494,7 +494,7 @@ Partial Public Class SogojigyoServiceControl
                service.GetSearchConfiguration.GetSmbldgsn.Equals("2") Then
             ' These adders are shown as whole numbers without sign, so for example -50 is shown as
             ' 50. If no branch matches, inm_Rate keeps its previous text.
-            Me.inm_Rate.TextFormat = 0
+            Me.inm_Rate.TextFormat = CustomControl.CustomNumber.DataFormat.Number
             Me.inm_Rate.Text = Math.Abs(service.GetUnitage).ToString
         End If
 

@@ -715,7 +715,7 @@ Partial Public Class SogojigyoServiceControl
         Me.regist = False
 
         ' 給付率の補助項目制御メソッドを呼び出し
-        Me.SetRateControl(False, 0)
+        Me.SetRateControl(False, RateControlID.MD)
 
     End Sub
 

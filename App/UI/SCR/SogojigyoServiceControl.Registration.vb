@@ -144,9 +144,9 @@ Partial Class SogojigyoServiceControl
                     ' The year-month is compared as text. Any six-character value is either at
                     ' most "202405" or at least "202406", so exactly one of the two codes is
                     ' always set. For example, "202404" gives "2" and "202407" gives "9".
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202405") <= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202405") <= 0 Then
                         searchConfig.SetSyoguksn("2")
-                    ElseIf service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    ElseIf service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("9")
                     End If
                 Case "15" '個別機能訓練加算２　1②イ
@@ -167,18 +167,18 @@ Partial Class SogojigyoServiceControl
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202405") <= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202405") <= 0 Then
                         searchConfig.SetSyoguksn("5")
-                    ElseIf service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    ElseIf service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("8")
                     End If
                 Case "18" '個別機能訓練加算２　2②イ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202405") <= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202405") <= 0 Then
                         searchConfig.SetSyoguksn("6")
-                    ElseIf service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    ElseIf service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("7")
                     End If
                 Case "30" '口腔機能  1
@@ -217,105 +217,105 @@ Partial Class SogojigyoServiceControl
                     searchConfig.SetAreadivision("0")
                     ' Before the cut-off month, no Syoguksn code is set for this category, and the
                     ' flag keeps whatever value the search configuration started with.
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("A")
                     End If
                 Case "50" 'リハビリテーション提供体制加算(I)ロ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("B")
                     End If
                 Case "51" 'リハビリテーション提供体制加算(I)ハ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("C")
                     End If
                 Case "52" 'リハビリテーション提供体制加算(II)イ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("D")
                     End If
                 Case "53" 'リハビリテーション提供体制加算(II)ロ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("E")
                     End If
                 Case "54" 'リハビリテーション提供体制加算(II)ハ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("F")
                     End If
                 Case "55" 'リハビリテーション提供体制加算(III)イ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("G")
                     End If
                 Case "56" 'リハビリテーション提供体制加算(III)ロ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("H")
                     End If
                 Case "57" 'リハビリテーション提供体制加算(III)ロ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("J")
                     End If
                 Case "58" 'リハビリテーション提供体制加算(III)ロ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("K")
                     End If
                 Case "59" 'リハビリテーション提供体制加算(III)ロ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("L")
                     End If
                 Case "60" 'リハビリテーション提供体制加算(III)ハ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("M")
                     End If
                 Case "61" 'リハビリテーション提供体制加算(IV)
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("N")
                     End If
                 Case "62" 'リハビリテーション提供体制加算(V)イ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("P")
                     End If
                 Case "63" 'リハビリテーション提供体制加算(V)イ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202406") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202406") >= 0 Then
                         searchConfig.SetSyoguksn("R")
                     End If
                 Case "65" 'リハビリテーション提供体制加算(V)イ
@@ -324,35 +324,35 @@ Partial Class SogojigyoServiceControl
                     searchConfig.SetAreadivision("0")
                     ' This branch compares against "202606", not "202406", so earlier start months
                     ' leave Syoguksn unset.
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202606") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                         searchConfig.SetSyoguksn("2")
                     End If
                 Case "66" 'リハビリテーション提供体制加算(V)イ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202606") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                         searchConfig.SetSyoguksn("7")
                     End If
                 Case "67" 'リハビリテーション提供体制加算(V)イ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202606") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                         searchConfig.SetSyoguksn("S")
                     End If
                 Case "68" 'リハビリテーション提供体制加算(V)ロ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202606") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                         searchConfig.SetSyoguksn("8")
                     End If
                 Case "69" 'リハビリテーション提供体制加算(V)ロ
                     searchConfig.SetSpecialAreaAdder("0")
                     searchConfig.SetOfficedivision("0")
                     searchConfig.SetAreadivision("0")
-                    If service.GetStartDate().ToString.Substring(0, 6).CompareTo("202606") >= 0 Then
+                    If service.GetStartDate().Substring(0, 6).CompareTo("202606") >= 0 Then
                         searchConfig.SetSyoguksn("T")
                     End If
             End Select

@@ -16,7 +16,6 @@ Partial Public Class SogojigyoServiceControl
     Private Sub CheckAndUpdateRepeatService(ByVal isNew As Boolean, _
                                             ByVal isCopy As Boolean, _
                                             ByVal dataModel As DataGridView)
-        Dim cont As New Controller.Master.ServiceMasterController
         Dim selectedKind As ServiceKind = Me.GetSelectedServiceKind
         Dim serviceitemcode As String = Me.ied_Code.Text
         Dim serviceCode As String = selectedKind.GetServiceKindCode & "-" & serviceitemcode

@@ -292,10 +292,8 @@ Partial Public Class SogojigyoServiceControl
             Dim serviceKindCode As String = Me.icmb_Code.Text.Substring(0, 2)
             If serviceKindCode = "A2" OrElse serviceKindCode = "A6" Then
                 If Me.idt_KikanStart.DateValue.CompareTo(ToDate("20210401")) < 0 Then
-                    Dim services As New ArrayList
-                    Dim currentServices As IList = masterController.GetExistingEnterpriseServiceForKindCode(Me.icmb_Code.Text.Substring(0, 2), Me.ied_Code.Text, "000000")
+                    Dim currentServices As IList = masterController.GetExistingEnterpriseServiceForKindCode(serviceKindCode, Me.ied_Code.Text, "000000")
 
-                    Dim servicesList As New ArrayList
                     ' An open-ended existing service (end "99999999") with fewer units than
                     ' entered blocks the save. For example, existing 300 and entered 350 fails,
                     ' while entered 300 passes.
