@@ -9,11 +9,11 @@ Namespace UI.SCR
 
         ''' <summary>
         ''' Loads every field of the edit panel from the record. strIsRef true makes the panel
-        ''' view-only, and isCopuFlag only decides which control gets the starting focus. Every
+        ''' view-only, and isCopyFlag only decides which control gets the starting focus. Every
         ''' SubItem of icmb_Code and icmb_GaibuCode must be a ServiceKind, or the CType calls throw
         ''' InvalidCastException.
         ''' </summary>
-        Friend Sub SetService(ByVal service As CareService, ByVal strIsRef As Boolean, ByVal isCopuFlag As Boolean) Implements IServiceRegister.SetService
+        Friend Sub SetService(ByVal service As CareService, ByVal strIsRef As Boolean, ByVal isCopyFlag As Boolean) Implements IServiceRegister.SetService
 
             ' クリア
             Me.icmb_Code.SelectedIndex = -1
@@ -284,7 +284,7 @@ Namespace UI.SCR
             Next
 
             ' コピー機能で呼び出された場合
-            If isCopuFlag = True Then
+            If isCopyFlag = True Then
                 ' コードにフォーカスを自動セット、コード番号はセット元の値で固定
                 Me.ActiveControl = Me.icmb_Code
             Else

@@ -199,21 +199,17 @@ Partial Public Class CareServiceControl
                     ' does not cancel either one.
                     rdo_Taisyogai2.Checked = True
 
-                    Dim SetCategory As Object
-
                     '介護報酬
-                    SetCategory = icmb_Kubun.SubItems.Item(Me.icmb_Kubun.SelectedIndex)
-
-                    If CStr(SetCategory).Equals("14") OrElse _
-                            CStr(SetCategory).Equals("17") OrElse CStr(SetCategory).Equals("18") OrElse _
-                            CStr(SetCategory).Equals("30") OrElse CStr(SetCategory).Equals("31") OrElse CStr(SetCategory).Equals("46") Then
+                    If SCode.Equals("14") OrElse _
+                            SCode.Equals("17") OrElse SCode.Equals("18") OrElse _
+                            SCode.Equals("30") OrElse SCode.Equals("31") OrElse SCode.Equals("46") Then
                         Call SetRateControl(True, RateControlID.Shogu)
 
-                    ElseIf CStr(SetCategory).Equals("15") OrElse CStr(SetCategory).Equals("16") Then
+                    ElseIf SCode.Equals("15") OrElse SCode.Equals("16") Then
 
                         Call SetRateControl(True, RateControlID.Syogu)
 
-                    ElseIf CStr(SetCategory).Equals("25") Then
+                    ElseIf SCode.Equals("25") Then
 
                         Call SetRateControl(True, RateControlID.Sybsgsn)
 
@@ -225,7 +221,7 @@ Partial Public Class CareServiceControl
                     ' With category 01, 10 or 11 and service kind "17", the remarks label is
                     ' highlighted in lime and bold. Case "64" is the only place in this handler
                     ' that sets the label back to its plain look.
-                    If CStr(SetCategory).Equals("01") OrElse CStr(SetCategory).Equals("10") OrElse CStr(SetCategory).Equals("11") Then
+                    If SCode.Equals("01") OrElse SCode.Equals("10") OrElse SCode.Equals("11") Then
 
                         Dim localSC As String
 
@@ -273,7 +269,7 @@ Partial Public Class CareServiceControl
 
                     ' The one exception in this group is category "41" combined with service kind
                     ' "43", which turns the service-day inputs off.
-                    If CStr(Me.icmb_Kubun.SubItems.Item(Me.icmb_Kubun.SelectedIndex)).Equals("41") AndAlso _
+                    If SCode.Equals("41") AndAlso _
                        Me.GetSelectedServiceKind.GetServiceKindCode().Equals("43") Then
                         Me.lbl_ServiceNissu.Enabled = False
                         'サービス日数部の表示設定
@@ -295,7 +291,7 @@ Partial Public Class CareServiceControl
 
                     ' This must come after SetRateControl, because that call has just enabled the
                     ' rate. Category "41" then turns the rate off again.
-                    If Me.icmb_Kubun.SelectedIndex > -1 AndAlso CStr(Me.icmb_Kubun.SubItems.Item(Me.icmb_Kubun.SelectedIndex)).Equals("41") Then
+                    If Me.icmb_Kubun.SelectedIndex > -1 AndAlso SCode.Equals("41") Then
                         Me.inm_Rate.Enabled = False
                     End If
 

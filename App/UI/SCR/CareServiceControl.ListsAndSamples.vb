@@ -569,7 +569,7 @@ Partial Public Class CareServiceControl
             Me.chk_Abbreviate.Checked = False
         End If
 
-        '空選択を避けるために、一旦事前に適当な選択にする
+        '一旦、区分の選択を解除する
         Me.icmb_Kubun.SelectedIndex = -1
 
         ' The category is fixed by the sample, and the combo is disabled right after, so the user

@@ -952,7 +952,7 @@ Partial Public Class CareServiceControl
 
         '単位と対象外加算が同時選択されている場合チェック
         If CType(icmb_Tani.SubItems(icmb_Tani.SelectedIndex), String).Equals("02") = False AndAlso rdo_Taisyo1.Checked = True Then
-            '単位が[月]以外で、サービス内容の対象外が選択されている場合
+            '単位が[日]以外で、サービス実日数の対象が選択されている場合
             Throw New InvalidDataException("WK0049", rdo_Taisyo1)
         End If
         ' The dialog appears only when the abbreviation contains 加算 or 減算 and rdo_Taisyo1 is

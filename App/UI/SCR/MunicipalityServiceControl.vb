@@ -509,8 +509,6 @@ Public Class MunicipalityServiceControl
     Private Sub CheckAndUpdateRepeatService(ByVal isNew As Boolean _
                                     , ByVal isCopy As Boolean _
                                     , ByVal dataModel As DataGridView)
-        Dim controller As ServiceMasterController = New ServiceMasterController()
-
         Dim kind As ServiceKind = GetSelectedServiceKind()
 
         Dim serviceItemCode As String = ied_Code.Text
@@ -530,13 +528,13 @@ Public Class MunicipalityServiceControl
 
                     ' The message names the month before the new start. A start of April 2016
                     ' gives March 2016.
-                    Dim d1 As DateTime = Util.DateUtil.ToDate(Util.DateUtil.ToDominicalDate(idt_KikanStart.JapaneseDate, True))
+                    Dim previousMonth As DateTime = Util.DateUtil.ToDate(Util.DateUtil.ToDominicalDate(idt_KikanStart.JapaneseDate, True))
 
-                    d1 = d1.AddMonths(-1)
+                    previousMonth = previousMonth.AddMonths(-1)
 
-                    Dim str1 As String = Util.DateUtil.ToJapaneseMonth(d1.ToString("yyyyMMdd"))
+                    Dim previousMonthText As String = Util.DateUtil.ToJapaneseMonth(previousMonth.ToString("yyyyMMdd"))
 
-                    MessageBoxViewer.ShowDialog("IK0007", str1, serviceCode, Util.DateUtil.ToJapaneseMonth(startDate))
+                    MessageBoxViewer.ShowDialog("IK0007", previousMonthText, serviceCode, Util.DateUtil.ToJapaneseMonth(startDate))
                 End If
             Next
         End If

@@ -244,7 +244,7 @@ Partial Public Class PreservationServiceControl
         ' Start is converted with True and end with False. Keep that pairing, or the string
         ' comparisons below shift by the day part.
         Dim startDate As String = DateUtil.ToDominicalDate(startDateBox.JapaneseDate, True)
-        Dim endtDate As String = DateUtil.ToDominicalDate(endDateBox.JapaneseDate, False)
+        Dim endDate As String = DateUtil.ToDominicalDate(endDateBox.JapaneseDate, False)
 
         Dim dateCheck As Boolean = False
         ' Dates are same-length digit strings, so string order is date order. There is overlap
@@ -252,7 +252,7 @@ Partial Public Class PreservationServiceControl
         ' end lies after the existing start and no later than the existing end. Example: new
         ' 20240401–20250331 and existing 20230401–20240630 overlap, because 20240630 falls inside
         ' the new range.
-        If (endDate2.CompareTo(startDate) > 0 And endDate2.CompareTo(endtDate) <= 0) OrElse (endtDate.CompareTo(startDate2) > 0 And endtDate.CompareTo(endDate2) <= 0) Then
+        If (endDate2.CompareTo(startDate) > 0 And endDate2.CompareTo(endDate) <= 0) OrElse (endDate.CompareTo(startDate2) > 0 And endDate.CompareTo(endDate2) <= 0) Then
             dateCheck = True
         End If
 

@@ -195,7 +195,7 @@ Namespace UI.SCR
             ' below never run at design time.
             If Me.DesignMode Then Exit Sub
             Try
-                '単位数に警告を表示するデータをレベル5に変換する
+                '算定単位のコンボボックスを設定する
                 SetCalcUnitData()
                 'サービスの期間制限をセットする
                 SetKikanType()
