@@ -93,11 +93,11 @@ namespace Business.Sender.IO
             headerData.Append(CSVUtil.ToCSVNonDoubleQuart(this.GetFormat(claimYear)));
             //データ変換クレーム備考備考識別コード
             headerData.Append(CSVUtil.ToCSVNonDoubleQuart("0"));
-            //事業所登号
+            //保険者番号
             headerData.Append(CSVUtil.ToCSVNonDoubleQuart("000000"));
-            //保険者離島提供区分                
+            //事業所番号                
             headerData.Append(CSVUtil.ToCSVNonDoubleQuart(claimYear.GetOfficeNo()));
-            //保険者離島提供区分予備4      
+            //行政区番号      
             headerData.Append(CSVUtil.ToCSVNonDoubleQuart("00"));
             //媒体区分       
             headerData.Append(CSVUtil.ToCSVNonDoubleQuart(medium));

@@ -14,7 +14,7 @@ Public Class PublicExpenseServiceKindForm
     Private spr_SelectionListVsBar As VScrollBar
 
     ' 2007/04/05 TimeStamp設定処理追加
-    Dim spr_ServiceLis_FirstLoad_Flg As Boolean = False
+    Dim spr_ServiceList_FirstLoad_Flg As Boolean = False
     Dim spr_SelectionList_FirstLoad_Flg As Boolean = False
 
     '現在の公費
@@ -43,7 +43,7 @@ Public Class PublicExpenseServiceKindForm
         Next
 
         ' 2007/04/05 TimeStamp設定処理追加
-        spr_ServiceLis_FirstLoad_Flg = True
+        spr_ServiceList_FirstLoad_Flg = True
         spr_SelectionList_FirstLoad_Flg = True
 
         '公費適用サービス種類をセット
@@ -398,11 +398,11 @@ Public Class PublicExpenseServiceKindForm
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function IsChosenServiceKind(ByVal index As Integer) As Boolean
-        ' Cells(0) is the code column in both grids. Returning True means the kind is already
-        ' chosen, which keeps duplicates out.
-        Dim selectedServiceKind As String = spr_ServiceList.Rows(index).Cells(0).Value.ToString()
+        ' Column1 and Column4 (column 0 of each grid) hold the codes. Returning True means the kind
+        ' is already chosen, which keeps duplicates out.
+        Dim selectedServiceKind As String = spr_ServiceList.Rows(index).Cells(Column1.Index).Value.ToString()
         For i As Integer = 0 To spr_SelectionList.RowCount - 1
-            Dim cellSelectionListKind As String = spr_SelectionList.Rows(i).Cells(0).Value.ToString()
+            Dim cellSelectionListKind As String = spr_SelectionList.Rows(i).Cells(Column4.Index).Value.ToString()
             If selectedServiceKind.Equals(cellSelectionListKind) Then
                 Return True
             End If
@@ -442,10 +442,10 @@ Public Class PublicExpenseServiceKindForm
         If spr_ServiceList.RowCount > 0 Then
 
             ' 2007/04/05 TimeStamp設定処理追加
-            If (spr_ServiceLis_FirstLoad_Flg = True) Then
+            If (spr_ServiceList_FirstLoad_Flg = True) Then
                 spr_ServiceList.ClearSelection() '選択をクリア
                 spr_SelectionList.ClearSelection() '選択をクリア
-                spr_ServiceLis_FirstLoad_Flg = False
+                spr_ServiceList_FirstLoad_Flg = False
                 Exit Sub
             End If
 

@@ -534,19 +534,19 @@ Namespace Ledger.MInsurance.TO
 			' the business-target amount. The transitional amount has no key here. Nothing is
 			' compared as an empty string and, like any unknown key, returns 0.
 			Select Case code
-				Case "12"
+				Case InsuranceService.ServiceKindCode12
 					Return Me.GetNeedOfSupport1Amount()
-				Case "13"
+				Case InsuranceService.ServiceKindCode13
                     Return Me.GetNeedOfSupport2Amount()
-                Case "21"
+                Case InsuranceService.ServiceKindCode21
                     Return Me.GetNeedOfCare1Amount()
-                Case "22"
+                Case InsuranceService.ServiceKindCode22
                     Return Me.GetNeedOfCare2Amount()
-                Case "23"
+                Case InsuranceService.ServiceKindCode23
                     Return Me.GetNeedOfCare3Amount()
-                Case "24"
+                Case InsuranceService.ServiceKindCode24
                     Return Me.GetNeedOfCare4Amount()
-                Case "25"
+                Case InsuranceService.ServiceKindCode25
                     Return Me.GetNeedOfCare5Amount()
                     '2009/08/26 障害事業者請求返戻対応 Add Start
                 Case "06"
