@@ -216,11 +216,13 @@ Public Class RegisterServiceTest
     Public Sub UnsentClaimsWarnBeforeEditAndDelete()
         SeedService(1, "11", "1111", "身体介護１")
         database.Exec("INSERT INTO T3SKM01 VALUES ('1234567890', 'ひまわり', '202405', '10', '様式第二', '介護太郎', '11', '1111', '0', '0')")
+        database.Exec("INSERT INTO T3SKM01 VALUES ('1234567890', 'ひまわり', '202405', '', '', '介護花子', '11', '1111', '0', '0')")
         Dim screen = Open()
         SelectTab(screen, "CareService")
         Dim shown = Answer(Sub() screen.btn_Right.PerformClick(), DialogResult.OK)
         Assert.StartsWith("[WKW096]", Assert.Single(shown))
         Assert.Contains("令和06年05月：様式第二：介護太郎", shown(0))
+        Assert.Contains("令和06年05月：：介護花子", shown(0))
         Assert.True(screen.btn_Left.Enabled)
 
         shown = Answer(Sub() Toolbar(screen, 6), DialogResult.No)

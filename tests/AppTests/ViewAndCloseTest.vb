@@ -25,6 +25,15 @@ Public Class ViewAndCloseTest
     End Sub
 
     <Fact>
+    Public Sub WithoutCommonInfoTheScreenOpensForEditing()
+        Dim screen As New UI.SCR.ServiceMasterControl()
+        screen.Show(Closing, Nothing, Nothing)
+        Application.DoEvents()
+        Assert.Equal(Open().Text, screen.Text)
+        Assert.True(screen.tlb_btn_New.Visible)
+    End Sub
+
+    <Fact>
     Public Sub ManualOpensFromTheHelpMenu()
         ' Off Windows the page is handed to xdg-open: one on the PATH here records what it gets.
         Dim bin As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "xdg-" & Guid.NewGuid().ToString("N"))

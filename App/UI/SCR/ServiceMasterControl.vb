@@ -92,7 +92,7 @@ Partial Public Class ServiceMasterControl
     Public Overloads Sub Show(ByVal observer As IUIObserver, ByVal commInfo As CommonInfo, ByVal form As System.Windows.Forms.Form)
         '親FORM自動クリア時に、クリア出来るように参照渡し
         observable.AddObserver(observer)
-        screenCommonInfo = commInfo
+        screenCommonInfo = If(commInfo, New CommonInfo())
         perForm = form
 
         ' Reference mode applies only when commInfo is given and marks it. Otherwise the screen
@@ -627,10 +627,11 @@ Partial Public Class ServiceMasterControl
         For Each result As SeyikyuuMeyisayisyo In claimYearList
             Dim keyofficeName As String = result.GetOfficeNo() + colon + result.GetJgsnam_knj()
             If Not seikyuuList.ContainsKey(keyofficeName) Then
-                ' Each office key gets its own copy of the priority list. Its string entries mark
-                ' slots that have no claims yet, and the order of the slots fixes the order in
-                ' which claim lines are read out.
+                ' Each office key gets its own copy of the priority list, plus one slot because the
+                ' slots are shifted by one below. Its string entries mark slots that have no claims
+                ' yet, and the order of the slots fixes the order in which claim lines are read out.
                 seikyuuList.Add(keyofficeName, New ArrayList(hokenList))
+                seikyuuList(keyofficeName).Add(String.Empty)
                 countKanzyaSya = countKanzyaSya + 1
             End If
             ' Builds a claim line as "・" + Japanese month + "：" + style name + "：" + person name.
@@ -643,7 +644,7 @@ Partial Public Class ServiceMasterControl
             End If
             ' Slots are shifted by one: a code at position 0 of hokenList lands in slot 1, and a
             ' code not in the list (IndexOf -1) lands in slot 0. For example, "03" goes to slot 1,
-            ' and "18", once mapped to "07", goes to slot 12.
+            ' "18", once mapped to "07", goes to slot 12, and an empty code goes to the last slot, 26.
             ysk_banNo = hokenList.IndexOf(txtYsk_ban) + 1
             ' The first claim for a slot replaces the placeholder string with a list. Later claims
             ' for the same slot append to that list.

@@ -670,11 +670,12 @@ Partial Public Class CareServiceControl
         rdo_Choka.Checked = search.GetOverLossType.Equals("10")
 
         rdo_Ketsujo.Checked = search.GetOverLossType.Equals("20")
-        ' Setting -1 first makes the handler fire even if the stored setting sits at the index
-        ' already selected. That handler runs after the values loaded above, so its rate mode,
-        ' unit reset and target-radio defaults replace those values.
+        ' The handler is detached while the stored setting is selected, so its rate mode, unit
+        ' reset and target-radio defaults do not replace the values loaded above.
+        RemoveHandler icmb_Kubun.SelectedIndexChanged, AddressOf icmb_Kubun_SelectedIndexChanged
         icmb_Kubun.SelectedIndex = -1
         icmb_Kubun.SelectedIndex = Me.GetSelectedSpecialSettingsComboIndex(icmb_Kubun, service)
+        AddHandler icmb_Kubun.SelectedIndexChanged, AddressOf icmb_Kubun_SelectedIndexChanged
 
         'サンプルサービスでのレート設定ならレートの更新ができないように変更
         Dim masterController As New Controller.Master.ServiceMasterController

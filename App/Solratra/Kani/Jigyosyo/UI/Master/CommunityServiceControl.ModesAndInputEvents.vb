@@ -627,10 +627,11 @@ Partial Public Class CommunityServiceControl
         ' ClearGrpTouroku empties icmb_Kubun's items, so they must be added here before the index
         ' below is looked up.
         dataController.addItemForService(service, icmb_Kubun)
-        ' If setting SelectedIndex raises SelectedIndexChanged, that handler runs after the fields
-        ' above are filled. For some codes it resets inm_Tani to 0 and the service-day and limit
-        ' radios to 対象外.
+        ' The handler is detached while the stored setting is selected, so it does not reset
+        ' inm_Tani to 0 or the service-day and limit radios filled above to 対象外.
+        RemoveHandler icmb_Kubun.SelectedIndexChanged, AddressOf icmb_Kubun_SelectedIndexChanged
         icmb_Kubun.SelectedIndex = GetSelectedSpecialSettingsComboIndex(icmb_Kubun, service)
+        AddHandler icmb_Kubun.SelectedIndexChanged, AddressOf icmb_Kubun_SelectedIndexChanged
 
         Dim ctlMst As New ServiceMasterController
         ' This runs after the SetRateControl calls above, so it overrides whatever rate enabling
